@@ -1,0 +1,49 @@
+Partial Class frm_YGEIA_ASF
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents cmb_PROSAPOLEISKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents chk_PROSAPOLZWH1_YGEIA As System.Windows.Forms.CheckBox
+    Friend WithEvents cmb_PROSAPOLZWHKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents cmb_KATHG1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents cmbPROSKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents cmbPROS1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb_PROSAPOLEIS1_YGEIA As System.Windows.Forms.ComboBox
+    Public WithEvents txt_ASF_EPONOM1 As PACONTROLS.txtMyString
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents lblEIDKATAS As System.Windows.Forms.Label
+    Friend WithEvents cmdNOSOKOM1_CLEAR As C1.Win.C1Input.C1Button
+    Friend WithEvents cmdSOVARES1_CLEAR As C1.Win.C1Input.C1Button
+    Friend WithEvents cmdEKSONOSOKOM1_CLEAR As C1.Win.C1Input.C1Button
+    Friend WithEvents cmdAPOLEIS1_CLEAR As C1.Win.C1Input.C1Button
+    Friend WithEvents cmdPROS1_CLEAR As C1.Win.C1Input.C1Button
+    Friend WithEvents frmKATAV1_YGEIA As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_KATAVEFASTH1_YGEIA As System.Windows.Forms.CheckBox
+    Friend WithEvents cmb_KATAVEFASTHKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents chk_KATAVPERASTH1_YGEIA As System.Windows.Forms.CheckBox
+    Friend WithEvents cmb_KATAVPERASTHKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents chk_KATAVPERMOA1_YGEIA As System.Windows.Forms.CheckBox
+    Friend WithEvents cmb_KATAVPERMOAKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents chk_KATAVEFMOA1_YGEIA As System.Windows.Forms.CheckBox
+    Friend WithEvents cmb_KATAVEFMOAKEFAL1_YGEIA As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lbl_APA_SYM_KEF As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cmbKATAVKEF As System.Windows.Forms.ComboBox
+    Friend WithEvents frmKATAV1_YGEIA_DED As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_KATAVEFMOA1_YGEIA_DED As System.Windows.Forms.CheckBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents chk_KATAVEFASTH1_YGEIA_DED As System.Windows.Forms.CheckBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents cmb_KATAV_YGEIA_DED_ETH As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txt_KATAVEFASTH1_YGEIA_DED_KEF As PACONTROLS.txtMyNumber
+    Friend WithEvents txt_KATAVEFMOA1_YGEIA_DED_KEF As PACONTROLS.txtMyNumber
+    Public WithEvents chk_APA1_YGEIA As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,62 @@
+Partial Class frm_PROTASH
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader17 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader20 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents lvw_CAR_ASF_EKPTOS As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents lvw_CAR_ASF_EPIVAR As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents C1ToolBar2 As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents cmdOPEN As C1.Win.C1Command.C1Command
+    Friend WithEvents cmdSAVE As C1.Win.C1Command.C1Command
+    Friend WithEvents cmdSEND As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink4 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink8 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink9 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink10 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink11 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents chk_PEL_ODHG_IDIOS As System.Windows.Forms.CheckBox
+    Friend WithEvents rdb_CAR_ASF_TRIM As System.Windows.Forms.RadioButton
+    Friend WithEvents rdb_CAR_ASF_USER_DIARK As System.Windows.Forms.RadioButton
+    Friend WithEvents cmb_CAR_ASF_EDRA As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb_CAR_ASF_BM_BATH As System.Windows.Forms.ComboBox
+    Friend WithEvents txt_CAR_ASF_PROTO_ETOS As PACONTROLS.txtMyString
+    Friend WithEvents cmb_CAR_ASF_XRH_KEY As System.Windows.Forms.ComboBox
+    Friend WithEvents txt_CAR_ASF_THESEIS As PACONTROLS.txtMyString
+    Friend WithEvents txt_CAR_ASF_COMM_VALUE As PACONTROLS.txtMyNumber
+    Friend WithEvents txt_CAR_ASF_KYB As PACONTROLS.txtMyString
+    Friend WithEvents txt_CAR_ASF_IPPOI As PACONTROLS.txtMyString
+    Friend WithEvents txt_CAR_ASF_ARITH_KYKL As PACONTROLS.txtMyString
+    Friend WithEvents cmb_CAR_ASF_XROMA As System.Windows.Forms.ComboBox
+    Friend WithEvents chk_CAR_ASF_ADASM As System.Windows.Forms.CheckBox
+    Friend WithEvents txt_CAR_ASF_MODEL As PACONTROLS.txtMyString
+    Friend WithEvents txt_CAR_ASF_MARKA As PACONTROLS.txtMyString
+    Friend WithEvents chk_CAR_ASF_PAKET As System.Windows.Forms.CheckBox
+    Friend WithEvents cmb_CAR_ASF_PAKET_KEY As System.Windows.Forms.ComboBox
+    Friend WithEvents frm_ANAL As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader23 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lvw_CAR_ASF_ANAL As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader19 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader21 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader22 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabMaster As System.Windows.Forms.TabControl
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+
+End Class

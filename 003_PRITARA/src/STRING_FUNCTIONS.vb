@@ -1,0 +1,20 @@
+Option Strict Off
+Option Explicit On
+
+Module STRING_FUNCTIONS
+    '--------------------------------------------------------------------------
+    Public Function str_size(ByVal txt As String, ByVal size As Integer) As String
+
+        ' Pads on the right, so str_size("AB", 5) gives "AB   "; size must be at least Len(txt).
+        str_size = txt & Space(size - Len(txt))
+
+    End Function
+    '--------------------------------------------------------------------------
+    Public Function lead_str_size(ByVal txt As String, ByVal size As Integer) As String
+        ' Pads on the left, so lead_str_size("AB", 5) gives "   AB".
+        lead_str_size = Space(size - Len(txt)) & txt
+
+    End Function
+
+    '--------------------------------------------------------------------------
+End Module
