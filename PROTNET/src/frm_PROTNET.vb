@@ -1,0 +1,23 @@
+''' <summary>PROTNET's MDI window: a menu item a job, each calling Open_Part.</summary>
+Public Class frm_PROTNET
+    Inherits Form
+
+    ''' <summary>The PART code that Open_Part takes and the menu caption, "code|caption".</summary>
+    Private ReadOnly Parts As String() = {}
+
+    Public Sub New()
+        Dim menu As New MenuStrip
+        Dim jobs As New ToolStripMenuItem("Εργασίες")
+        For Each part As String In Parts
+            Dim code As String = part.Split("|"c)(0)
+            jobs.DropDownItems.Add(part.Split("|"c)(1), Nothing, Sub() Open_Part(code))
+        Next
+        jobs.DropDownItems.Add("Έξοδος", Nothing, Sub() Close())
+        menu.Items.Add(jobs)
+        MainMenuStrip = menu
+        Controls.Add(menu)
+        IsMdiContainer = True
+        Text = "PROTNET - " & ASFYSAE
+        Size = New Drawing.Size(1200, 900)
+    End Sub
+End Class
