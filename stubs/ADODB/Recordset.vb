@@ -1,6 +1,6 @@
 ' Stands in for Microsoft ADO (ActiveX Data Objects): Recordset, Fields and Field. A recordset loads
-' its rows client-side; edits are written back to the one table of its SELECT, on its connection
-' (so inside that connection's transaction), located by the table's rowid.
+' its rows client-side; edits are written back to the one table of its SELECT (a table, not a view),
+' on its connection (so inside that connection's transaction), located by the table's rowid.
 Imports Mono.Data.Sqlite
 
 Namespace ADODB
@@ -25,7 +25,7 @@ Namespace ADODB
         Public Values() As Object
         Public Saved() As Object        ' the values before the edit in progress
         Public Changed() As Boolean
-        Public RowId As Object          ' the table's rowid, Nothing where there is none
+        Public RowId As Object          ' the table's rowid
         Public IsNew As Boolean
         Public Id As Integer            ' the bookmark
     End Class
@@ -62,7 +62,11 @@ Namespace ADODB
 
         ' rs!NAME is used as the value itself.
         Public Overrides Function ToString() As String
-            Return CStr(Value)
+            Try
+                Return If(IsDBNull(Value), "", CStr(Value))
+            Catch ex As Runtime.InteropServices.COMException
+                Return ""       ' no current row
+            End Try
         End Function
         Public Shared Narrowing Operator CType(ByVal f As Field) As String
             Return CStr(f.Value)
@@ -123,7 +127,6 @@ Namespace ADODB
         Private _open As Boolean
         Private _conn As Connection
         Private _table As String                ' where edits are written; Nothing when read-only
-        Private _hasRowId As Boolean
         Private _serverForwardOnly As Boolean
         Private _columns As New List(Of Column)
         Private _rows As New List(Of Row)       ' every row, in the order read
@@ -132,6 +135,7 @@ Namespace ADODB
         Private _deleted As Boolean             ' the current row was deleted and is gone from _view
         Private _edit As Row
         Private _beforeAdd As Integer
+        Private _lastId As Integer
         Private _filter As Object = ""
         Private _sort As String = ""
         Private _fields As New Fields(_columns)
@@ -259,15 +263,13 @@ Namespace ADODB
             Dim tableRef As String = Nothing
             Dim table As String = JetSql.SingleTable(sql, tableRef)
             _table = Nothing
-            _hasRowId = False
             If table IsNot Nothing Then
                 Dim isTable As Boolean
                 Dim cols As HashSet(Of String) = _conn.Columns(table, isTable)
                 sql = JetSql.OrderByColumns(sql, tableRef, cols)
-                If Me.LockType <> LockTypeEnum.adLockReadOnly AndAlso cols.Count > 0 Then
+                If Me.LockType <> LockTypeEnum.adLockReadOnly AndAlso isTable Then
                     _table = table
-                    _hasRowId = isTable
-                    If isTable Then sql = JetSql.WithRowId(sql, RowIdName)
+                    sql = JetSql.WithRowId(sql, RowIdName)
                 End If
             End If
             Load(sql, values)
@@ -283,7 +285,8 @@ Namespace ADODB
         Private Sub Load(ByVal sql As String, ByVal values As List(Of Object))
             _columns.Clear()
             _rows.Clear()
-            Dim first As Integer = If(_hasRowId, 1, 0)
+            _lastId = 0
+            Dim first As Integer = If(_table Is Nothing, 0, 1)
             Using cmd As SqliteCommand = _conn.NewCommand(sql, values)
                 Try
                     Using r As SqliteDataReader = cmd.ExecuteReader()
@@ -294,9 +297,10 @@ Namespace ADODB
                             _columns.Add(c)
                         Next
                         While r.Read()
-                            Dim row As New Row With {.Id = _rows.Count + 1}
+                            _lastId += 1
+                            Dim row As New Row With {.Id = _lastId}
                             ReDim row.Values(_columns.Count - 1)
-                            If _hasRowId Then row.RowId = r.GetInt64(0)
+                            If _table IsNot Nothing Then row.RowId = r.GetInt64(0)
                             For i As Integer = 0 To _columns.Count - 1
                                 row.Values(i) = Read(r, i + first, _columns(i).Kind)
                             Next
@@ -474,7 +478,8 @@ Namespace ADODB
         Public Sub AddNew()
             CheckUpdatable()
             FinishEdit()
-            Dim row As New Row With {.IsNew = True, .Id = _rows.Count + 1}
+            _lastId += 1
+            Dim row As New Row With {.IsNew = True, .Id = _lastId}
             row.Values = Enumerable.Repeat(CObj(DBNull.Value), _columns.Count).ToArray()
             row.Changed = New Boolean(_columns.Count - 1) {}
             _rows.Add(row)
@@ -500,11 +505,9 @@ Namespace ADODB
                 If row.IsNew Then
                     _conn.Run(If(names.Count = 0, "INSERT INTO " & Quote(_table) & " DEFAULT VALUES",
                         "INSERT INTO " & Quote(_table) & " (" & String.Join(", ", names) & ") VALUES (" & String.Join(", ", names.Select(Function(n) "?")) & ")"), values)
-                    If _hasRowId Then
-                        Using cmd As SqliteCommand = _conn.NewCommand("SELECT last_insert_rowid()", Nothing)
-                            row.RowId = cmd.ExecuteScalar()
-                        End Using
-                    End If
+                    Using cmd As SqliteCommand = _conn.NewCommand("SELECT last_insert_rowid()", Nothing)
+                        row.RowId = cmd.ExecuteScalar()
+                    End Using
                 ElseIf names.Count > 0 Then
                     If _conn.Run("UPDATE " & Quote(_table) & " SET " & String.Join(", ", names.Select(Function(n) n & " = ?")) & Where(row, values), values) = 0 Then
                         Throw New Runtime.InteropServices.COMException("Row cannot be located for updating. Some values may have been changed since it was last read.", E_FAIL)
@@ -516,15 +519,10 @@ Namespace ADODB
             _edit = Nothing
         End Sub
 
-        ' Where the row stands in its table: its rowid, else all its values as they were read.
+        ' Where the row stands in its table: its rowid.
         Private Function Where(ByVal row As Row, ByVal values As List(Of Object)) As String
-            If _hasRowId Then
-                values.Add(row.RowId)
-                Return " WHERE rowid = ?"
-            End If
-            Dim original() As Object = If(row.Saved, row.Values)
-            values.AddRange(original)
-            Return " WHERE " & String.Join(" AND ", _columns.Select(Function(c) Quote(c.Name) & " IS ?"))
+            values.Add(row.RowId)
+            Return " WHERE rowid = ?"
         End Function
 
         Private Shared Function Quote(ByVal name As String) As String
@@ -575,7 +573,12 @@ Namespace ADODB
                     Dim i As Integer = ColumnIndex(m.Groups(1).Value)
                     Dim op As String = m.Groups(2).Value
                     Dim lit As String = m.Groups(3).Value.Trim()
-                    Dim value As Object = If(lit.StartsWith("'") OrElse lit.StartsWith("#"), lit.Substring(1, lit.Length - 2).Replace("''", "'"), CObj(lit))
+                    Dim value As Object = lit
+                    If lit.StartsWith("'") OrElse lit.StartsWith("#") Then
+                        value = lit.Substring(1, lit.Length - 2).Replace("''", "'")
+                    ElseIf Text.RegularExpressions.Regex.IsMatch(lit, "^-?\d+(\.\d+)?$") Then
+                        value = Val(lit)
+                    End If
                     rows = rows.Where(Function(r) Test(Compare(r.Values(i), value), op)).ToList()
                 Next
             End If
