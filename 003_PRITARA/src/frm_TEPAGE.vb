@@ -3,7 +3,7 @@ Public Class frm_TEPAGE
 	Inherits System.Windows.Forms.Form
 	
 	Dim rsEPAGETrace As New ADODB.Recordset
-	Dim TraceDataAdapter As New OleDb.OleDbDataAdapter
+	Dim TraceDataAdapter As New ADODB.OleDbDataAdapter
 	Dim TraceDataSet As New DataSet
 	Dim lastactivectrl As Control
 	

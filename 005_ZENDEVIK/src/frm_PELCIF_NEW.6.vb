@@ -123,7 +123,7 @@ Partial Public Class frm_PELCIF_NEW
         C1OximGrid.VisualStyle = ArrangedVS
         cmdTBLInsert.VisualStyle = ArrangedVS
         cmdTBLDelete.VisualStyle = ArrangedVS
-        IRPStandardToolBar.VisualStyle = ArrangedVS
+        FENMEDORStandardToolBar.VisualStyle = ArrangedVS
         C1CommandHolder.VisualStyle = ArrangedVS
         Dim d_sacolor As Color
         ' An unassigned Color is Color.Empty, so these controls take their parent's foreground.
@@ -131,9 +131,9 @@ Partial Public Class frm_PELCIF_NEW
         lblOXHMATA.ForeColor = d_sacolor
         frmDetails.ForeColor = d_sacolor
         ' This runs after the toolbar gets its style, so the form copies the styled background.
-        Me.BackColor = IRPStandardToolBar.BackColor
-        C1CommandDock.BackColor = IRPStandardToolBar.BackColor
-        frmDetails.BackColor = IRPStandardToolBar.BackColor
+        Me.BackColor = FENMEDORStandardToolBar.BackColor
+        C1CommandDock.BackColor = FENMEDORStandardToolBar.BackColor
+        frmDetails.BackColor = FENMEDORStandardToolBar.BackColor
     End Sub
 
 End Class

@@ -90,7 +90,7 @@ Partial Class frm_PELCIF_NEW
 	Friend WithEvents C1CommandLink22 As C1.Win.C1Command.C1CommandLink
 	Friend WithEvents C1CommandLink23 As C1.Win.C1Command.C1CommandLink
 	Friend WithEvents C1CommandDock As C1.Win.C1Command.C1CommandDock
-	Friend WithEvents IRPStandardToolBar As C1.Win.C1Command.C1ToolBar
+	Friend WithEvents FENMEDORStandardToolBar As C1.Win.C1Command.C1ToolBar
 	Friend WithEvents C1CommandLink1 As C1.Win.C1Command.C1CommandLink
 	Friend WithEvents C1CommandLink2 As C1.Win.C1Command.C1CommandLink
 	Friend WithEvents C1CommandLink3 As C1.Win.C1Command.C1CommandLink
@@ -130,7 +130,7 @@ Partial Class frm_PELCIF_NEW
 	Private lastactivectrl As System.Windows.Forms.Control
 	Private rsPELCIF As New ADODB.Recordset
 	Private rsPELCIFBDisplay As New ADODB.Recordset
-	Private PelDataAdapter As New System.Data.OleDb.OleDbDataAdapter
+	Private PelDataAdapter As New ADODB.OleDbDataAdapter
 	Private PelDataSet As New System.Data.DataSet
 	Private XromaEpilog As String
 	Private ArrangedVS As C1.Win.C1Input.VisualStyle

@@ -145,7 +145,7 @@ Public Class frm_PRINT_PELCIF_NEW
         varClipboard = ""
     End Sub
 
-    Private Sub txt_PEL_FROM_Validate(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txt_PEL_FROM_Validate(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_PEL_FROM.Validating
         validate_PEL_FROM()
     End Sub
     Private Function validate_PEL_FROM() As Boolean
@@ -171,7 +171,7 @@ Public Class frm_PRINT_PELCIF_NEW
 
         varClipboard = ""
     End Sub
-    Private Sub txt_PEL_TO_Validate(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txt_PEL_TO_Validate(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_PEL_TO.Validating
         validate_PEL_TO()
     End Sub
     Private Function validate_PEL_TO() As Boolean

@@ -132,7 +132,7 @@ Module DATE_FUNCTIONS
             DateWithVariationTypeDate = DateAdd("d", System.Convert.ToDouble(Days), STOC_DATE(OldDate))
             DateWithVariationTypeString = STRZERO(Year(DateWithVariationTypeDate), 4, "") _
                 & STRZERO(Month(DateWithVariationTypeDate), 2, "") _
-                & STRZERO(Day(DateWithVariationTypeDate), 2, "")
+                & STRZERO(DateAndTime.Day(DateWithVariationTypeDate), 2, "")
         End If
 
         Date_Add = DateWithVariationTypeString
@@ -219,7 +219,7 @@ Module DATE_FUNCTIONS
 
             DateWithVariationTypeString = STRZERO(Year(DateWithVariationTypeDate), 4, "") _
                 & STRZERO(Month(DateWithVariationTypeDate), 2, "") _
-                & STRZERO(Day(DateWithVariationTypeDate), 2, "")
+                & STRZERO(DateAndTime.Day(DateWithVariationTypeDate), 2, "")
         End If
         Date_Add_With_Month = DateWithVariationTypeString
 
@@ -239,7 +239,7 @@ Module DATE_FUNCTIONS
             DateWithVariationTypeDate = DateAdd(DateInterval.Year, System.Convert.ToDouble(Years), STOC_DATE(OldDate))
             DateWithVariationTypeString = STRZERO(Year(DateWithVariationTypeDate), 4, "") _
                 & STRZERO(Month(DateWithVariationTypeDate), 2, "") _
-                & STRZERO(Day(DateWithVariationTypeDate), 2, "")
+                & STRZERO(DateAndTime.Day(DateWithVariationTypeDate), 2, "")
         End If
         Date_Add_With_Year = DateWithVariationTypeString
 
@@ -272,11 +272,11 @@ Module DATE_FUNCTIONS
 
             DateEndString = STRZERO(Year(DateStart), 4, "") _
                 & STRZERO(Month(DateStart), 2, "") _
-                & STRZERO(Day(DateStart), 2, "")
+                & STRZERO(DateAndTime.Day(DateStart), 2, "")
 
             DateStartWithMonthString = STRZERO(Year(DateStartWithMonth), 4, "") _
                 & STRZERO(Month(DateStartWithMonth), 2, "") _
-                & STRZERO(Day(DateStartWithMonth), 2, "")
+                & STRZERO(DateAndTime.Day(DateStartWithMonth), 2, "")
 
             If DateEndString <= EndDate Then
                 ageYears = DateDiff(DateInterval.Year, STOC_DATE(StartDate), STOC_DATE(EndDate))

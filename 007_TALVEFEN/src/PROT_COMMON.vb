@@ -10,6 +10,9 @@ Module PROT_COMMON
     Public My_License_Dir As String, My_ASFYSAE As Short
     Public CodePraYpall As Integer = 1
     Public CodePraPAOK As Integer = 7777
+    Public CodePraCYLATRA As Integer = 1
+    ''' <summary>What ConfirmReject answers: "1" confirm, "2" reject.</summary>
+    Public ClipConfReg As String
 
 
 

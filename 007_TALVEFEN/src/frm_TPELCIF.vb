@@ -7,7 +7,7 @@ Partial Public Class frm_TPELCIF
     Inherits System.Windows.Forms.Form
 
     Private rsPELCIFTrace As ADODB.Recordset = New ADODB.Recordset
-    Private TraceDataAdapter As New System.Data.OleDb.OleDbDataAdapter
+    Private TraceDataAdapter As New ADODB.OleDbDataAdapter
     Private TraceDataSet As New DataSet
     Private lastactivectrl As Control
 
@@ -180,6 +180,7 @@ Partial Public Class frm_TPELCIF
                       " ORDER BY PEL_AFM ASC "
         End If
 
+        If Me.rsPELCIFTrace.State = ADODB.ObjectStateEnum.adStateOpen Then Me.rsPELCIFTrace.Close()
         Call OpenTrace(strSQLSTR, sqlParams.ToArray())
 
         If rsPELCIFTrace.EOF = False Then rsPELCIFTrace.MoveFirst()

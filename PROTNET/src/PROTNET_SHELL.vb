@@ -48,7 +48,7 @@ Public Module PROTNET_SHELL
 
     ''' <summary>A library's LIC_PARAMS structure filled from LIC_PARAMS.INI (KEY=VALUE lines), field by field.</summary>
     Public Function Lic_Params(Of T As Structure)() As T
-        Dim boxed As Object = New T
+        Dim boxed As ValueType = New T
         Dim iniFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LIC_PARAMS.INI")
         For Each line As String In File.ReadAllLines(iniFile)
             Dim eq As Integer = line.IndexOf("="c)
@@ -62,6 +62,12 @@ Public Module PROTNET_SHELL
     ''' <summary>Calls the entry class of one part, as an MDI child of the main window.</summary>
     Public Sub Open_Part(ByVal part As String)
         Select Case part
+            Case "005"
+                Call New ZENDEVIK.ZENDEVIK_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, IsMdiChild:=True)
+            Case "005P"
+                Dim clip As String = ""
+                Call New ZENDEVIK.ZENDEVIK_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, IsMdiChild:=False, parClipboard:=clip)
+                MsgBox("Κωδικός Πελάτη: " & clip)
             Case Else
                 MsgBox("PROTNET: no part " & part)
         End Select
