@@ -90,7 +90,7 @@ Public Class frm_PRINT_PROTASH
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
             .LockType = ADODB.LockTypeEnum.adLockReadOnly
-            .ActiveConnection = CALRARIA_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open(strSQL)

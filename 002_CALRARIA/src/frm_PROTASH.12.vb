@@ -12,11 +12,6 @@ Partial Public Class frm_PROTASH
     Inherits System.Windows.Forms.Form
 
 
-    ''' <summary>
-    ''' When False, ValidateChangeASF_KEF accepts any amount without checking it against the cover's
-    ''' minimum or maximum.
-    ''' </summary>
-    Dim ChangeKalypsMeKef As Boolean
 
 
     ''' <summary>

@@ -148,7 +148,7 @@ Partial Public Class frm_PROTASH_NEW
         Me.Controls.Add(Me.lblStatus)
         Me.Controls.Add(Me.frm_ANAL)
         Me.Controls.Add(Me.chk_AUT_CALC)
-        Me.Controls.Add(Me.FENMEDORStandardToolBar)
+        Me.Controls.Add(Me.IRPStandardToolBar)
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False

@@ -124,15 +124,6 @@ Partial Public Class frm_PROTASH_NEW
     ''' </summary>
     Dim CL As System.Drawing.Color
 
-    ''' <summary>
-    ''' This is a value type, so reading an element of DuplKalInList into a variable copies it.
-    ''' Changes to that copy do not reach the array; assign through the index instead.
-    ''' </summary>
-    Structure DUPLICATE_KALYPSEIS
-        Dim CAR_ASF_SIRA As Integer
-        Dim CAR_ASF_KALYPS As String
-        Dim CAR_ASF_PROTO_ETOS As Integer
-    End Structure
 
     ''' <summary>
     ''' This array has no bounds until a ReDim, so it is Nothing and UBound or any index throws. A

@@ -15,7 +15,7 @@ Partial Public Class frmTPELOXHM
     End Sub
 
     Dim rsPELOXHMTrace As New ADODB.Recordset
-    Dim TraceDataAdapter As New System.Data.OleDb.OleDbDataAdapter
+    Dim TraceDataAdapter As New ADODB.OleDbDataAdapter
     Dim TraceDataSet As New System.Data.DataSet
 
     Dim lastactivectrl As Control

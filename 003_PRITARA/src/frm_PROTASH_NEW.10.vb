@@ -516,7 +516,7 @@ Partial Public Class frm_PROTASH_NEW
 
             .Open("SELECT * FROM KAUSIMA  " & _
                   "WHERE    ADRAN <> 1   " & _
-                  " ORDER BY PERIGRF ASC   ", , , -1)
+                  " ORDER BY PERIGR ASC   ", , , -1)
 
 
             cmb_CAR_ASF_KAUSIMA.Items.Clear()

@@ -394,7 +394,7 @@ NEXTKALYPS:
     Public Sub LoadVisualEffect()
 
         TabMaster.VisualStyle = ArrangedVS
-        IRPStandardToolBar.VisualStyle = ArrangedVS
+        FENMEDORStandardToolBar.VisualStyle = ArrangedVS
         C1CommandHolder.VisualStyle = ArrangedVS
         cmdArrangeKalypseis.VisualStyle = ArrangedVS
         cmdASFKEF.VisualStyle = ArrangedVS

@@ -21,7 +21,7 @@ Partial Class frm_PROTASH_NEW
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents IRPStandardToolBar As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents FENMEDORStandardToolBar As C1.Win.C1Command.C1ToolBar
     Friend WithEvents cmdOPEN As C1.Win.C1Command.C1Command
     Friend WithEvents cmdSAVE As C1.Win.C1Command.C1Command
     Friend WithEvents cmdSEND As C1.Win.C1Command.C1Command

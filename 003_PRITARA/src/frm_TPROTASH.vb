@@ -10,7 +10,7 @@ Public Class frm_TPROTASH
     ''' into TraceDataSet for the grid.
     ''' </summary>
     Dim rsPROTASHTrace As New ADODB.Recordset           ' RECORDSET ID
-    Dim TraceDataAdapter As New System.Data.OleDb.OleDbDataAdapter  'Trace Data Adapater
+    Dim TraceDataAdapter As New ADODB.OleDbDataAdapter  'Trace Data Adapater
     Dim TraceDataSet As New System.Data.DataSet    'Trace Data Set 
     Dim lastactivectrl As Control
 

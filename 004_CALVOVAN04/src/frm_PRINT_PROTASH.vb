@@ -125,7 +125,7 @@ Public Class frm_PRINT_PROTASH
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
-            .Open("SELECT * FROM REP_PROTKAL ")
+            .Open("SELECT * FROM REP_PYR_PROTKAL ")
         End With
 
         With rsEKPEPI

@@ -171,7 +171,7 @@ Partial Class frm_SKAFSYNTOMH_NEW
         Me.C1BoithXorGrid = New C1.Win.C1FlexGrid.C1FlexGrid
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.C1CommandDock = New C1.Win.C1Command.C1CommandDock
-        Me.IRPStandardToolBar = New C1.Win.C1Command.C1ToolBar
+        Me.FENMEDORStandardToolBar = New C1.Win.C1Command.C1ToolBar
         Me.C1CommandHolder = New C1.Win.C1Command.C1CommandHolder
         Me.C1ContextMenu = New C1.Win.C1Command.C1ContextMenu
         Me.C1CommandLink9 = New C1.Win.C1Command.C1CommandLink

@@ -20,7 +20,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    ' Only one row is ever wanted, so a single-row cache and page suffice.
 			    .CacheSize = 1
 			    .PageSize = 1
@@ -84,7 +84,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -284,7 +284,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -332,7 +332,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -382,7 +382,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -435,7 +435,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -482,7 +482,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -535,7 +535,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			
@@ -579,7 +579,7 @@ Partial Module DECODE_CORPORATE_TABLES
 			    .CursorLocation = CursorLocationEnum.adUseClient
 			    .CursorType = CursorTypeEnum.adOpenForwardOnly
 			    .LockType = LockTypeEnum.adLockReadOnly
-			    .ActiveConnection = TALVEFEN_MODULE.connSERVER
+			    .ActiveConnection = connSERVER
 			    .CacheSize = 1
 			    .PageSize = 1
 			

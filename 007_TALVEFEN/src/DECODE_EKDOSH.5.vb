@@ -20,7 +20,7 @@ Partial Module DECODE_EKDOSH
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenForwardOnly
             .LockType = LockTypeEnum.adLockReadOnly
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
         End With
@@ -72,7 +72,7 @@ Partial Module DECODE_EKDOSH
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenForwardOnly
             .LockType = LockTypeEnum.adLockReadOnly
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
         End With
@@ -111,7 +111,7 @@ Partial Module DECODE_EKDOSH
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
             .LockType = ADODB.LockTypeEnum.adLockReadOnly
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
         End With
@@ -141,7 +141,7 @@ Partial Module DECODE_EKDOSH
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
             .LockType = ADODB.LockTypeEnum.adLockReadOnly
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
         End With
@@ -171,7 +171,7 @@ Partial Module DECODE_EKDOSH
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenForwardOnly
             .LockType = LockTypeEnum.adLockReadOnly
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
         End With

@@ -61,7 +61,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAB                  WHERE  PYRSPAB_PAKET  =  " & Paket_Code & _
@@ -97,7 +97,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAB                  WHERE  PYRSPAB_PAKET  =  " & Paket_Code & _
@@ -132,7 +132,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAB                  WHERE  PYRSPAB_PAKET  =  " & Paket_Code & _
@@ -167,7 +167,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAB                  WHERE  PYRSPAB_PAKET  =  " & Paket_Code & _
@@ -202,7 +202,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAB                  WHERE  PYRSPAB_PAKET  =  " & Paket_Code & _
@@ -238,7 +238,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAB                  WHERE  PYRSPAB_PAKET  =  " & Paket_Code & _
@@ -279,7 +279,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAA              WHERE  PYRSPA_PAKET  =  " & Paket_Code & _
@@ -311,7 +311,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRPAKETAC               WHERE  PYRSPAC_KLADOS  =  " & Klados & _
@@ -341,7 +341,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 PYRSPA_KAT_EPIK FROM PYRPAKETAA  WHERE  PYRSPA_PAKET  =  " & Paket_Code & _
@@ -376,7 +376,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             SEL_Sql_Command = ""
@@ -461,7 +461,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             If AccessMethod = 1 Then
@@ -648,7 +648,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT   * FROM PYRTIMB                      WHERE  TIMB_KLADOS =   " & Klados & _
@@ -764,7 +764,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRTIMB                  WHERE  TIMB_KLADOS =   " & Klados & _
@@ -814,7 +814,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRTIMB                  WHERE  TIMB_KLADOS =   " & Klados & _
@@ -852,7 +852,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRTIMB                 WHERE  TIMB_KLADOS =  " & Klados & _
@@ -889,7 +889,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRTIMB                     WHERE  TIMB_KLADOS =  " & Klados & _
@@ -952,7 +952,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRKALYPS_EKPTOS    WHERE  SKA_KALYPS  = " & kal_code & _
@@ -982,7 +982,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM PYRKALYPS_EPIVAR    WHERE  SKA_KALYPS  = " & kal_code & _
@@ -1012,7 +1012,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM AKSOIK                     WHERE AKSOIK_EID_KATAS   = " & EIDKATAS & _
@@ -1050,7 +1050,7 @@ Module PYR_TIMOL_ASSIST
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenStatic
             .LockType = ADODB.LockTypeEnum.adLockOptimistic
-            .ActiveConnection = TALVEFEN_MODULE.connSERVER
+            .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
             .Open("SELECT TOP 1 * FROM AKPALAIO       WHERE AKPAL_ETH  >= " & ETH & "   ORDER BY AKPAL_ETH ASC             ")

@@ -8,7 +8,50 @@ Partial Public Class frm_PYRSYNTOMH_NEW
         Calculate_Kefalaia()
     End Sub
 
+    ''' <summary>
+    ''' Sets the capital (column 4) of every checked cover from the values entered, by the rule the
+    ''' package fill uses: covers of type K or N take the sum of the five values, type P the per-value
+    ''' field, each times SKA_KEFPOS % when that is set, kept within SKA_MINKEF..SKA_MAXKEF (a zero
+    ''' limit is no limit). A cover of a package with its own PYRSPAB_KEF, or with one fixed capital
+    ''' (SKA_AUTKEF = SKA_MINKEF = SKA_MAXKEF), keeps that. Other types are left as they are.
+    ''' </summary>
     Private Sub Calculate_Kefalaia()
+        Dim Synolo As Decimal = txt_PYR_ASF_COMM_VALUE.MyValue + txt_PYR_ASF_MAIN_ENG_AKSIA.MyValue + txt_PYR_ASF_LEMB_AKSIA.MyValue + txt_PYR_ASF_EKSOPL_AKSIA.MyValue + txt_PYR_ASF_PRANT_AKSIA.MyValue
+        Dim c As Short
+
+        For c = 0 To lvw_PYR_ASF_KALYPS.Items.Count - 1
+            If lvw_PYR_ASF_KALYPS.Items.Item(c).Checked Then
+                Dim Kal_Code As Short = CShort(CDec(lvw_PYR_ASF_KALYPS.Items.Item(c).Text))
+                Dim MinKef, MaxKef, AutKef, Paket_Kef As Long
+                Dim KtirPer As String = ""
+                Dim KefPos, Aksia As Decimal
+
+                DECODE_EKDOSH.Find_PyrKalypsh_Details(DIAFKLADOS, Kal_Code, KAL_MINKEF:=MinKef, KAL_MAXKEF:=MaxKef, KAL_AUTKEF:=AutKef, KAL_KTIRPER:=KtirPer, KAL_KEFPOS:=KefPos)
+                If VB.Trim(lvw_PYR_ASF_KALYPS.Items.Item(c).SubItems(10).Text) <> "" Then
+                    PYR_TIMOL_ASSIST.Find_PyrPaketa_Kalypsh_Details(DIAFKLADOS, CShort(CDec(VB.Trim(lvw_PYR_ASF_KALYPS.Items.Item(c).SubItems(10).Text))), Kal_Code, Paket_Autkef:=Paket_Kef)
+                End If
+
+                If KtirPer = "K" Or KtirPer = "N" Then
+                    Aksia = Synolo
+                ElseIf KtirPer = "P" Then
+                    Aksia = txt_PYR_ASF_PER_COMM_VALUE.MyValue
+                Else
+                    Continue For
+                End If
+                If KefPos <> 0 Then Aksia = Aksia * KefPos / 100
+
+                If Paket_Kef <> 0 Then
+                    Aksia = Paket_Kef
+                ElseIf AutKef <> 0 And AutKef = MinKef And AutKef = MaxKef Then
+                    Aksia = AutKef
+                ElseIf MinKef <> 0 And Aksia < MinKef Then
+                    Aksia = MinKef
+                ElseIf MaxKef <> 0 And Aksia > MaxKef Then
+                    Aksia = MaxKef
+                End If
+                lvw_PYR_ASF_KALYPS.Items.Item(c).SubItems(4).Text = NUMERIC_FUNCTIONS.number_format(CLng(Aksia), 0, 14, 1)
+            End If
+        Next c
     End Sub
 
     Private Sub cmb_PYR_ASF_KATHG_KIN_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmb_PYR_ASF_KATHG_KIN.SelectedIndexChanged

@@ -235,15 +235,14 @@ Partial Public Class frm_PYRSYNTOMH_NEW
                                           DECODE_EKDOSH.AUT_ASFAL_MODE.EKDOSH_MODE, False, 0, "", "", i_Paketa, _
                                           i_Fortia, a_Y_Eidos_Hm_Apodoxhs, Nothing, 0, a_Y_Poso, 0, 0, 0, 0, 0, 0, "", False) Then Return False
 
-        ' Column 9 is set to 0 after its amount was read above, so that amount is fed into only
-        ' one calculation. The totals and the minimum warning are refreshed only when
-        ' a_Kathysteriseis came back.
+        ' Column 9 gets each cover's net premium (0 if none came back). The totals and the minimum
+        ' warning are refreshed only when a_Kathysteriseis came back.
         If Not IsNothing(a_Kathysteriseis) Then
             i = 0
             For i2 = 0 To lvw_PYR_ASF_KALYPS.Items.Count - 1
                 If lvw_PYR_ASF_KALYPS.Items(i2).Checked Then
                     Try
-                        lvw_PYR_ASF_KALYPS.Items(i2).SubItems.Item(9).Text = 0
+                        lvw_PYR_ASF_KALYPS.Items(i2).SubItems.Item(9).Text = number_format(a_Kathysteriseis(i), 2, 10, 1)
                     Catch ex As Exception
                         lvw_PYR_ASF_KALYPS.Items(i2).SubItems.Item(9).Text = 0
                     End Try

@@ -19,7 +19,7 @@ Partial Class frm_SYNTOMH_NEW
     Friend WithEvents C1CommandHolder As C1.Win.C1Command.C1CommandHolder
     Friend WithEvents C1ContextMenu As C1.Win.C1Command.C1ContextMenu
     Friend WithEvents C1CommandDock As C1.Win.C1Command.C1CommandDock
-    Friend WithEvents IRPStandardToolBar As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents FENMEDORStandardToolBar As C1.Win.C1Command.C1ToolBar
     Friend WithEvents cmdFULLPROTASH As C1.Win.C1Command.C1Command
     Friend WithEvents cmdPRINT As C1.Win.C1Command.C1Command
     Friend WithEvents C1CommandLink29 As C1.Win.C1Command.C1CommandLink

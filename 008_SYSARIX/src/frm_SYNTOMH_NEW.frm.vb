@@ -34,8 +34,8 @@ Partial Public Class frm_SYNTOMH_NEW
 
         '*********** MASTER TAB **************
         Me.tabMASTER.VisualStyle = ArrangedVS
-        '*********** IRPStandardToolBar **************
-        Me.IRPStandardToolBar.VisualStyle = ArrangedVS
+        '*********** FENMEDORStandardToolBar **************
+        Me.FENMEDORStandardToolBar.VisualStyle = ArrangedVS
         '*********** C1CommandHolder **************
         Me.C1CommandHolder.VisualStyle = ArrangedVS
         '******************** ΚΟΥΜΠΙΑ ***************************************

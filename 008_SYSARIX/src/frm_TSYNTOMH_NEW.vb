@@ -5,7 +5,7 @@ Public Class frm_TSYNTOMH_NEW
     ''' the form closes.
     ''' </summary>
     Dim rsPROTASHTrace As ADODB.Recordset = New ADODB.Recordset()
-    Dim TraceDataAdapter As New System.Data.OleDb.OleDbDataAdapter
+    Dim TraceDataAdapter As New ADODB.OleDbDataAdapter
     Dim TraceDataSet As New DataSet
     Dim lastactivectrl As System.Windows.Forms.Control
 
@@ -178,6 +178,7 @@ Public Class frm_TSYNTOMH_NEW
         ' "0" is the no-filter value for the numeric fields. The text goes through CDec, so only a
         ' number is spliced into the SQL.
         If Trim(txt_PROSF_ID.MyText) <> "0" Then strSQLstring = strSQLstring & " AND PROSF_ID = " & CDec(txt_PROSF_ID.MyText) & " "
+        If Trim(txt_PROT_ID.MyText) <> "0" Then strSQLstring = strSQLstring & " AND PROT_ID = " & CDec(txt_PROT_ID.MyText) & " "
         If Trim(txt_PEL_CIF.MyText) <> "0" Then strSQLstring = strSQLstring & " AND PEL_CIF = " & CDec(Trim(txt_PEL_CIF.MyText)) & " "
         If Trim(txt_PEL_EPON.MyText) <> "" Then
             ' This is a lower bound, not a match: every row whose PEL_KEYON sorts at or after the
@@ -218,6 +219,7 @@ Public Class frm_TSYNTOMH_NEW
         End If
 
         cmdTrace.CommandText = strSQLstring
+        If rsPROTASHTrace.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROTASHTrace.Close()
         rsPROTASHTrace.Open(cmdTrace)
 
         ' Fill reads from the current record, so the cursor is moved back to the first row. An

@@ -1,0 +1,6 @@
+-- Base uses of the car tariff; XRHSEIS.XRH_BASXRH points here.
+CREATE TABLE BASXRHA (
+  BASXRHA_KEY INTEGER NOT NULL PRIMARY KEY,
+  BASXRHA_PERIG TEXT DEFAULT ''
+);
+INSERT INTO BASXRHA VALUES (1, 'ΕΠΙΒΑΤΙΚΑ ΑΥΤΟΚΙΝΗΤΑ');

@@ -1,0 +1,7 @@
+-- The mandatory covers of each base use, loaded into a new proposal.
+CREATE TABLE BASXRHB (
+  BASXRHB_KEY INTEGER NOT NULL,
+  BASXRHB_KALYPS INTEGER NOT NULL
+);
+INSERT INTO BASXRHB VALUES (1, 1);
+INSERT INTO BASXRHB VALUES (1, 2);

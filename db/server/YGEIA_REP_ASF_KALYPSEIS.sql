@@ -1,0 +1,14 @@
+-- Report rows of the health quick quote: one row per priced cover group of each insured (frm_YGEIA_ASF Calculate_Asf).
+CREATE TABLE YGEIA_REP_ASF_KALYPSEIS (
+  PROSF_ID INTEGER,
+  PROT_ID INTEGER,
+  ASF_CODE INTEGER,
+  PLAN_TYPE INTEGER,
+  PLAN_CODE INTEGER,
+  PLAN_KALYPS INTEGER,
+  PLAN_KAL_PER TEXT,
+  PLAN_THESH TEXT,
+  PLAN_APALL NUMERIC,
+  PLAN_KEFAL NUMERIC,
+  PLAN_OLIKA NUMERIC
+);

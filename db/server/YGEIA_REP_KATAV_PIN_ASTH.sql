@@ -1,0 +1,11 @@
+-- Yearly schedule of the decreasing-capital cover (ASTH) of each insured (frm_YGEIA_ASF SaveEfapaxPerKatavPinak).
+CREATE TABLE YGEIA_REP_KATAV_PIN_ASTH (
+  PROSF_ID INTEGER,
+  PROT_ID INTEGER,
+  ASF_CODE INTEGER,
+  PLAN_ETH INTEGER,
+  PLAN_ILIKIA INTEGER,
+  PLAN_RATE NUMERIC,
+  PLAN_KEF NUMERIC,
+  PLAN_ASFAL NUMERIC
+);
