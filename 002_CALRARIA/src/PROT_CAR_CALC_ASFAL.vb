@@ -332,7 +332,7 @@ Module PROT_CAR_CALC_ASFAL
     ' Puts the text of error ErrorNumber in Mhnyma, shows it as the mode asks, and returns False.
     Private Function Fail(ByVal ErrorNumber As Integer, ByVal Mode As DECODE_EKDOSH.AUT_ASFAL_MODE, ByVal SpecialMessage As String, ByRef Mhnyma As String) As Boolean
         Call Error_Routine(ErrorNumber, Mode, SpecialMessage, -9999999999)
-        Mhnyma = strMASTEREDITMESSAGE : Console.WriteLine("FAIL " & Mhnyma)
+        Mhnyma = strMASTEREDITMESSAGE
         Call Error_Routine(ErrorNumber, Mode, SpecialMessage)
         Return False
     End Function

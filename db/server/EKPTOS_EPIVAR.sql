@@ -28,3 +28,19 @@ INSERT INTO EKPTOS_EPIVAR VALUES (12, 18, 'ΕΚΠΤΩΣΗ ΕΦΑΠΑΞ ΠΟΣΟ�
 INSERT INTO EKPTOS_EPIVAR VALUES (1, 18, 'ΚΤΙΣΜΑΤΑ ΕΦΑΠΤΟΜΕΝΑ ΣΤΟ ΕΡΓΟ', 10, 0, 0, 20, 0, 0, 0, -1, 0, 0, 0, 0);
 INSERT INTO EKPTOS_EPIVAR VALUES (2, 18, 'ΕΡΓΑΣΙΕΣ ΚΑΤΕΔΑΦΙΣΗΣ', 10, 0, 0, 20, 0, 0, 0, -1, 0, 0, 0, 0);
 INSERT INTO EKPTOS_EPIVAR VALUES (3, 18, 'ΕΠΙΒΑΡΥΝΣΗ ΕΦΑΠΑΞ ΠΟΣΟΥ', 0, 30, 0, 100, 0, 0, 0, -1, 0, 0, 0, 0);
+-- Branch 11, health (001 frm_YGEIA_ASF; 3 and 7 name the note of the printed offer, 900 the agent 7777's discount).
+INSERT INTO EKPTOS_EPIVAR VALUES (3, 11, 'ΕΚΠΤΩΣΗ ΠΡΟΣΤΑΤΕΥΟΜΕΝΟΥ ΜΕΛΟΥΣ', 10, 0, 0, 20, 0, 0, -1, 0, 0, 0, 0, 1);
+INSERT INTO EKPTOS_EPIVAR VALUES (7, 11, 'ΕΚΠΤΩΣΗ ΠΛΗΘΟΥΣ ΑΣΦΑΛΙΖΟΜΕΝΩΝ', 5, 0, 0, 10, 0, 0, -1, 0, 0, 0, 0, 1);
+INSERT INTO EKPTOS_EPIVAR VALUES (900, 11, 'ΕΚΠΤΩΣΗ ΥΠΑΛΛΗΛΩΝ', 10, 0, 0, 10, 0, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (50, 11, 'ΕΠΙΒΑΡΥΝΣΗ ΒΕΒΑΡΗΜΕΝΟΥ ΙΣΤΟΡΙΚΟΥ', 10, 0, 0, 30, 0, 0, 0, -1, 0, 0, 0, 0);
+-- The discounts and surcharges that the car proposal ticks itself for insurer 1163 (AytomEkptosEpivar):
+-- 61/74 duration (% / amount), 91 annual, 75 fuel, 84 vehicle age, 83 profession, 65 NCAP, 66 ESP, 900 staff.
+INSERT INTO EKPTOS_EPIVAR VALUES (61, 19, 'ΕΠΙΒΑΡΥΝΣΗ ΔΙΑΡΚΕΙΑΣ', 0, 0, 0, 20, -1, 0, 0, -1, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (74, 19, 'ΕΠΙΒΑΡΥΝΣΗ ΔΙΑΡΚΕΙΑΣ ΠΟΣΟ', 0, 0, 0, 50, -1, 0, 0, -1, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (65, 19, 'ΕΚΠΤΩΣΗ EURO NCAP', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (66, 19, 'ΕΚΠΤΩΣΗ ESP', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (75, 19, 'ΕΚΠΤΩΣΗ ΚΑΥΣΙΜΟΥ', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (83, 19, 'ΕΚΠΤΩΣΗ ΙΔΙΟΤΗΤΑΣ', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (84, 19, 'ΕΚΠΤΩΣΗ ΗΛΙΚΙΑΣ ΟΧΗΜΑΤΟΣ', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (91, 19, 'ΕΚΠΤΩΣΗ ΕΤΗΣΙΑΣ ΔΙΑΡΚΕΙΑΣ', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);
+INSERT INTO EKPTOS_EPIVAR VALUES (900, 19, 'ΕΚΠΤΩΣΗ ΥΠΑΛΛΗΛΩΝ', 0, 0, 0, 10, -1, 0, -1, 0, 0, 0, 0, 0);

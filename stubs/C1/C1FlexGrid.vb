@@ -339,7 +339,8 @@ Namespace C1.Win.C1FlexGrid
                 Return _grid.RowTemplate.Height
             End Get
             Set(ByVal value As Integer)
-                _grid.RowTemplate.Height = Math.Max(2, value)
+                _grid.RowSize = Math.Max(2, value)
+                _grid.ApplyRowSize()
             End Set
         End Property
 
@@ -369,6 +370,7 @@ Namespace C1.Win.C1FlexGrid
         Private _styleInfo As String = ""
         Private ReadOnly _tree As New GridTree
         Private _maskedEditor As Control
+        Private _validatedText As String ' the editor's text when a ValidateEdit handler changed it
         Private ReadOnly _settings As New Dictionary(Of String, ColumnSettings)(StringComparer.OrdinalIgnoreCase)
         Private Const ComboTag As String = "C1.ComboList"
 
@@ -388,6 +390,22 @@ Namespace C1.Win.C1FlexGrid
             AddHandler CellValidating, AddressOf GridCellValidating
             AddHandler EditingControlShowing, AddressOf GridEditingControlShowing
             AddHandler DataError, Sub(s As Object, e As DataGridViewDataErrorEventArgs) e.ThrowException = False
+        End Sub
+
+        ' Rows.DefaultSize as the code set it (-1: not set).
+        Friend RowSize As Integer = -1
+
+        ' Mono's grid draws a cell's text only when its whole line fits inside the cell (less the border and
+        ' 3 pixels): a row is never lower than the font's line needs.
+        Friend Sub ApplyRowSize()
+            If RowSize < 0 Then Exit Sub
+            Dim line As Integer = TextRenderer.MeasureText("Ag", If(DefaultCellStyle.Font, Font)).Height
+            RowTemplate.Height = Math.Max(RowSize, line + 4 + DefaultCellStyle.Padding.Vertical)
+        End Sub
+
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            ApplyRowSize()
         End Sub
 
         Friend ReadOnly Property GridRows As DataGridViewRowCollection
@@ -563,10 +581,27 @@ Namespace C1.Win.C1FlexGrid
         End Property
 
         Private Sub GridCellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
+            _validatedText = Nothing
             If Not IsCurrentCellInEditMode Then Exit Sub
+            Dim typed As String = EditingControl.Text
             Dim args As New ValidateEditEventArgs(e.RowIndex + 1, e.ColumnIndex + 1)
             RaiseEvent ValidateEdit(Me, args)
-            If args.Cancel Then e.Cancel = True
+            If args.Cancel Then
+                e.Cancel = True
+            ElseIf EditingControl IsNot Nothing AndAlso EditingControl.Text <> typed Then
+                _validatedText = EditingControl.Text
+            End If
+        End Sub
+
+        ' Mono's grid commits the text it read before CellValidating: the editor's text as ValidateEdit
+        ' left it is stored once the edit has ended.
+        Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+            If _validatedText IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                Dim text As String = _validatedText
+                _validatedText = Nothing
+                SetCell(e.RowIndex, MyBase.Columns(e.ColumnIndex), text)
+            End If
+            MyBase.OnCellEndEdit(e)
         End Sub
 
         Private Sub GridEditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)

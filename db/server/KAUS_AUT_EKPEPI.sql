@@ -1,0 +1,8 @@
+-- The fuel discount (%) that insurer 1163 gives for a fuel (KAUSIMA.CODE) and a vehicle use (get_kausimo_ekpt).
+CREATE TABLE KAUS_AUT_EKPEPI (
+  KAUS_CODE INTEGER NOT NULL,
+  KAUS_XRH INTEGER NOT NULL,
+  KAUS_POSOSTO NUMERIC DEFAULT 0
+);
+INSERT INTO KAUS_AUT_EKPEPI VALUES (3, 1, 5);
+INSERT INTO KAUS_AUT_EKPEPI VALUES (4, 1, 7);
