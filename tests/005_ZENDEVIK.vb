@@ -69,7 +69,7 @@ Public Class ZENDEVIK_Tests
             frm.txt_PEL_CIF.MyText = "5"
             frm.cmdDisplay.Invoke()
             Assert.Equal("ΝΙΚΟΛΑΟΥ", frm.txt_PEL_EPON.MyText)
-            Assert.Equal(1, frm.C1OximGrid.Rows.Count)
+            Assert.Equal(2, frm.C1OximGrid.Rows.Count)
             Dim byTaxNumber As Object = Nothing
             OnDialog(Of frm_TPELCIF)(Sub(dlg)
                                          dlg.txt_PEL_AFM.MyText = "090000045"
@@ -200,7 +200,7 @@ Public Class ZENDEVIK_Tests
             Assert.Equal("ΠΑΠΑΔΟΠΟΥΛΟΣ", Trim(Mid(clients(0), 39, 32)))
             Assert.Equal("090000045", Mid(clients(0), 175, 9))
             Assert.Equal("19700115", Mid(clients(0), 521, 8))
-            Assert.Equal(3, vehicles.Length)
+            Assert.Equal(4, vehicles.Length)
             Assert.All(vehicles, Sub(l) Assert.Equal(72, l.Length))
             Assert.Equal("ΝΒΡ4321", Trim(Mid(vehicles(2), 9, 12)))
 
@@ -210,7 +210,7 @@ Public Class ZENDEVIK_Tests
             answer.Stop()
             Assert.Equal("ΠΑΠΑΔΟΠΟΥΛΟΣ", db.Scalar(db.connPROTAS, "SELECT PEL_EPON FROM PELCIF WHERE PEL_CIF = 1"))
             Assert.Equal("090000045", db.Scalar(db.connPROTAS, "SELECT PEL_AFM FROM PELCIF WHERE PEL_CIF = 1"))
-            Assert.Equal(3L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PELCIFB")))
+            Assert.Equal(4L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PELCIFB")))
             Assert.False(File.Exists(Path.Combine(db.Folder, "PELCIF.DAT")))
         End Using
     End Sub

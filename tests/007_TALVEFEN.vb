@@ -59,6 +59,7 @@ Public Class TALVEFEN_Tests
         Using db As New TestDb
             Dim f = Quote(db)
             Programme(f, 2)
+            ' The form's discount and surcharge lists are disabled for the user; the code ticks them.
             Row(f.lvw_PYR_ASF_EKPTOS, "11").Checked = True
             f.cmdC1Ypol.Invoke()
             ' 10 % off the covers it applies to (1, 2, 3), not the debris removal.

@@ -146,7 +146,7 @@ Module PROT_CAR_CALC_ASFAL
             Dim KAL_PERIG As String = "", KAL_AUTAPAL As Decimal, KAL_TYPOS As Short
             Dim KAL_BOMAL, KAL_MEDIKEO, KAL_NEOHL, KAL_NEODH, KAL_NOTIMOL As Boolean
             Dim KAL_DIKEO, KAL_FKE, KAL_TEOAY, KAL_EPIKU As Decimal
-            Dim Asfal, Kath, Dikeo, Fke As Decimal
+            Dim Asfal As Decimal = 0, Kath As Decimal = 0, Dikeo As Decimal = 0, Fke As Decimal = 0
 
             If Not DECODE_EKDOSH.Find_Kalypsh_Details(Kalypseis(i), KAL_PERIG:=KAL_PERIG, KAL_AUTAPAL:=KAL_AUTAPAL, KAL_TYPOS:=KAL_TYPOS, _
                                                       KAL_BOMAL:=KAL_BOMAL, KAL_MEDIKEO:=KAL_MEDIKEO, KAL_DIKEO:=KAL_DIKEO, KAL_FKE:=KAL_FKE, _

@@ -165,7 +165,7 @@ Partial Public Class frm_PROTASH
             '' kanw load thn lista thw comboxBM_bath
             cmb_CAR_ASF_BM_BATH.Items.Clear()
             Do While Not .EOF
-                cmb_CAR_ASF_BM_BATH.Items.Add(!BM_BATH)
+                cmb_CAR_ASF_BM_BATH.Items.Add(!BM_BATH.Value)
                 .MoveNext()
             Loop
 

@@ -5,6 +5,11 @@ Partial Public Class frm_PROTASH
 
 	' The handlers and checks of frm_PROTASH_NEW that this form's designer and code name but it
 	' lacked: the package choice, the discount and surcharge lists, the pricing checks and New.
+
+	Public Sub New()
+		InitializeComponent()
+	End Sub
+
 	''' <summary>
 	''' Applies the chosen package to the cover list. It first checks the package against the
 	''' vehicle use and the bonus/malus level, then loads the package covers, then clears covers

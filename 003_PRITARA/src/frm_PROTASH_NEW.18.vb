@@ -559,9 +559,8 @@ cnt_main_ser_po:
         '------------- Εύρεση Έδρας Υποθήκης απο Αρχείο Ρυθμίσεων
         If cmb_CAR_ASF_EDRA.Items.Count > 0 Then
             For ind = 0 To cmb_CAR_ASF_EDRA.Items.Count - 1
-                ' Item text is fixed-width and the seat key sits in characters 41 to 50. Each item
-                ' must hold a number there, since CDec of a blank string throws.
-                If CDec(Trim(Mid(CStr(cmb_CAR_ASF_EDRA.Items(ind)), 41, 10))) = CDec(cfg_OXHM_EDRA) Then
+                ' The seat key sits in the first three characters of each item, as Load_Edres writes it.
+                If CDec(Trim(Mid(CStr(cmb_CAR_ASF_EDRA.Items(ind)), 1, 3))) = CDec(cfg_OXHM_EDRA) Then
                     cmb_CAR_ASF_EDRA.SelectedIndex = ind
                     Exit For
                 End If

@@ -291,6 +291,7 @@ Public Class frm_TPROTASH
 
         End If
 
+        If rsPROTASHTrace.State = 1 Then rsPROTASHTrace.Close()
         rsPROTASHTrace.Open(strSQLString)
 
         ' On an empty result EOF is already true, so MoveFirst is skipped and the grid shows only

@@ -143,7 +143,7 @@ Partial Public Class frm_SYNTOMH_NEW
 		
 		FORM_LAST = MdiParent.MdiChildren.Length - 1
 		
-		For A = 0 To FORM_LAST
+		For A = FORM_LAST To 0 Step -1
 			If InStr(LIT_2_CODE(MdiParent.MdiChildren.GetValue(A).GetType.ToString), Trim(LIT_2_CODE("CALRARIA")), CompareMethod.Text) > 0 Then
 				Select Case MsgBox("Εάν συνεχίσετε τυχόν στοιχεία που έχετε καταχωρήσει στην πλήρη πρόταση θα αντικατασταθούν!" & vbCrLf & "                              Θέλετε να προχωρήσετε;                                      ", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "ΑΝΤΙΚΑΤΑΣΤΑΣΗ ΣΤΟΙΧΕΙΩΝ")
 					Case DialogResult.No

@@ -70,6 +70,10 @@ Public Module PROTNET_SHELL
                 MsgBox("Κωδικός Πελάτη: " & clip)
             Case "004"
                 Call New CALVOVAN04.CALVOVAN04_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), True)
+            Case "007"
+                Call New TALVEFEN.TALVEFEN_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), 0, True)
+            Case "008"
+                Call New SYSARIX.SYSARIX_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), True)
             Case Else
                 MsgBox("PROTNET: no part " & part)
         End Select

@@ -1,5 +1,6 @@
 -- Makes and models of cars (Load_Markes, Load_Modela, FindCarGroupID, FindCarData*).
--- TAX_IPPOI: taxable horse power; IPPOI: engine power; NCAP_ALL: Euro NCAP stars; ESP 'B','P','S','O': has ESP.
+-- TAX_IPPOI: taxable horse power; IPPOI: engine power; NCAP_ALL: Euro NCAP stars; ESP 1: has ESP (the car proposal of
+-- 003 reads it as a number, FindNcapEspWithGroupIDPROT).
 CREATE TABLE CARKEY (
   CAR_ID INTEGER NOT NULL PRIMARY KEY,
   GROUP_ID INTEGER NOT NULL,
@@ -15,8 +16,8 @@ CREATE TABLE CARKEY (
   NCAP_ALL INTEGER DEFAULT 0,
   ESP TEXT DEFAULT ''
 );
-INSERT INTO CARKEY VALUES (1, 10, 'FIAT', 'PANDA', 'PANDA 1.2', 0, 1242, 8, 69, 5, '2012', 4, 'B');
-INSERT INTO CARKEY VALUES (2, 11, 'FIAT', 'PUNTO', 'PUNTO 1.4', 0, 1368, 10, 77, 5, '2010', 5, 'P');
-INSERT INTO CARKEY VALUES (3, 20, 'TOYOTA', 'YARIS', 'YARIS 1.0', 0, 998, 7, 69, 5, '2015', 5, 'S');
-INSERT INTO CARKEY VALUES (4, 21, 'TOYOTA', 'COROLLA', 'COROLLA 1.6', 0, 1598, 11, 132, 5, '2016', 5, 'O');
-INSERT INTO CARKEY VALUES (5, 30, 'VOLKSWAGEN', 'POLO', 'POLO 1.2', 0, 1198, 8, 70, 5, '2011', 4, '');
+INSERT INTO CARKEY VALUES (1, 10, 'FIAT', 'PANDA', 'PANDA 1.2', 0, 1242, 8, 69, 5, '2012', 4, '1');
+INSERT INTO CARKEY VALUES (2, 11, 'FIAT', 'PUNTO', 'PUNTO 1.4', 0, 1368, 10, 77, 5, '2010', 5, '1');
+INSERT INTO CARKEY VALUES (3, 20, 'TOYOTA', 'YARIS', 'YARIS 1.0', 0, 998, 7, 69, 5, '2015', 5, '1');
+INSERT INTO CARKEY VALUES (4, 21, 'TOYOTA', 'COROLLA', 'COROLLA 1.6', 0, 1598, 11, 132, 5, '2016', 5, '0');
+INSERT INTO CARKEY VALUES (5, 30, 'VOLKSWAGEN', 'POLO', 'POLO 1.2', 0, 1198, 8, 70, 5, '2011', 4, '0');

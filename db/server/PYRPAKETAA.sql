@@ -16,6 +16,7 @@ CREATE TABLE PYRPAKETAA (
 );
 INSERT INTO PYRPAKETAA VALUES (18, 1, 'ΒΑΣΙΚΟ ΠΡΟΓΡΑΜΜΑ ΕΡΓΟΥ', 0, 0, 0, 200, 0, 'Αστική ευθύνη: έως 20% των εργολαβικών αξιών.', '');
 INSERT INTO PYRPAKETAA VALUES (18, 2, 'ΠΛΗΡΕΣ ΠΡΟΓΡΑΜΜΑ ΕΡΓΟΥ', 0, 10, 0, 300, 0, 'Σεισμός: έως το 100% των εργολαβικών αξιών.', 'Απαλλαγή πλήρους προγράμματος: 500 ευρώ ανά ζημιά.');
--- Branch 11, health (010 frm_PYRSYNTOMH_NEW).
-INSERT INTO PYRPAKETAA VALUES (11, 1, 'ΝΟΣΟΚΟΜΕΙΑΚΟ ΠΡΟΓΡΑΜΜΑ', 0, 0, 0, 0, 0, '', '');
-INSERT INTO PYRPAKETAA VALUES (11, 2, 'ΠΛΗΡΕΣ ΠΡΟΓΡΑΜΜΑ ΥΓΕΙΑΣ', 0, 5, 0, 0, 0, '', 'Απαλλαγή νοσοκομειακής περίθαλψης: 1.500 ευρώ.');
+-- Branch 11, health (010 frm_PYRSYNTOMH_NEW); PYRSPA_EKTYP_PERIG the programme's name as the offer prints it.
+ALTER TABLE PYRPAKETAA ADD COLUMN PYRSPA_EKTYP_PERIG TEXT DEFAULT '';
+INSERT INTO PYRPAKETAA VALUES (11, 1, 'ΝΟΣΟΚΟΜΕΙΑΚΟ ΠΡΟΓΡΑΜΜΑ', 0, 0, 0, 0, 0, '', '', 'ΝΟΣΟΚΟΜΕΙΑΚΟ ΠΡΟΓΡΑΜΜΑ ΥΓΕΙΑΣ');
+INSERT INTO PYRPAKETAA VALUES (11, 2, 'ΠΛΗΡΕΣ ΠΡΟΓΡΑΜΜΑ ΥΓΕΙΑΣ', 0, 5, 0, 0, 0, '', 'Απαλλαγή νοσοκομειακής περίθαλψης: 1.500 ευρώ.', 'ΠΛΗΡΕΣ ΠΡΟΓΡΑΜΜΑ ΥΓΕΙΑΣ');

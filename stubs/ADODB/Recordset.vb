@@ -31,6 +31,7 @@ Namespace ADODB
     End Class
 
     Public Class Field
+        Implements IConvertible
         Private ReadOnly _rs As Recordset
         Private ReadOnly _index As Integer
         Private ReadOnly _column As Column
@@ -92,6 +93,64 @@ Namespace ADODB
         Public Shared Narrowing Operator CType(ByVal f As Field) As Date
             Return CDate(f.Value)
         End Operator
+
+        ' A Field held as Object (Str(rs!X), CDec(obj) ...) converts through its Value, a NULL as DBNull does.
+        Private Function Conv() As IConvertible
+            Dim c As IConvertible = TryCast(Value, IConvertible)
+            If c Is Nothing Then Throw New InvalidCastException("The field's value can't be converted.")
+            Return c
+        End Function
+        Public Function GetTypeCode() As TypeCode Implements IConvertible.GetTypeCode
+            Return Convert.GetTypeCode(Value)
+        End Function
+        Private Function ToBooleanIC(ByVal p As IFormatProvider) As Boolean Implements IConvertible.ToBoolean
+            Return Conv().ToBoolean(p)
+        End Function
+        Private Function ToCharIC(ByVal p As IFormatProvider) As Char Implements IConvertible.ToChar
+            Return Conv().ToChar(p)
+        End Function
+        Private Function ToSByteIC(ByVal p As IFormatProvider) As SByte Implements IConvertible.ToSByte
+            Return Conv().ToSByte(p)
+        End Function
+        Private Function ToByteIC(ByVal p As IFormatProvider) As Byte Implements IConvertible.ToByte
+            Return Conv().ToByte(p)
+        End Function
+        Private Function ToInt16IC(ByVal p As IFormatProvider) As Short Implements IConvertible.ToInt16
+            Return Conv().ToInt16(p)
+        End Function
+        Private Function ToUInt16IC(ByVal p As IFormatProvider) As UShort Implements IConvertible.ToUInt16
+            Return Conv().ToUInt16(p)
+        End Function
+        Private Function ToInt32IC(ByVal p As IFormatProvider) As Integer Implements IConvertible.ToInt32
+            Return Conv().ToInt32(p)
+        End Function
+        Private Function ToUInt32IC(ByVal p As IFormatProvider) As UInteger Implements IConvertible.ToUInt32
+            Return Conv().ToUInt32(p)
+        End Function
+        Private Function ToInt64IC(ByVal p As IFormatProvider) As Long Implements IConvertible.ToInt64
+            Return Conv().ToInt64(p)
+        End Function
+        Private Function ToUInt64IC(ByVal p As IFormatProvider) As ULong Implements IConvertible.ToUInt64
+            Return Conv().ToUInt64(p)
+        End Function
+        Private Function ToSingleIC(ByVal p As IFormatProvider) As Single Implements IConvertible.ToSingle
+            Return Conv().ToSingle(p)
+        End Function
+        Private Function ToDoubleIC(ByVal p As IFormatProvider) As Double Implements IConvertible.ToDouble
+            Return Conv().ToDouble(p)
+        End Function
+        Private Function ToDecimalIC(ByVal p As IFormatProvider) As Decimal Implements IConvertible.ToDecimal
+            Return Conv().ToDecimal(p)
+        End Function
+        Private Function ToDateTimeIC(ByVal p As IFormatProvider) As Date Implements IConvertible.ToDateTime
+            Return Conv().ToDateTime(p)
+        End Function
+        Private Function ToStringIC(ByVal p As IFormatProvider) As String Implements IConvertible.ToString
+            Return Conv().ToString(p)
+        End Function
+        Private Function ToTypeIC(ByVal t As Type, ByVal p As IFormatProvider) As Object Implements IConvertible.ToType
+            Return Conv().ToType(t, p)
+        End Function
     End Class
 
     Public Class Fields
