@@ -68,6 +68,8 @@ Public Module PROTNET_SHELL
                 Dim clip As String = ""
                 Call New ZENDEVIK.ZENDEVIK_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, IsMdiChild:=False, parClipboard:=clip)
                 MsgBox("Κωδικός Πελάτη: " & clip)
+            Case "003"
+                Call New PRITARA.PRITARA_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of PRITARA.PRITARA_CLASS.LIC_PARAMS)(), True)
             Case "004"
                 Call New CALVOVAN04.CALVOVAN04_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), True)
             Case "007"

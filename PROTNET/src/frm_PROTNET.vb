@@ -3,7 +3,7 @@ Public Class frm_PROTNET
     Inherits Form
 
     ''' <summary>The PART code that Open_Part takes and the menu caption, "code|caption".</summary>
-    Private ReadOnly Parts As String() = {"004|Σκάφος - Τιμολόγηση Προσφοράς", "005|Αρχείο Πελατών", "005P|Επιλογή Πελάτη", "007|Τιμολόγηση Τεχνικών Ασφαλίσεων", "008|Αυτοκίνητο - Σύντομη Τιμολόγηση Προσφοράς"}
+    Private ReadOnly Parts As String() = {"003|Ασφαλιστική Πρόταση Οχήματος με Πρόγραμμα Ασφάλισης", "004|Σκάφος - Τιμολόγηση Προσφοράς", "005|Αρχείο Πελατών", "005P|Επιλογή Πελάτη", "007|Τιμολόγηση Τεχνικών Ασφαλίσεων", "008|Αυτοκίνητο - Σύντομη Τιμολόγηση Προσφοράς"}
 
     Public Sub New()
         Dim menu As New MenuStrip
