@@ -26,7 +26,9 @@ Imports ADODB
 '''     with SKA_MEDIKEO), the premium tax (SKA_FKE % of net and fee, 20 into FKE_EIKOSI, any other
 '''     into FKE_DEKA), the road fund (SKA_TEOAY %), the auxiliary fund (SKA_EPIKU %) and, on covers
 '''     without premium tax, the stamp duty (PROT_PARAMS.PAR_XARTO %).
-''' A cover with SKA_NOTIMOL is carried with no premium. Returns False, with the reason in Mhnyma
+''' The three arrays after Adasm return, per cover, the premium of the tariff (after the use's
+''' surcharges), the bonus-malus amount and the fee; Total_Axreiasto (003's last argument) is not
+''' used by the car tariff and comes back 0. A cover with SKA_NOTIMOL is carried with no premium. Returns False, with the reason in Mhnyma
 ''' (and shown by Error_Routine in the issuing modes), when the input can't be priced.
 ''' </summary>
 Module PROT_CAR_CALC_ASFAL

@@ -496,6 +496,14 @@ Partial Public Class frm_PROTASH
     ''' Clears the form for a new proposal. It resets the customer panel and lookup lists, swaps in
     ''' the covers of the selected use, then applies defaults from the settings.
     ''' </summary>
+    ''' <summary>Prices the proposal, writes the report tables and opens the print form, as frm_PROTASH_NEW does.</summary>
+    Private Sub cmdPRINT_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdPRINT.Click
+        If Timologisi_OK() = False Then Exit Sub
+        SaveReportData()
+        Dim print_form As New frm_PRINT_PROTASH
+        print_form.ShowDialog()
+    End Sub
+
     Private Sub cmdNEW_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdNEW.Click
         Dim kod_ekdoshs As String
         Dim xrhsh_key As Int16

@@ -12,6 +12,7 @@ Module EVVAVIO_MODULE
     ''' </summary>
     Public connSERVER As New ADODB.Connection
     Public connSELTEVIO As New ADODB.Connection
+    Public connPROTAS As New ADODB.Connection
 
 #End Region
 
@@ -56,6 +57,13 @@ Module EVVAVIO_MODULE
     Public LicParameters As CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS
 
     Public SelectedVisualStyle As Integer
+
+    ''' <summary>
+    ''' Insurer codes (ASFYSAE) that the forms test for their own layouts.
+    ''' </summary>
+    Public Enum ASFKODIKOI As Short
+        DEMCONET = 1163
+    End Enum
 
 #End Region
 

@@ -291,7 +291,7 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
 
     End Sub
 
-    Private Sub cmdArrangeKalypseis_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdArrangeKalypseis.Click
+    Private Sub cmdArrangeKalypseis_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdArrangeKalypseis.Click, cmdC1Ypol.Click
 
         ' Recalculates the premiums so the annual total label is current before it is checked.
         Timol_All_Asfal(False)
@@ -308,4 +308,61 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Prices the five insured (each panel's Timologisi_OK, with the quote's current duration and dates),
+    ''' then the waiver of premium of panel 1 on the yearly total of all insured, and shows the totals
+    ''' per payment period. With SaveData each panel writes its report rows afresh, numbered 1 to 5.
+    ''' Returns False, with zero totals, when the dates or one insured fail the checks.
+    ''' </summary>
+    Private Function Timol_All_Asfal(ByVal SaveData As Boolean) As Boolean
+        Dim Panels() As CYDALIO.frm_YGEIA_ASF = {Frm_YGEIA_ASF1, Frm_YGEIA_ASF2, Frm_YGEIA_ASF3, Frm_YGEIA_ASF4, Frm_YGEIA_ASF5}
+        Dim Tabs() As C1.Win.C1Command.C1DockingTabPage = {tab_PYR_ASF_ASF1, tab_PYR_ASF_ASF2, tab_PYR_ASF_ASF3, tab_PYR_ASF_ASF4, tab_PYR_ASF_ASF5}
+        Dim TotalOlika, TotalKathara, Apa As Decimal
+        Dim i As Short
+
+        lbl_PYR_ASF_OLIKA_ETHS.Text = "0" : lbl_PYR_ASF_OLIKA_EKSAM.Text = "0"
+        lbl_PYR_ASF_OLIKA_MHN.Text = "0" : lbl_PYR_ASF_OLIKA_TRIM.Text = "0" : lbl_PYR_ASF_OXHM_KATHARA.Text = "0"
+        If Not Validations_ForTimologisi() Then Return False
+
+        If SaveData Then
+            Dim rs As New ADODB.Recordset
+            rs.ActiveConnection = connSERVER
+            rs.Open("DELETE  * FROM  YGEIA_REP_ASFALIZOMENOI  ")
+            rs.Open("DELETE  * FROM  YGEIA_REP_ASF_KALYPSEIS  ")
+        End If
+
+        For i = 0 To 4
+            Panels(i).UsrDiarkeia = CShort(CDec(Mid(Me.cmb_PYR_ASF_DIARK.Text.Trim(), 1, 2)))
+            Panels(i).UsrHmEnarks = CTOS(Me.txt_PYR_ASF_HM_ENARKS.MyText)
+            Panels(i).UsrHmLhks = CTOS(Me.txt_PYR_ASF_HM_LHKS.MyText)
+            If Not Panels(i).Timologisi_OK(i + 1, SaveData, False) Then
+                tabMASTER.SelectedTab = Tabs(i)
+                Return False
+            End If
+            TotalOlika = TotalOlika + CDec(Panels(i).lbl_PYR_ASF_OXHM_OLIKA.Text)
+            TotalKathara = TotalKathara + CDec(Panels(i).lbl_PYR_ASF_OXHM_KATHARA.Text)
+        Next
+
+        ' ΑΠΑΛΛΑΓΗ ΠΛΗΡΩΜΗΣ ΑΣΦΑΛΙΣΤΡΩΝ: insured capital is the yearly premium of all insured.
+        If Frm_YGEIA_ASF1.chk_APA1_YGEIA.Checked Then
+            Apa = CDec(Frm_YGEIA_ASF1.lbl_PYR_ASF_OXHM_OLIKA.Text)
+            TotalKathara = TotalKathara - CDec(Frm_YGEIA_ASF1.lbl_PYR_ASF_OXHM_KATHARA.Text)
+            Frm_YGEIA_ASF1.UsrKefalAPA = TotalOlika
+            If Not Frm_YGEIA_ASF1.Timologisi_OK(1, SaveData, True) Then
+                tabMASTER.SelectedTab = Tabs(0)
+                Return False
+            End If
+            TotalOlika = TotalOlika - Apa + CDec(Frm_YGEIA_ASF1.lbl_PYR_ASF_OXHM_OLIKA.Text)
+            TotalKathara = TotalKathara + CDec(Frm_YGEIA_ASF1.lbl_PYR_ASF_OXHM_KATHARA.Text)
+        End If
+
+        lbl_PYR_ASF_OLIKA_ETHS.Text = number_format(TotalOlika, 2, 14, 1)
+        lbl_PYR_ASF_OLIKA_EKSAM.Text = number_format(TotalOlika / 2, 2, 14, 1)
+        lbl_PYR_ASF_OLIKA_TRIM.Text = number_format(TotalOlika / 4, 2, 14, 1)
+        lbl_PYR_ASF_OLIKA_MHN.Text = number_format(TotalOlika / 12, 2, 14, 1)
+        lbl_PYR_ASF_OXHM_KATHARA.Text = number_format(TotalKathara, 2, 14, 1)
+        Return True
+    End Function
+
 End Class

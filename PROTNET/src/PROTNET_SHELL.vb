@@ -68,6 +68,10 @@ Public Module PROTNET_SHELL
                 Dim clip As String = ""
                 Call New ZENDEVIK.ZENDEVIK_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, IsMdiChild:=False, parClipboard:=clip)
                 MsgBox("Κωδικός Πελάτη: " & clip)
+            Case "002"
+                Call New CALRARIA.CALVOVAN3_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), True)
+            Case "002P"
+                Call New CALRARIA.CALVOVAN3_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), True, "", 0, True)
             Case "003"
                 Call New PRITARA.PRITARA_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of PRITARA.PRITARA_CLASS.LIC_PARAMS)(), True)
             Case "004"
@@ -76,6 +80,10 @@ Public Module PROTNET_SHELL
                 Call New TALVEFEN.TALVEFEN_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), 0, True)
             Case "008"
                 Call New SYSARIX.SYSARIX_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), True)
+            Case "010"
+                Call New EVVAVIO.EVVAVIO_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), 0, True)
+            Case "010P"
+                Call New EVVAVIO.EVVAVIO_CLASS().Show_Form(connSERVER, connPROTAS, MainWindow, ASFYSAE, Lic_Params(Of CALRARIA.CALVOVAN3_CLASS.LIC_PARAMS)(), 1, True)
             Case Else
                 MsgBox("PROTNET: no part " & part)
         End Select
