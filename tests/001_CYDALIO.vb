@@ -1,4 +1,3 @@
-Imports System.Linq
 
 ''' <summary>
 ''' The rules of one insured's health panel (CYDALIO.frm_YGEIA_ASF), set up as 010's quote sets it up

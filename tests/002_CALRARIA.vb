@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Linq
 Imports CALRARIA
 
 ''' <summary>

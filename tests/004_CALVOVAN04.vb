@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Linq
 Imports CALVOVAN04
 ''' <summary>
 ''' 004_CALVOVAN04, the boat quick quote, as PROTNET opens it (CALVOVAN04_CLASS.Show_Form), and the

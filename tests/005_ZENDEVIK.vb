@@ -1,4 +1,3 @@
-Imports System.IO
 Imports ZENDEVIK
 ''' <summary>
 ''' 005_ZENDEVIK, the client file, as PROTNET opens it (ZENDEVIK_CLASS.Show_Form), on the clients

@@ -1,4 +1,3 @@
-Imports System.Linq
 
 ''' <summary>
 ''' The car quick quote as PROTNET opens it (SYSARIX_CLASS.Show_Form → frm_SYNTOMH_NEW, an MDI child),

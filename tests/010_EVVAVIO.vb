@@ -1,4 +1,3 @@
-Imports System.Linq
 
 ''' <summary>
 ''' The health quotes, opened as PROTNET opens them (EVVAVIO_CLASS.Show_Form, MDI child, insurer 1163):

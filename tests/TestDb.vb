@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' The two databases of a job's test, made from db/ by PROTNET's own Make_Databases in a new
 ''' temporary folder, and opened as PROTNET opens them.

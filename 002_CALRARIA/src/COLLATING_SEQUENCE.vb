@@ -1,4 +1,3 @@
-Imports System.Text
 Module COLLATING_SEQUENCE
     ''' <summary>
     ''' The key under which a name is stored (PEL_KEYON, EPAG_PERIGRALF) and by which the lookup
@@ -7,15 +6,15 @@ Module COLLATING_SEQUENCE
     ''' sort in the order of the Greek (and Latin) alphabet.
     ''' </summary>
     Public Function COLLATING_SEQUENCE_STRING(ByVal txt As String) As String
-        Dim Key As New StringBuilder
+        Dim Key As New System.Text.StringBuilder
         ' FormD parts an accented letter into the letter and its accent marks; the marks are left out.
-        For Each ch As Char In ("" & txt).Normalize(NormalizationForm.FormD)
+        For Each ch As Char In ("" & txt).Normalize(System.Text.NormalizationForm.FormD)
             If Globalization.CharUnicodeInfo.GetUnicodeCategory(ch) = Globalization.UnicodeCategory.NonSpacingMark Then Continue For
             If Char.IsWhiteSpace(ch) Then Continue For
             ' The final sigma has no capital of its own; it is the capital sigma.
             Key.Append(If(ch = "ς"c, "Σ"c, Char.ToUpperInvariant(ch)))
         Next
-        COLLATING_SEQUENCE_STRING = Key.ToString.Normalize(NormalizationForm.FormC)
+        COLLATING_SEQUENCE_STRING = Key.ToString.Normalize(System.Text.NormalizationForm.FormC)
     End Function
 
     ''' <summary>
@@ -23,7 +22,7 @@ Module COLLATING_SEQUENCE
     ''' the letters made capitals ('bgazei ta kena kai ta kane kefalaia').
     ''' </summary>
     Public Function MAZEMA_STRING(ByVal txt As String) As String
-        Dim Mazema As New StringBuilder
+        Dim Mazema As New System.Text.StringBuilder
         For Each ch As Char In ("" & txt)
             If Not Char.IsWhiteSpace(ch) Then Mazema.Append(Char.ToUpperInvariant(ch))
         Next

@@ -1,5 +1,4 @@
 Imports ADODB
-Imports System.Windows.Forms
 Imports CALRARIA.CALVOVAN3_CLASS
 ''' <summary>
 ''' The library's entry: copies the caller's connections into CALVOVAN04_MODULE and the insurer

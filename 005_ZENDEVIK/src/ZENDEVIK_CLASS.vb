@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 ''' <summary>
 ''' Show_Form copies the caller's connections and settings into shared module fields before the client
 ''' file opens. Calling it again replaces them for any window already open.

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports CALRARIA.CALVOVAN3_CLASS
 ''' <summary>
 ''' The car quick quote's entry. Show_Form copies the caller's connections and settings into the

@@ -1,5 +1,4 @@
 Imports ADODB
-Imports System.Windows.Forms
 Imports CALRARIA.CALVOVAN3_CLASS
 ''' <summary>
 ''' Entry of the health quick quotes. Show_Form copies the caller's connections and settings into the

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Reflection
 ''' <summary>
 ''' The start: does the part of the program's shell that the libraries expect. It makes the two
 ''' databases from db/ when they are absent, opens connSERVER and connPROTAS on them, reads the
