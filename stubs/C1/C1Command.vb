@@ -425,6 +425,13 @@ Namespace C1.Win.C1Command
             Next
             ResumeLayout()
         End Sub
+
+        ' Mono's layout brings a button back from the overflow when the bar has grown but leaves it where the
+        ' overflow list had it, over the first buttons; a second pass places it.
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            MyBase.OnLayout(e)
+        End Sub
     End Class
 
     ''' <summary>The panel that tool bars and grids are docked into.</summary>
@@ -464,8 +471,10 @@ Namespace C1.Win.C1Command
                 Select Case value
                     Case TabSizeModeEnum.Fill, TabSizeModeEnum.FillToEnd, TabSizeModeEnum.EvenlySized
                         SizeMode = Windows.Forms.TabSizeMode.FillToRight
-                    Case TabSizeModeEnum.Fixed : SizeMode = Windows.Forms.TabSizeMode.Fixed
-                    Case Else : SizeMode = Windows.Forms.TabSizeMode.Normal
+                    Case Else
+                        ' Fixed too: the code gives no tab size, and Mono's fixed default is narrower than a caption,
+                        ' whose text then runs over the next tabs. Each tab takes its caption's width.
+                        SizeMode = Windows.Forms.TabSizeMode.Normal
                 End Select
             End Set
         End Property

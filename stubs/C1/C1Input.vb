@@ -29,8 +29,21 @@ Namespace C1.Win.C1Input
 
     Public Class C1Button
         Inherits Button
+        Private _foreColor As Color = Color.Empty
         Public Property VisualStyle As VisualStyle = VisualStyle.Custom
         Public Property VisualStyleBaseStyle As VisualStyle = VisualStyle.Custom
+
+        ''' <summary>The button's style gives its text colour: a colour set on the form (some forms set
+        ''' Control, the background) is not taken over; one set on the button is.</summary>
+        Public Overrides Property ForeColor As Color
+            Get
+                Return If(_foreColor.IsEmpty, SystemColors.ControlText, _foreColor)
+            End Get
+            Set(ByVal value As Color)
+                _foreColor = value
+                MyBase.ForeColor = value
+            End Set
+        End Property
     End Class
 
     Public Class C1Label
