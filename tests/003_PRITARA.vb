@@ -112,6 +112,9 @@ Public Class PRITARA_Tests
             Assert.Equal(kath, totals("ΚΑΘΑΡΑ:"))
             Assert.Equal(CDec(f.lbl_CAR_ASF_OXHM_OLIKA.Text), totals("ΟΛΙΚΑ:"))
             Assert.Equal(totals("ΟΛΙΚΑ:"), totals.Where(Function(t) t.Key <> "ΟΛΙΚΑ:").Sum(Function(t) t.Value))
+            ' each cover's net premium, and the net is their sum
+            Assert.Equal(kath, f.lvw_CAR_ASF_KALYPS.CheckedItems.Cast(Of ListViewItem).Sum(Function(i) CDec(i.SubItems(3).Text)))
+            Assert.True(CDec(Row(f.lvw_CAR_ASF_KALYPS, "1").SubItems(3).Text) > 0)
             Click(f.cmdAnalytika)
             Assert.True(f.frm_ANAL.Visible)
         End Using
@@ -323,6 +326,22 @@ Public Class PRITARA_Tests
             Assert.False(Row(f.lvw_CAR_ASF_EKPTOS, "65").Checked)
             ' a year's duration: the annual discount (91)
             Assert.True(Row(f.lvw_CAR_ASF_EKPTOS, "91").Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub New_leaves_insurer_1163_s_proposal_as_it_opens_and_it_is_priced_again()
+        Using db As New TestDb("1163")
+            Call New PRITARA_CLASS().Show_Form_With_Values(db.connSERVER, db.connPROTAS, db.MdiParent, 1163, Lic(), Quote(), True)
+            Dim f = db.MdiParent.MdiChildren.OfType(Of frm_PROTASH_NEW).Last
+            Price(f)
+            f.cmdNEW.Invoke()
+            Assert.True(f.chk_CAR_ASF_PAKET.Checked)
+            Assert.True(f.cmb_CAR_ASF_PAKET_KEY.Visible)
+            f.txt_CAR_ASF_IPPOI.MyText = "8" : f.txt_CAR_ASF_KYB.MyText = "1242" : f.txt_CAR_ASF_THESEIS.MyText = "5"
+            f.txt_CAR_ASF_HM_ENARKS.MyText = "01/01/2027" : f.rdb_CAR_ASF_ETHS.Checked = True
+            f.txt_PEL_HMGEN.MyText = "15/01/1970" : f.txt_PEL_HM_ADEIAS.MyText = "01/03/1990"
+            Assert.True(Price(f) > 0)
         End Using
     End Sub
 

@@ -238,6 +238,9 @@ Public Class SYSARIX_Tests
             Assert.Equal("ΣΩΜΑΤΙΚΕΣ ΒΛΑΒΕΣ ΤΡΙΤΩΝ", db.Scalar(db.connSERVER, "SELECT CAR_MASC_PERIG_BIG FROM REP_PROTKAL WHERE CAR_MASC_KALYPS = 1"))
             Assert.Equal("ΕΠΙΒΑΡΥΝΣΗ ΜΗΝΙΑΙΑΣ ΠΛΗΡΩΜΗΣ", db.Scalar(db.connSERVER, "SELECT CAR_MASB_ONOM FROM REP_PROTEKPEPI WHERE CAR_MASB_IS_EPIVAR = -1"))
             Assert.Contains("CAR_MAS_ARITH_KYKL: ABC1234", pages)
+            ' the covers and the ticked surcharge are laid out from their report tables
+            Assert.Contains("ΣΩΜΑΤΙΚΕΣ ΒΛΑΒΕΣ ΤΡΙΤΩΝ", pages)
+            Assert.Contains("ΕΠΙΒΑΡΥΝΣΗ ΜΗΝΙΑΙΑΣ ΠΛΗΡΩΜΗΣ", pages)
         End Using
     End Sub
 

@@ -366,7 +366,7 @@ Continue1:
             For b = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
                 If lvw_CAR_ASF_KALYPS.Items.Item(b).Checked = True Then
                     Try
-                        lvw_CAR_ASF_KALYPS.Items.Item(b).SubItems(3).Text = 0
+                        lvw_CAR_ASF_KALYPS.Items.Item(b).SubItems(3).Text = number_format(Poso_Eksoflhshs(count_asfalistres), 2, 10, 1)
                     Catch ex As Exception
                         lvw_CAR_ASF_KALYPS.Items.Item(b).SubItems(3).Text = 0
                     End Try

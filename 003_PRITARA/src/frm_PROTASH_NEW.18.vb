@@ -607,6 +607,8 @@ cnt_main_ser_po:
                 Next
             End If
         End If
+        ' For 1163 the form stands as it opens: programme ticked, first programme's covers.
+        Call Init_ASFYSAE_1163(sender, e)
     End Sub
 
     ''' <summary>

@@ -305,6 +305,13 @@ Partial Public Class frm_PROTASH_NEW
 
         ' This branch runs last, so for this value it overrides both the settings and the
         ' quick-quote package choice. It also disables editing of discounts and surcharges.
+        Call Init_ASFYSAE_1163(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' The 1163 settings that Form_Load applies last, and a new proposal again.
+    ''' </summary>
+    Private Sub Init_ASFYSAE_1163(ByVal sender As Object, ByVal e As System.EventArgs)
         If My_ASFYSAE = 1163 Then
             cmdAnalytika.Visible = False
             lvw_CAR_ASF_EKPTOS.Enabled = False

@@ -8,7 +8,8 @@
 '   AddSection("SectRepHeader", "lblPROTID", "fldPROTID") a section and its report objects
 '   AddDetails("SectDetails", "fldNAME")                 the section laid out once for each row
 ' Sections are laid out in the order they are added; without a details section the rows follow
-' the last section.
+' the last section. A recordset given to SetDataSource is the first table's data; the report's
+' other tables are read through that recordset's connection and laid out after its rows.
 
 Namespace CrystalDecisions.CrystalReports.Engine
 
@@ -24,6 +25,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private m_Details As Section
         Private m_Columns As New List(Of String)
         Private m_Rows As New List(Of Object())
+        Private m_Linked As New List(Of String)
 
         Public ReadOnly Property Database() As Database
             Get
@@ -63,11 +65,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         ''' <summary>
         ''' Takes the report's rows: from a DataSet (its first table), a DataTable, or a recordset
-        ''' read from its first row to EOF through Fields(i).Name and .Value.
+        ''' read from its first row to EOF through Fields(i).Name and .Value. With a recordset, the
+        ''' report's other tables are read whole through its ActiveConnection, a line a row.
         ''' </summary>
         Public Sub SetDataSource(ByVal dataSource As Object)
             m_Columns = New List(Of String)
             m_Rows = New List(Of Object())
+            m_Linked = New List(Of String)
             If TypeOf dataSource Is DataSet Then dataSource = CType(dataSource, DataSet).Tables(0)
             If TypeOf dataSource Is DataTable Then
                 Dim table As DataTable = CType(dataSource, DataTable)
@@ -79,7 +83,25 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 Next
                 Return
             End If
-            Dim rs As Object = dataSource
+            ReadRows(dataSource, m_Columns, m_Rows)
+            For t As Integer = 1 To m_Database.Tables.Count - 1
+                Dim name As String = m_Database.Tables(t).Name
+                Dim columns As New List(Of String)
+                Dim rows As New List(Of Object())
+                Dim rs As Object = dataSource.ActiveConnection.Execute("SELECT * FROM " & name)
+                ReadRows(rs, columns, rows)
+                rs.Close()
+                m_Linked.Add("[" & name & "] " & rows.Count)
+                m_Linked.Add("  " & String.Join(" | ", columns.ToArray()))
+                For Each row As Object() In rows
+                    m_Linked.Add("  " & String.Join(" | ", Array.ConvertAll(row, AddressOf FieldText)))
+                Next
+                m_Linked.Add("")
+            Next
+        End Sub
+
+        ' The rows of a recordset, from its first row to EOF, through Fields(i).Name and .Value.
+        Private Shared Sub ReadRows(ByVal rs As Object, ByVal columns As List(Of String), ByVal rows As List(Of Object()))
             Try
                 rs.MoveFirst()
             Catch ex As Exception
@@ -88,7 +110,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Dim fields As Object = rs.Fields
             Dim count As Integer = fields.Count
             For i As Integer = 0 To count - 1
-                m_Columns.Add(CStr(fields.Item(i).Name))
+                columns.Add(CStr(fields.Item(i).Name))
             Next
             Do While Not CBool(rs.EOF)
                 fields = rs.Fields
@@ -96,7 +118,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 For i As Integer = 0 To count - 1
                     values(i) = fields.Item(i).Value
                 Next
-                m_Rows.Add(values)
+                rows.Add(values)
                 rs.MoveNext()
             Loop
         End Sub
@@ -115,6 +137,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
                     For r As Integer = 0 To m_Rows.Count - 1
                         LayOutSection(lines, s, m_Rows(r), r)
                     Next
+                    lines.AddRange(m_Linked)
                 Else
                     LayOutSection(lines, s, Nothing, -1)
                 End If
@@ -123,6 +146,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 For r As Integer = 0 To m_Rows.Count - 1
                     LayOutRow(lines, m_Rows(r), r)
                 Next
+                lines.AddRange(m_Linked)
             End If
 
             Dim pages As New List(Of List(Of String))
@@ -156,11 +180,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private Sub LayOutRow(ByVal lines As List(Of String), ByVal row As Object(), ByVal index As Integer)
             lines.Add("  " & (index + 1) & " / " & m_Rows.Count)
             For i As Integer = 0 To m_Columns.Count - 1
-                Dim v As Object = row(i)
-                Dim text As String = If(v Is Nothing OrElse TypeOf v Is DBNull, "", Convert.ToString(v, CultureInfo.CurrentCulture))
-                lines.Add("  " & m_Columns(i) & ": " & text.Replace(vbCr, "").Replace(vbLf, " "))
+                lines.Add("  " & m_Columns(i) & ": " & FieldText(row(i)))
             Next
         End Sub
+
+        Private Shared Function FieldText(ByVal v As Object) As String
+            Dim text As String = If(v Is Nothing OrElse TypeOf v Is DBNull, "", Convert.ToString(v, CultureInfo.CurrentCulture))
+            Return text.Replace(vbCr, "").Replace(vbLf, " ")
+        End Function
 
         ''' <summary>Prints the pages startPage..endPage (0 for the first and last) on PrintOptions.PrinterName.</summary>
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPage As Integer, ByVal endPage As Integer)
@@ -175,11 +202,18 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 doc.DocumentName = Me.GetType().Name
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
-                        Dim y As Single = e.MarginBounds.Top
-                        For Each line As String In pages(current - 1)
-                            e.Graphics.DrawString(line, font, Brushes.Black, e.MarginBounds.Left, y)
-                            y += font.GetHeight(e.Graphics)
-                        Next
+                        ' Laid out in points, the margins' hundredths of an inch converted (Mono's
+                        ' printer places text in points whatever the page unit), in a font made
+                        ' smaller where a line of CHARS_PER_LINE would pass the margins.
+                        e.Graphics.PageUnit = GraphicsUnit.Point
+                        Dim y As Single = e.MarginBounds.Top * 0.72F
+                        Dim full As Single = e.Graphics.MeasureString(New String("X"c, CHARS_PER_LINE), font).Width
+                        Using fitted As New Font(font.FontFamily, font.Size * Math.Min(1.0F, e.MarginBounds.Width * 0.72F / full))
+                            For Each line As String In pages(current - 1)
+                                e.Graphics.DrawString(line, fitted, Brushes.Black, e.MarginBounds.Left * 0.72F, y)
+                                y += fitted.GetHeight(e.Graphics)
+                            Next
+                        End Using
                         current += 1
                         e.HasMorePages = current <= last
                     End Sub
