@@ -218,6 +218,7 @@ Public Class ZENDEVIK_Tests
     Public Sub Print_ClientList_ForACodeRange()
         Using db As New TestDb
             Dim frm = Open(db)
+            db.connPROTAS.Execute("DELETE FROM PELCIFB WHERE PEL_CIF = 5")
             Dim body As String = ""
             OnDialog(Of frm_PRINT_PELCIF_NEW)(Sub(dlg)
                                                   ' pelcif_new.xml stands beside the program.
@@ -234,6 +235,8 @@ Public Class ZENDEVIK_Tests
             Assert.Contains("ΝΒΡ4321", body)
             Assert.Contains("ΝΙΚΟΛΑΟΥ", body)
             Assert.DoesNotContain("ΠΑΠΑΔΟΠΟΥΛΟΣ", body)
+            ' client 5 has no vehicle now, and his line still starts with his code
+            Assert.Contains("5" & vbTab & "ΝΙΚΟΛΑΟΥ ΠΕΤΡΟΣ", body)
         End Using
     End Sub
 End Class

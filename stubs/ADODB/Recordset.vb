@@ -355,6 +355,17 @@ Namespace ADODB
                             c.Field = New Field(Me, i - first, c)
                             _columns.Add(c)
                         Next
+                        ' As Jet does, a column that the result holds twice is named by its table (PELCIF.PEL_CIF).
+                        Dim twice As List(Of String) = _columns.GroupBy(Function(c) c.Name, StringComparer.OrdinalIgnoreCase).Where(Function(g) g.Count() > 1).Select(Function(g) g.Key).ToList()
+                        If twice.Count > 0 Then
+                            Dim schema As DataTable = r.GetSchemaTable()
+                            For i As Integer = 0 To _columns.Count - 1
+                                Dim table As Object = schema.Rows(i + first)("BaseTableName")
+                                If twice.Contains(_columns(i).Name, StringComparer.OrdinalIgnoreCase) AndAlso Not IsDBNull(table) AndAlso CStr(table) <> "" Then
+                                    _columns(i).Name = CStr(table) & "." & _columns(i).Name
+                                End If
+                            Next
+                        End If
                         While r.Read()
                             _lastId += 1
                             Dim row As New Row With {.Id = _lastId}

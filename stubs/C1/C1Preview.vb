@@ -55,21 +55,26 @@ Namespace C1.C1Preview
             Dim pages As New List(Of Bitmap)
             OnBeginPrint(New PrintEventArgs())
             Do
-                Dim bmp As New Bitmap(PreviewPage.Width, PreviewPage.Height)
-                bmp.SetResolution(100, 100)
                 Dim more As Boolean
-                Using g As Graphics = Graphics.FromImage(bmp)
-                    g.Clear(Color.White)
-                    g.PageUnit = GraphicsUnit.Pixel
-                    g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-                    Dim e As New PrintPageEventArgs(g, Rectangle.Inflate(PreviewPage, -50, -50), PreviewPage, Nothing)
-                    OnPrintPage(e)
-                    more = e.HasMorePages
-                End Using
-                pages.Add(bmp)
+                pages.Add(RenderPage(more))
                 If Not more OrElse pages.Count >= 500 Then Exit Do
             Loop
             Return pages
+        End Function
+
+        ' The next page on a bitmap; more tells whether pages follow.
+        Private Function RenderPage(ByRef more As Boolean) As Bitmap
+            Dim bmp As New Bitmap(PreviewPage.Width, PreviewPage.Height)
+            bmp.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.PageUnit = GraphicsUnit.Pixel
+                g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                Dim e As New PrintPageEventArgs(g, Rectangle.Inflate(PreviewPage, -50, -50), PreviewPage, Nothing)
+                LayOutPage(e)
+                more = e.HasMorePages
+            End Using
+            Return bmp
         End Function
 
         Protected Overrides Sub OnBeginPrint(ByVal e As PrintEventArgs)
@@ -77,7 +82,16 @@ Namespace C1.C1Preview
             MyBase.OnBeginPrint(e)
         End Sub
 
+        ' A printed page is the page's bitmap: Mono's printer draws no text that is given a rectangle.
         Protected Overrides Sub OnPrintPage(ByVal e As PrintPageEventArgs)
+            Dim more As Boolean
+            Using bmp As Bitmap = RenderPage(more)
+                e.Graphics.DrawImage(bmp, e.PageBounds)
+            End Using
+            e.HasMorePages = more
+        End Sub
+
+        Private Sub LayOutPage(ByVal e As PrintPageEventArgs)
             MyBase.OnPrintPage(e)
             Dim area As Rectangle = e.MarginBounds
             Dim g As Graphics = e.Graphics
