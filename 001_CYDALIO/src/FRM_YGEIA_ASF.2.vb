@@ -283,7 +283,7 @@ Partial Public Class frm_YGEIA_ASF
         End With
         rsCOMMON.Open("SELECT  DISTINCT EPAG_CODEPIK FROM " & _
                       "   EPAGE " & _
-                      "                 WHERE   EPAG_CODEPIK <=3 " & _
+                      "                 " & IIf(My_ASFYSAE = 1163, "WHERE   EPAG_CODEPIK <=3 ", "") & _
                       "     ORDER BY  EPAG_CODEPIK ASC    ")
         ' No prompt entry is added, so index 0 here is a real risk class.
         cmb_KATHG1_YGEIA.Items.Clear()
