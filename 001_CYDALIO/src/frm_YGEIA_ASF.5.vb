@@ -133,6 +133,18 @@ Partial Public Class frm_YGEIA_ASF
         'ΓΕΝΙΚΕΣ ΕΛΕΓΧΟΙ βάσει του Τύπου του Ασφαλίσματος
         'ΑΘΡΟΙΣΜΑ ΕΚΠΤΩΣΕΩΝ κλπ
         Dim lExOmadwn(), lEpivOmadwn() As Short
+        If lvw_PYR_ASF_EKPTOS.CheckedItems.Count > 0 Then
+            ReDim lExOmadwn(lvw_PYR_ASF_EKPTOS.CheckedItems.Count - 1)
+            For lI As Integer = 0 To lvw_PYR_ASF_EKPTOS.CheckedItems.Count - 1
+                lExOmadwn(lI) = CShort(CDec(lvw_PYR_ASF_EKPTOS.CheckedItems(lI).Text))
+            Next lI
+        End If
+        If lvw_PYR_ASF_EPIVAR.CheckedItems.Count > 0 Then
+            ReDim lEpivOmadwn(lvw_PYR_ASF_EPIVAR.CheckedItems.Count - 1)
+            For lI As Integer = 0 To lvw_PYR_ASF_EPIVAR.CheckedItems.Count - 1
+                lEpivOmadwn(lI) = CShort(CDec(lvw_PYR_ASF_EPIVAR.CheckedItems(lI).Text))
+            Next lI
+        End If
 
         'GENIKES EMPORIKES PARAMETROI
         If Not Validate_PYR_ASF_HM_AGOR() Then
