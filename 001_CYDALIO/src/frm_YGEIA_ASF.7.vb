@@ -39,7 +39,7 @@ Partial Public Class frm_YGEIA_ASF
 
             If mhnas = 2 Then
                 ' Here the end year counts as a leap year whenever it divides by 4.
-                hmera = CShort(IIf(hm_wrim Mod 4 = 0, 29, 28))
+                hmera = CShort(IIf(Int(hm_wrim) Mod 4 = 0, 29, 28))
             Else
                 hmera = CShort(IIf(mhnas = 4 Or mhnas = 6 Or mhnas = 9 Or mhnas = 11, 30, 31))
             End If
@@ -54,7 +54,7 @@ Partial Public Class frm_YGEIA_ASF
                     Case 4, 6, 9, 11
                         hmera = 30
                     Case 2
-                        hmera = CShort(IIf(hm_wrim Mod 4 = 0, 29, 28))
+                        hmera = CShort(IIf(Int(hm_wrim) Mod 4 = 0, 29, 28))
                 End Select
             ElseIf hmera > CDec(Trim$(Mid$(p_hmenarks, 7, 2))) Then
                 hmera = CShort(CDec(Trim$(Mid$(p_hmenarks, 7, 2))))
