@@ -410,8 +410,9 @@ Partial Public Class frm_YGEIA_ASF
         Load_Proswpiko()
         Load_ApolEis()
 
-        ' chk_KATAVEFASTH1_YGEIA_DED and chk_KATAVEFMOA1_YGEIA_DED are not set here and keep their
-        ' previous state.
+        ' chk_KATAVEFASTH1_YGEIA_DED and chk_KATAVEFMOA1_YGEIA_DED are unticked here as well.
+        chk_KATAVEFASTH1_YGEIA_DED.Checked = False
+        chk_KATAVEFMOA1_YGEIA_DED.Checked = False
         chk_EPIDOMNOS1_YGEIA.Checked = False
         chk_EPIDOMXEIR1_YGEIA.Checked = False
         chk_PROSAPOLZWH1_YGEIA.Checked = False
