@@ -57,7 +57,7 @@ Partial Public Class frm_PROTASH_NEW
                 '---------------------------------------------------------------------------------
                 'Isws uparxei kivotio etos oi Merez toy Fevrouariou na dixnoun synolo 29 i 28
                 '--------------------------------------------------------------------------------- 
-                m_o_day = IIf(tmp Mod 4 = 0, 29, 28)
+                m_o_day = IIf(Int(tmp) Mod 4 = 0, 29, 28)
             Else
                 m_o_day = IIf(m_o_year = 4 Or m_o_year = 6 Or m_o_year = 9 Or m_o_year = 11, 30, 31)
             End If
@@ -230,7 +230,7 @@ Partial Public Class frm_PROTASH_NEW
         End If
 
         If validate_HM_ADEIAS() = False Then
-            txt_PEL_HMGEN.Focus()
+            txt_PEL_HM_ADEIAS.Focus()
             Exit Sub
         End If
 
@@ -239,6 +239,7 @@ Partial Public Class frm_PROTASH_NEW
         ''''' Αποθήκευση / Μεταβολή ΣΤΟΙΧΕΙΩΝ ΟΧΗΜΑΤΟΣ  -  PELCIFB
 
         connPROTAS.BeginTrans()
+        Try
 
         With rs1
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
@@ -348,8 +349,8 @@ Partial Public Class frm_PROTASH_NEW
             rs1.Fields("PEL_CIF").Value = CDec(txt_PEL_CIF.MyText)  'PEL_CIF INTERNAL
             rs1.Fields("PEL_ARITH_KYKL").Value = MAZEMA_STRING(txt_CAR_ASF_ARITH_KYKL.MyText) 'PEL_ARITH_KYKL INTERNAL
 
-            ' CDec needs numbers in these fields. Empty text throws with the transaction still
-            ' open.
+            ' CDec needs numbers in these fields. Empty text throws, and the transaction is
+            ' rolled back.
             rs1.Fields("PEL_KYB").Value = CDec(txt_CAR_ASF_KYB.MyText)             'PEL_KYB INTERNAL
             rs1.Fields("PEL_IPPOI").Value = CDec(txt_CAR_ASF_IPPOI.MyText)         'PEL_IPPOI INTERNAL
             rs1.Fields("PEL_THESEIS").Value = CDec(txt_CAR_ASF_THESEIS.MyText)     'PEL_THESEIS INTERNAL
@@ -363,7 +364,17 @@ Partial Public Class frm_PROTASH_NEW
             rs1.Update()
             rs1.Close()
             rs1 = Nothing
+        Else
+            rs1.Close()
         End If
+        Catch
+            If rs1 IsNot Nothing AndAlso (rs1.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                If rs1.EditMode <> ADODB.EditModeEnum.adEditNone Then rs1.CancelUpdate()
+                rs1.Close()
+            End If
+            connPROTAS.RollbackTrans()
+            Throw
+        End Try
 
         connPROTAS.CommitTrans()
 
