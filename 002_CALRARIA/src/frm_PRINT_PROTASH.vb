@@ -38,6 +38,9 @@ Public Class frm_PRINT_PROTASH
     ''' </summary>
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         If rsPROT.State = 1 Then rsPROT.Close()
+        crViewer.ReportSource = Nothing
+        Report.Close()
+        Report.Dispose()
     End Sub
     ''' <summary>
     ''' While the preview is showing, a close request only hides the viewer and restores the window
