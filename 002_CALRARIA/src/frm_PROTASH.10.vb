@@ -18,6 +18,7 @@ Partial Public Class frm_PROTASH
 
         'UPGRADE_WARNING: Η κλειδωνιά FileOpen() έχει νέες συμπεριφορές. Κάντε κλικ για περισσότερες πληροφορίες: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
         FileOpen(1, Filename, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+        Try
 
         ' Three zero-filled fields of width 10 open the record.
         Print(1, NUMERIC_FUNCTIONS.STRZERO(0, 10, ""))
@@ -66,13 +67,15 @@ Partial Public Class frm_PROTASH
         Print(1, STRING_FUNCTIONS.str_size(VB.Mid(txt_ODHG1_PATRON.MyText, 1, 15), 5))
 
         ' This field is exactly one character. An index outside 0 to 2, including no selection,
-        ' writes nothing here.
+        ' writes a single space here.
         If cmb_ODHG1_FYLO.SelectedIndex = 0 Then
             Print(1, "2")
         ElseIf cmb_ODHG1_FYLO.SelectedIndex = 1 Then
             Print(1, "0")
         ElseIf cmb_ODHG1_FYLO.SelectedIndex = 2 Then
             Print(1, "1")
+        Else
+            Print(1, Space(1))
         End If
 
         If cmb_ODHG1_OIK_KATAST.SelectedIndex = 0 Then
@@ -85,6 +88,8 @@ Partial Public Class frm_PROTASH
             Print(1, "3")
         ElseIf cmb_ODHG1_OIK_KATAST.SelectedIndex = 4 Then
             Print(1, "4")
+        Else
+            Print(1, Space(1))
         End If
 
         ' Indexes 0 and 1 both write "0".
@@ -94,6 +99,8 @@ Partial Public Class frm_PROTASH
             Print(1, "0")
         ElseIf cmb_ODHG1_CODE_TEKN.SelectedIndex = 2 Then
             Print(1, "1")
+        Else
+            Print(1, Space(1))
         End If
 
         Print(1, STRING_FUNCTIONS.str_size(VB.Mid(txt_PEL_ODOS.MyText, 1, 27), 27))
@@ -140,7 +147,7 @@ Partial Public Class frm_PROTASH
         ' cut to 14, are written just after it.
         Print(1, NUMERIC_FUNCTIONS.STRZERO(CDec(Trim(VB.Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 101, 10))), 3, ""))
 
-        Print(1, STRING_FUNCTIONS.str_size(VB.Mid(Trim(VB.Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 5, 96)), 14), 14))
+        Print(1, STRING_FUNCTIONS.str_size(VB.Mid(Trim(VB.Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 5, 96)), 1, 14), 14))
 
         If chk_CAR_ASF_ADASM.Checked = True Then
             Print(1, "1")
@@ -438,6 +445,8 @@ Partial Public Class frm_PROTASH
         ' The record ends with a single CR LF. The Print calls above add no line break of their
         ' own.
         Print(1, vbCrLf)
+        Finally
         FileClose(1)
+        End Try
     End Sub
 End Class
