@@ -32,6 +32,8 @@ Partial Public Class frm_PROTASH
             If .EOF Then
                 create_report_file = False
                 .Close()
+                MyReportDoc.Close()
+                MyReportDoc.Dispose()
                 Exit Function
             End If
         End With
@@ -75,6 +77,9 @@ Partial Public Class frm_PROTASH
         MyReportDoc.SetDataSource(Rs_REP_PROTMAS)
         MyReportDoc.Refresh()
         MyReportDoc.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, Filename)
+        Rs_REP_PROTMAS.Close()
+        MyReportDoc.Close()
+        MyReportDoc.Dispose()
         create_report_file = True
     End Function
 #End Region 'create_report_file
@@ -93,6 +98,7 @@ Partial Public Class frm_PROTASH
             Exit Sub
         End If
         connPROTAS.BeginTrans()
+        Try
         With REC_OXH_SYMV
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenKeyset
@@ -108,12 +114,17 @@ Partial Public Class frm_PROTASH
                   & " ")
             If .EOF Then
                 .Close()
+                connPROTAS.RollbackTrans()
                 Exit Sub
             End If
             .Fields("ARITH_SYMV").Value = CDec(txtARITHSYMV.MyText.Trim)
             .Update()
             .Close()
         End With
+        Catch
+            connPROTAS.RollbackTrans()
+            Throw
+        End Try
         connPROTAS.CommitTrans()
         MessageBox.Show("Ο Αριθμός Συμβολαίου αποθηκεύτηκε επιτυχώς!", "ΕΠΙΤΥΧΗΣ ΑΠΟΘΗΚΕΥΣΗ ΑΡΙΘΜΟΥ ΣΥΜΒΟΛΑΙΟΥ", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -128,7 +139,6 @@ Partial Public Class frm_PROTASH
     End Sub
     Private Function Validate_CAR_ASF_HM_ENARKS() As Boolean
         Dim my_new_duration As Short
-        Dim my_bm_year As Short
         Dim tmp_BMKEY As Long
         lblStatus.Text = ""
         If Not check_date(txt_CAR_ASF_HM_ENARKS.MyText) Then
@@ -156,13 +166,8 @@ Partial Public Class frm_PROTASH
             lblStatus.Text = "Ανύπαρκτη βαθμίδα BONUS/MALUS !"
             Return False
         End If
-        ' The bonus-malus anniversary is set 365 days after the start date. If the year reached
-        ' that way is divisible by 4, one more day is added.
-        txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(CTOS(txt_CAR_ASF_HM_ENARKS.MyText), 365))
-        my_bm_year = CShort(Val(Mid(CTOS(txt_CAR_ASF_HM_BM.MyText), 1, 4)))
-        If my_bm_year Mod 4 = 0 Then
-            txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(CTOS(txt_CAR_ASF_HM_BM.MyText), 1))
-        End If
+        ' The bonus-malus anniversary is the same date one year after the start.
+        txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add_With_Year(CTOS(txt_CAR_ASF_HM_ENARKS.MyText), 1))
         Validate_CAR_ASF_HM_ENARKS = True
         ' Cover arrangement and premium recalculation run only after every check above has passed.
         If chk_AUT_CALC.Checked = True Then
