@@ -30,11 +30,8 @@ Partial Public Class frm_PROTASH
                   "        AND   BASXRHA_KEY = " & asfalistras_key & "  ")
 
         End With
-        ' With no rows the handler leaves before touching the list. The previous coverages, tags
-        ' and amounts stay as they were, and no recalculation runs.
-        If Recordset.EOF Then
-            Recordset.Close() : Exit Sub
-        End If
+        ' With no rows the coverages of the previous use are still removed below, and none are
+        ' added.
         '------------------------------------------------------------------------
         If My_ASFYSAE <> 1029 Then
             '------------------------------------------------------------------------
@@ -73,7 +70,7 @@ UpdateFilt:
             ' Every surviving row is retagged before the new plan rows are added. Rows with a
             ' package code in column 4 become "1" and the rest become "2". This way only the rows
             ' appended below carry "0", and only they are removed on the next plan change.
-            If lvw_CAR_ASF_KALYPS.Items(count).SubItems(4).Text <> "" Then
+            If Trim(lvw_CAR_ASF_KALYPS.Items(count).SubItems(4).Text) <> "" Then
                 lvw_CAR_ASF_KALYPS.Items(count).Tag = "1"
             Else
                 lvw_CAR_ASF_KALYPS.Items(count).Tag = "2"
@@ -167,8 +164,8 @@ UpdateFilt:
     End Sub
 
     Private Sub lvw_CAR_ASF_KALYPS_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lvw_CAR_ASF_KALYPS.ItemCheck
-        ' ItemCheck is also raised when code sets Checked, as in plan loading, package clearing
-        ' and undoing a tick. Only changes made while the list holds focus go past this line.
+        ' ItemCheck is also raised when code sets Checked, as in plan loading and package
+        ' clearing. Only changes made while the list holds focus go past this line.
         If Me.ActiveControl.Name <> lvw_CAR_ASF_KALYPS.Name Then Exit Sub
         '----------------------------------------------------------------------------------------------------------------------------------------
         If e.NewValue = CheckState.Unchecked Then
@@ -239,14 +236,16 @@ UpdateFilt:
                                                    KODIKOS_PARTIDA, WARRANTY_VALUE, VALUE_GUARANTEE, WARRANTY_TYPE, USER_WARRANTY_TYPE)
                 KefalaioPaketo = NTKEFALAIO
                 '------------------------------------------------------------------------
+                KalypsMeKef = False
                 If KODIKOSKEFALAIOY = "1" Or KODIKOSKEFALAIOY = "3" Then KalypsMeKef = True
                 '------------------------------------------------------------------------
                 If KalypsMeKef = True Then
                     ' A coverage that needs capital cannot be ticked while the capital box is
-                    ' zero. The tick is undone and focus moves to the box.
+                    ' zero. The tick is undone and focus moves to the box. Mono applies a tick
+                    ' whatever NewValue holds, so the tick is also taken back after the event.
                     If txt_CAR_ASF_KEFAL.MyValue = 0 Then
                         MsgBox("Η ΚΑΛΥΨΗ ΕΧΕΙ ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ!", MsgBoxStyle.Information, "ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ!")
-                        lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False : txt_CAR_ASF_KEFAL.Focus() : Exit Sub
+                        e.NewValue = e.CurrentValue : BeginInvoke(New MethodInvoker(Sub() lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False)) : txt_CAR_ASF_KEFAL.Focus() : Exit Sub
                     End If
                 End If
                 '------------------------------------------------------------------------
@@ -254,7 +253,7 @@ UpdateFilt:
                 ' On failure the tick is undone. On success, column 2 receives the value returned
                 ' in ValidKefal, not the raw box value.
                 If Not ValidateASF_KEF(KEFALAIO, KODKAL, KEFALAIO_ORIO, ValidKefal) Then
-                    lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False : txt_CAR_ASF_KEFAL.Focus() : Exit Sub
+                    e.NewValue = e.CurrentValue : BeginInvoke(New MethodInvoker(Sub() lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False)) : txt_CAR_ASF_KEFAL.Focus() : Exit Sub
                 End If
                 lvw_CAR_ASF_KALYPS.Items(e.Index).SubItems(2).Text = number_format(ValidKefal, 0, 10, 1)
                 '------------------------------------------------------------------------
@@ -266,8 +265,7 @@ UpdateFilt:
             lvw_CAR_ASF_KALYPS.Items(e.Index).ForeColor = Color.Red
             lvw_CAR_ASF_KALYPS.Items(e.Index).SubItems(2).Text = ""
             lvw_CAR_ASF_KALYPS.Items(e.Index).SubItems(3).Text = number_format(0.0#, 2, 7, 1)
-            ' A single space reads as empty to the trimmed tests on this form. The untrimmed test
-            ' in the plan handler, however, counts it as filled and tags the row "1".
+            ' A single space reads as empty to the trimmed tests on this form.
             lvw_CAR_ASF_KALYPS.Items(e.Index).SubItems(4).Text = " "
         End If
         '----------------------------------------------------------------------------------------------------------------------------------------
