@@ -186,6 +186,8 @@ Partial Public Class frm_PROTASH
         ' both groups are found.
         intPos7 = -1
         intPos11 = -1
+        intPos2 = -1
+        intPos90 = -1
 
         ' Applies only when PROT_COMMON.My_ASFYSAE is 1093. It walks the checked covers in the
         ' same order as the arrays, so intN is each cover's array index. If several codes of one
@@ -223,8 +225,10 @@ Partial Public Class frm_PROTASH
             Next
             ' Moves the premium of cover 90 onto the row of cover 2 or 22 and zeroes it on cover
             ' 90. The total premium stays the same.
-            tmpASF_KALYPS(intPos2) = tmpASF_KALYPS(intPos2) + tmpASF_KALYPS(intPos90)
-            tmpASF_KALYPS(intPos90) = 0
+            If Not (intPos2 = -1) And Not (intPos90 = -1) Then
+                tmpASF_KALYPS(intPos2) = tmpASF_KALYPS(intPos2) + tmpASF_KALYPS(intPos90)
+                tmpASF_KALYPS(intPos90) = 0
+            End If
             ' Cover 11 takes the net amount of whichever of 7, 17, 107 or 117 was found.
             If Not (intPos7 = -1) And Not (intPos11 = -1) Then
                 tmpKATH_KALYPS(intPos11) = tmpKATH_KALYPS(intPos7)
