@@ -205,7 +205,7 @@ Partial Public Class frm_PROTASH
 		End If
 		
 		If Not validate_HM_ADEIAS() Then
-			txt_PEL_HMGEN.Focus()
+			txt_PEL_HM_ADEIAS.Focus()
 			Exit Sub
 		End If
 		
@@ -300,6 +300,7 @@ Partial Public Class frm_PROTASH
 			End If
 			
 			' KYB, IPPOI and THESEIS must hold numbers, or CDec throws.
+			Try
 			RST.Fields("PEL_CIF").Value = CDec(txt_PEL_CIF.MyText)
 			RST.Fields("PEL_ARITH_KYKL").Value = COLLATING_SEQUENCE.MAZEMA_STRING(txt_CAR_ASF_ARITH_KYKL.MyText)
 			RST.Fields("PEL_KYB").Value = CDec(txt_CAR_ASF_KYB.MyText)
@@ -312,8 +313,20 @@ Partial Public Class frm_PROTASH
 			RST.Fields("PEL_XROMA").Value = CDec(Trim(Mid(cmb_CAR_ASF_XROMA.Items(cmb_CAR_ASF_XROMA.SelectedIndex), 41, 10)))
 			
 			RST.Update()
+			Catch ex As Exception
+				If RST.EditMode <> ADODB.EditModeEnum.adEditNone Then
+					RST.CancelUpdate()
+				End If
+				RST.Close()
+				RST = Nothing
+				connPROTAS.RollbackTrans()
+				MessageBox.Show(ex.Message, "ΣΤΟΙΧΕΙΑ ΟΧΗΜΑΤΟΣ ΠΕΛΑΤΗ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+				Exit Sub
+			End Try
 			RST.Close()
 			RST = Nothing
+		Else
+			FIRSTRST.Close()
 		End If
 		connPROTAS.CommitTrans()
 		MessageBox.Show("Ο Πελάτης και τα στοιχεία οχήματος αποθηκεύτηκαν επιτυχώς!", "ΣΤΟΙΧΕΙΑ ΠΕΛΑΤΗ-ΟΧΗΜΑΤΟΣ", MessageBoxButtons.OK, MessageBoxIcon.Information)
