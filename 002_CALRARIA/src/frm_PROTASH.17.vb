@@ -198,6 +198,7 @@ Partial Public Class frm_PROTASH
                 frmSubFormTPELOXHM = New frmTPELOXHM()
                 Answer = MessageBox.Show("Ο Πελάτης έχει παραπάνω από ένα οχήματα θέλετε να επιλέξετε ποιό όχημα θα χρησιμοποιήσετε;", "OXHMATA ΠΕΛΑΤΗ", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If Answer = DialogResult.No Then
+                    frmSubFormTPELOXHM.Dispose()
                     .Close()
                     Exit Sub
                 End If
@@ -205,6 +206,7 @@ Partial Public Class frm_PROTASH
                 varClipboard = Microsoft.VisualBasic.Trim(txt_PEL_CIF.MyText)
                 'Emfanise th forma
                 frmSubFormTPELOXHM.ShowDialog()
+                frmSubFormTPELOXHM.Dispose()
 
                 ' A non-empty varClipboard after the dialog is taken to mean that a vehicle was
                 ' chosen. The chosen vehicle's fields are then read from TracePelOxhm.
@@ -225,6 +227,8 @@ Partial Public Class frm_PROTASH
                     ' varClipboard is cleared so a later lookup dialog does not start from this
                     ' customer number.
                     varClipboard = ""
+                Else
+                    .Close()
                 End If
             End If
         End With
