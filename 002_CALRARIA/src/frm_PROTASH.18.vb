@@ -247,6 +247,7 @@ Partial Public Class frm_PROTASH
 			Call SetDuplKal_ArrayElement(Kal_Key, tmpKalIDX, IsChecked)
 			
 		Next 
+		If DuplKalInList Is Nothing Then Exit Sub
 		ListDeletionsCount = 0
 continue_listing: 
 		
@@ -254,12 +255,11 @@ continue_listing:
 		For ListPosition = 0 To UBound(DuplKalInList)
 			
 			If DuplKalInList(ListPosition).Kal_Count > 1 Then
-				' The count is set to 1 before the restart, so this code is not removed again on
-				' the next pass.
-				DuplKalInList(ListPosition).Kal_Count = 1
-				' Kal_Position holds the last row seen with this code. The index is shifted down
-				' by the number of rows already removed so that it points into the shortened list.
-				lvw_CAR_ASF_KALYPS.Items.RemoveAt(DuplKalInList(ListPosition).Kal_Position - ListDeletionsCount)
+				' The count is lowered by one before the restart, so this code is removed again
+				' only while more than one row with it remains.
+				DuplKalInList(ListPosition).Kal_Count = DuplKalInList(ListPosition).Kal_Count - 1
+				' The last row still in the list with this code is removed.
+				lvw_CAR_ASF_KALYPS.Items.RemoveAt(FindLastKalRow(DuplKalInList(ListPosition).Kal_Key))
 				ListDeletionsCount = ListDeletionsCount + 1
 				' The scan restarts from the first entry after every removal.
 				GoTo continue_listing
@@ -267,6 +267,16 @@ continue_listing:
 			
 		Next 
 	End Sub
+	
+	Private Function FindLastKalRow(ByVal Kal_Key As Short) As Short
+		Dim RowIdx As Short
+		For RowIdx = lvw_CAR_ASF_KALYPS.Items.Count - 1 To 0 Step -1
+			If CShort(CDec(lvw_CAR_ASF_KALYPS.Items.Item(RowIdx).Text.Trim)) = Kal_Key Then
+				Return RowIdx
+			End If
+		Next
+		Return -1
+	End Function
 	
 	''' <summary>
 	''' Adds one list row to DuplKalInList. Rows with the same code share one entry: its count goes
