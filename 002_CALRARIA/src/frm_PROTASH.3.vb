@@ -63,7 +63,7 @@ Partial Public Class frm_PROTASH
 		Me.Label1.Text = "Όνομα"
 		Me.txt_PEL_THLEF.Alignment = System.Windows.Forms.HorizontalAlignment.Left
 		Me.txt_PEL_THLEF.Appearance = System.Windows.Forms.BorderStyle.Fixed3D
-		Me.txt_PEL_THLEF.CharAccept = PACONTROLS.txtMyString.CharactersAllowed.ONLY_LETTERS_AND_SPACE_STRING
+		Me.txt_PEL_THLEF.CharAccept = PACONTROLS.txtMyString.CharactersAllowed.TOTAL_CHARS
 		Me.txt_PEL_THLEF.F4Zoom = False
 		Me.txt_PEL_THLEF.F8F4Zoom = False
 		Me.txt_PEL_THLEF.FocusColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
@@ -178,7 +178,7 @@ Partial Public Class frm_PROTASH
 		Me.Label2.Text = "Πόλη"
 		Me.txt_PEL_ARI_DIPLOM.Alignment = System.Windows.Forms.HorizontalAlignment.Left
 		Me.txt_PEL_ARI_DIPLOM.Appearance = System.Windows.Forms.BorderStyle.Fixed3D
-		Me.txt_PEL_ARI_DIPLOM.CharAccept = PACONTROLS.txtMyString.CharactersAllowed.ONLY_LETTERS_AND_SPACE_STRING
+		Me.txt_PEL_ARI_DIPLOM.CharAccept = PACONTROLS.txtMyString.CharactersAllowed.txtMyNONE
 		Me.txt_PEL_ARI_DIPLOM.F4Zoom = False
 		Me.txt_PEL_ARI_DIPLOM.F8F4Zoom = False
 		Me.txt_PEL_ARI_DIPLOM.FocusColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
