@@ -565,7 +565,7 @@ Partial Class frm_PROTASH
         '
         Me.txt_ODHG1_ARI_DIPLOM.Alignment = System.Windows.Forms.HorizontalAlignment.Left
         Me.txt_ODHG1_ARI_DIPLOM.Appearance = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.txt_ODHG1_ARI_DIPLOM.CharAccept = PACONTROLS.txtMyString.CharactersAllowed.NO_NUMS
+        Me.txt_ODHG1_ARI_DIPLOM.CharAccept = PACONTROLS.txtMyString.CharactersAllowed.txtMyNONE
         Me.txt_ODHG1_ARI_DIPLOM.F4Zoom = False
         Me.txt_ODHG1_ARI_DIPLOM.F8F4Zoom = False
         Me.txt_ODHG1_ARI_DIPLOM.FocusColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
