@@ -170,8 +170,8 @@ Partial Public Class frm_PROTASH
             cmb_CAR_ASF_XROMA.SelectedIndex = SyntomhValues.XROMA_INDEX
             chk_CAR_ASF_ADASM.Checked = SyntomhValues.ADASM
             txt_CAR_ASF_KEFAL.MyValue = SyntomhValues.ASF_KEFALAIO
-            ' The kept index is applied only while the combo is visible.
-            If cmbMETAV_DIKEO.Visible Then cmbMETAV_DIKEO.SelectedIndex = SyntomhValues.DIKEO_INDEX
+            ' The kept index is applied only when the combo holds an item at that index.
+            If cmbMETAV_DIKEO.Items.Count > SyntomhValues.DIKEO_INDEX Then cmbMETAV_DIKEO.SelectedIndex = SyntomhValues.DIKEO_INDEX
             chk_CAR_ASF_PAKET.Checked = SyntomhValues.PAKET_SELECTED
             ' The package index is restored only if a package was selected.
             If chk_CAR_ASF_PAKET.Checked = True Then
