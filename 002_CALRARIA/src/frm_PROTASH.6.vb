@@ -19,6 +19,7 @@ Partial Public Class frm_PROTASH
         Dim rsASF As New ADODB.Recordset
 
         frm_TPROTASH1.ShowDialog()
+        frm_TPROTASH1.Dispose()
 
         ' Focus is moved off the coverage list before its items, checks and colours are rewritten.
         If Me.ActiveControl.Name = lvw_CAR_ASF_KALYPS.Name Then
@@ -28,8 +29,8 @@ Partial Public Class frm_PROTASH
         ' A blank varClipboard after the dialog closes means no proposal was chosen, and nothing
         ' on the form is changed.
         If Trim(varClipboard) = "" Then Exit Sub
-        ' This flag is set only once a selection exists and is cleared on the last lines of this
-        ' handler. It stays True for the whole reload.
+        ' This flag is set only once a selection exists and is cleared before this handler
+        ' returns. It stays True for the whole reload.
         EventWasRaisedByLoadDetails = True
 
         Dim sPERIGRAFH As String
@@ -64,6 +65,8 @@ Partial Public Class frm_PROTASH
             ' discounts or surcharges are loaded.
             If .EOF Then
                 .Close()
+                EventWasRaisedByLoadDetails = False
+                varClipboard = ""
                 Exit Sub
             End If
 
@@ -449,6 +452,7 @@ Partial Public Class frm_PROTASH
             Loop
             Call Arrange_Epivarinseis()
         End With
+        rsASF.Close()
 
         ' This runs only after all three lists have been rebuilt from the stored proposal.
         Call Eliminate_Duplicate_Kalypseis()
