@@ -53,6 +53,7 @@ Partial Public Class frm_PROTASH
         ' The transaction opens before the highest PROSF_ID is read, so the read, the master row
         ' and every detail line commit together at 325. Cancel at 91 rolls them back.
         connPROTAS.BeginTrans()
+        Try
         With rsPROTID
             ' The first row in descending PROSF_ID order has the highest number in use, and a new
             ' number is that value plus one. For example, if the highest is 41, the new proposal
@@ -94,6 +95,7 @@ Partial Public Class frm_PROTASH
                 If X = Windows.Forms.DialogResult.Cancel Then
                     connPROTAS.RollbackTrans()
                     rsPROTID.Close()
+                    ProceedWithEmail = False
                     Exit Sub
                 ElseIf X = Windows.Forms.DialogResult.Yes Then
                     'ΑΝΟΙΓΟΥΜΕ ΤΗΝ ΠΕΡΙΠΤΩΣΗ ΓΙΑ ΑΛΛΑΓΕΣ
@@ -351,6 +353,15 @@ Partial Public Class frm_PROTASH
                 End With
             End If
         Next CAR_INDX
+        Catch
+            If (rsPROTID.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                If rsPROTID.EditMode <> ADODB.EditModeEnum.adEditNone Then rsPROTID.CancelUpdate()
+                rsPROTID.Close()
+            End If
+            connPROTAS.RollbackTrans()
+            ProceedWithEmail = False
+            Throw
+        End Try
         ' The commit comes only after the master row and all three detail lists are written.
         connPROTAS.CommitTrans()
         '
