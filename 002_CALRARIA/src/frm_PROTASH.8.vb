@@ -47,6 +47,7 @@ Partial Public Class frm_PROTASH
 		' The deletes and all inserts share this transaction, so the report tables change together
 		' only at CommitTrans.
 		connSERVER.BeginTrans()
+		Try
 		
 		' A DELETE returns no rows. The SELECT TOP 1 that follows only opens an updatable
 		' recordset to add rows to, so after the delete EOF is always true.
@@ -313,6 +314,14 @@ Partial Public Class frm_PROTASH
 		Next 
 		
 		connSERVER.CommitTrans()
+		Catch
+			If (Rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+				If Rs.EditMode <> ADODB.EditModeEnum.adEditNone Then Rs.CancelUpdate()
+				Rs.Close()
+			End If
+			connSERVER.RollbackTrans()
+			Throw
+		End Try
 		
 		' Rs is still open on REP_PROTEKPEPI and is closed after the commit.
 		Rs.Close()
