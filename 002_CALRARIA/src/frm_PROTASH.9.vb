@@ -160,6 +160,7 @@ Partial Public Class frm_PROTASH
 
             Try
                 .Update()
+                .Close()
 
             Catch ex As Exception
 
