@@ -23,6 +23,7 @@ Partial Public Class frm_PROTASH_NEW
         ' widths alone define the layout. Output mode replaces any existing file, and file number
         ' 1 must not already be open.
         FileOpen(1, Filename, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+        Try
 
 
         '...Grapse pedio A.M.asfalisis metaforas 
@@ -65,17 +66,19 @@ Partial Public Class frm_PROTASH_NEW
         Print(1, STRING_FUNCTIONS.str_size(Mid(txt_ODHG1_ONOM.MyText, 1, 15), 15))
         Print(1, STRING_FUNCTIONS.str_size(Mid(txt_ODHG1_PATRON.MyText, 1, 15), 5))
 
-        ' Index 0 to 2 must be selected here. Any other index writes nothing, which moves every
-        ' later field one position to the left.
+        ' Index 0 to 2 writes its code here. Any other index, including no selection, writes a
+        ' single space.
         If cmb_ODHG1_FYLO.SelectedIndex = 0 Then
             Print(1, "2")
         ElseIf cmb_ODHG1_FYLO.SelectedIndex = 1 Then
             Print(1, "0")
         ElseIf cmb_ODHG1_FYLO.SelectedIndex = 2 Then
             Print(1, "1")
+        Else
+            Print(1, Space(1))
         End If
 
-        ' Index 0 to 4 must be selected, or the field is omitted and later fields shift.
+        ' Index 0 to 4 writes its code. Any other index writes a single space.
         If cmb_ODHG1_OIK_KATAST.SelectedIndex = 0 Then
             Print(1, "0")
         ElseIf cmb_ODHG1_OIK_KATAST.SelectedIndex = 1 Then
@@ -86,15 +89,19 @@ Partial Public Class frm_PROTASH_NEW
             Print(1, "3")
         ElseIf cmb_ODHG1_OIK_KATAST.SelectedIndex = 4 Then
             Print(1, "4")
+        Else
+            Print(1, Space(1))
         End If
 
-        ' Index 0 to 2 must be selected. Indexes 0 and 1 both export 0.
+        ' Indexes 0 and 1 both export 0, index 2 exports 1, any other index a single space.
         If cmb_ODHG1_CODE_TEKN.SelectedIndex = 0 Then
             Print(1, "0")
         ElseIf cmb_ODHG1_CODE_TEKN.SelectedIndex = 1 Then
             Print(1, "0")
         ElseIf cmb_ODHG1_CODE_TEKN.SelectedIndex = 2 Then
             Print(1, "1")
+        Else
+            Print(1, Space(1))
         End If
 
         Print(1, STRING_FUNCTIONS.str_size(Mid(txt_PEL_ODOS.MyText, 1, 27), 27))
@@ -141,7 +148,7 @@ Partial Public Class frm_PROTASH_NEW
         Print(1, STRZERO(CDec(Trim(Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 101, 10))), 3))
         ' The description is taken from characters 5 to 100 of the item, trimmed, then cut to 14
         ' characters.
-        Print(1, STRING_FUNCTIONS.str_size(Mid(Trim(Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 5, 96)), 14), 14))
+        Print(1, STRING_FUNCTIONS.str_size(Mid(Trim(Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 5, 96)), 1, 14), 14))
         If chk_CAR_ASF_ADASM.Checked Then
             Print(1, "1")
         Else
@@ -219,8 +226,8 @@ Partial Public Class frm_PROTASH_NEW
         End If
 
         '...Kostos Vasikou autokinitou
-        tmpLine = Replace(STRZERO(txt_CAR_ASF_COMM_VALUE.MyValue.ToString.Trim, 4), ".", "")
-        tmpLine = Replace(STRZERO(txt_CAR_ASF_COMM_VALUE.MyValue.ToString.Trim, 7), ",", "")
+        tmpLine = Replace(STRZERO(txt_CAR_ASF_COMM_VALUE.MyValue.ToString.Trim, 7), ".", "")
+        tmpLine = Replace(tmpLine, ",", "")
         ' The vehicle value takes a 7-character field with separators removed.
         Print(1, STRZERO(tmpLine, 7))
 
@@ -417,6 +424,8 @@ Partial Public Class frm_PROTASH_NEW
         Print(1, vbCrLf)
         ' The vbCrLf printed just before this ends the single record, since no earlier Print added
         ' a line break.
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
     End Sub
 End Class
