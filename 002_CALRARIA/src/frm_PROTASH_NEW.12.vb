@@ -80,6 +80,9 @@ Partial Public Class frm_PROTASH_NEW
             .Refresh()
             .ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, Filename)
             create_report_file = True
+            rs.Close()
+            .Close()
+            .Dispose()
         End With
 
 
@@ -104,6 +107,7 @@ Partial Public Class frm_PROTASH_NEW
         End If
         '
         connPROTAS.BeginTrans()
+        Try
         With rs
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenKeyset
@@ -118,6 +122,7 @@ Partial Public Class frm_PROTASH_NEW
                   "   PROT_ID  = " & CDec(lblPROTID.Text) & " ")
             If .EOF Then
                 .Close()
+                connPROTAS.RollbackTrans()
                 Exit Sub
             End If
             '
@@ -126,6 +131,10 @@ Partial Public Class frm_PROTASH_NEW
             .Close()
 
         End With
+        Catch
+            connPROTAS.RollbackTrans()
+            Throw
+        End Try
         ' The commit is reached only after Update has run on the found row.
         connPROTAS.CommitTrans()
         MessageBox.Show("Ο Αριθμός Συμβολαίου αποθηκεύτηκε επιτυχώς!", "ΕΠΙΤΥΧΗΣ ΑΠΟΘΗΚΕΥΣΗ ΑΡΙΘΜΟΥ ΣΥΜΒΟΛΑΙΟΥ", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -183,13 +192,8 @@ Partial Public Class frm_PROTASH_NEW
                 Validate_CAR_ASF_HM_ENARKS = False
                 Exit Function
             Else
-                ' The bonus/malus anniversary is the start plus 365 days. One more day is added
-                ' when the resulting year divides by 4.
-                txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(CTOS(txt_CAR_ASF_HM_ENARKS.MyText), 365))
-                Dim iTMP As Short = Val(Mid(CTOS(txt_CAR_ASF_HM_BM.MyText), 1, 4))
-                If iTMP Mod 4 = 0 Then
-                    txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(CTOS(txt_CAR_ASF_HM_BM.MyText), 1))
-                End If
+                ' The bonus/malus anniversary is the same date one year after the start.
+                txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add_With_Year(CTOS(txt_CAR_ASF_HM_ENARKS.MyText), 1))
                 Validate_CAR_ASF_HM_ENARKS = True
                 ' The capital and premium fields are recalculated only when automatic calculation
                 ' is ticked.
