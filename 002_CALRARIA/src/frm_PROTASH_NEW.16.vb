@@ -384,11 +384,10 @@ Partial Public Class frm_PROTASH_NEW
 								'ΥΠΕΝΘΥΜΙΣΗ ΑΛΛΗΛΕΝΔΕΤΩΝ ΚΑΛΥΨΕΩΝ
 								
 								MsgBox("ΥΠΕΝΘΥΜΙΣΗ: " & vbCrLf & "Η Κάλυψη " & lvw_CAR_ASF_KALYPS.Items(i).Text & "-" & lvw_CAR_ASF_KALYPS.Items(i).SubItems(1).Text & " πρέπει να συμπεριληφθεί μαζί ή με μία από τις Καλύψεις: " & κεφVal & vbCrLf & " (Η ΤΙΜΟΛΟΓΗΣΗ ΘΑ ΠΡΟΧΩΡΗΣΕΙ ΚΑΝΟΝΙΚΑ! )", MsgBoxStyle.OkOnly, "ΥΠΕΝΘΥΜΙΣΗ ΑΛΛΗΛΕΝΔΕΤΩΝ ΚΑΛΥΨΕΩΝ")
-								' The bound-cover reminder does not stop pricing. The function
-								' returns True here, and the checks below are not reached for this
-								' call.
-								Validations_ForTimologisi = True
-								Exit Function
+								' The bound-cover reminder does not stop pricing. It is shown once
+								' for this cover, and the checks below still run.
+								ii = UBound(bas_kalypsh1)
+								Exit For
 							End If
 						Next 
 					Next 
