@@ -186,9 +186,9 @@ Partial Public Class frm_PROTASH_NEW
             Exit Function
         End If
 
-        Dim index_asf_uper As Short
+        Dim index_asf_uper As Short = -1
         Dim index_asf_uper_eidiko As Short = -1
-        Dim jj As Short
+        Dim jj As Short = -1
         j = -1
         ' Only for this value of My_ASFYSAE, the insured value of coverage 90 is folded into the
         ' row of coverage 2 or 22. The net premium of coverage 7, 17, 107 or 117 is then copied
@@ -196,38 +196,42 @@ Partial Public Class frm_PROTASH_NEW
         ' list order wins.
         If My_ASFYSAE = 1093 Then
             If Not IsNothing(ASFALIZOMENH_AJIA) Then
+                clcount = 0
                 For i = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
                     If lvw_CAR_ASF_KALYPS.Items(i).Checked Then
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 2 Then
-                            index_asf_uper = i
+                            index_asf_uper = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 22 Then
-                            index_asf_uper = i
+                            index_asf_uper = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 90 Then
-                            jj = i
+                            jj = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 7 Then
-                            index_asf_uper_eidiko = i
+                            index_asf_uper_eidiko = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 17 Then
-                            index_asf_uper_eidiko = i
+                            index_asf_uper_eidiko = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 107 Then
-                            index_asf_uper_eidiko = i
+                            index_asf_uper_eidiko = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 117 Then
-                            index_asf_uper_eidiko = i
+                            index_asf_uper_eidiko = clcount
                         End If
                         If CDec(lvw_CAR_ASF_KALYPS.Items(i).Text) = 11 Then
-                            j = i
+                            j = clcount
                         End If
+                        clcount = clcount + 1
                     End If
                 Next
                 ' The sum of insured values is unchanged: the combined amount shows on one row and
                 ' coverage 90's row shows zero.
-                ASFALIZOMENH_AJIA(index_asf_uper) = ASFALIZOMENH_AJIA(index_asf_uper) + ASFALIZOMENH_AJIA(jj)
-                ASFALIZOMENH_AJIA(jj) = 0
+                If index_asf_uper <> -1 And jj <> -1 Then
+                    ASFALIZOMENH_AJIA(index_asf_uper) = ASFALIZOMENH_AJIA(index_asf_uper) + ASFALIZOMENH_AJIA(jj)
+                    ASFALIZOMENH_AJIA(jj) = 0
+                End If
                 ' The premium is copied only when both a 7/17/107/117 row and an 11 row were
                 ' found; -1 marks "not found" for both.
                 If index_asf_uper_eidiko <> -1 And j <> -1 Then
