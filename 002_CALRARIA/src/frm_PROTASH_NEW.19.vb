@@ -215,9 +215,9 @@ Partial Public Class frm_PROTASH_NEW
 						End If
 
 					Next i
-					rs.Close()
 					varClipboard = ""
 				End If
+				rs.Close()
 			End If
 		End If
 
