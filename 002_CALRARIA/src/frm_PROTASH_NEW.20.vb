@@ -168,17 +168,17 @@ Partial Public Class frm_PROTASH_NEW
         Next Cnt_Kal_Pos
 
         iKalDupCtr = 0
+        If DuplKalInList Is Nothing Then Exit Sub
         Do
             For LastIx = 0 To UBound(DuplKalInList)
                 'check if at least one duplicate
                 If DuplKalInList(LastIx).Kal_Count > 1 Then
-                    ' Count drops to 1 after one removal, so each pass of the Do removes one row,
-                    ' and each key loses only the row at its recorded position.
-                    DuplKalInList(LastIx).Kal_Count = 1
-                    ' Each earlier removal shifts later rows up by one, so the stored index is
-                    ' reduced by the number of rows already removed in this call. For example,
-                    ' after two removals, an entry stored at position 7 is removed from index 5.
-                    lvw_CAR_ASF_KALYPS.Items.RemoveAt(DuplKalInList(LastIx).Kal_Position - iKalDupCtr)
+                    ' Count drops by one per removal, so each pass of the Do removes one row,
+                    ' and a key keeps losing rows until only one is left.
+                    DuplKalInList(LastIx).Kal_Count = DuplKalInList(LastIx).Kal_Count - 1
+                    ' The last row still carrying the key is located in the list as it stands
+                    ' now, so earlier removals do not affect which row is removed.
+                    lvw_CAR_ASF_KALYPS.Items.RemoveAt(Last_Kal_Row(DuplKalInList(LastIx).Kal_Key))
                     iKalDupCtr = iKalDupCtr + 1
                     Exit For
                 End If
@@ -190,6 +190,13 @@ Partial Public Class frm_PROTASH_NEW
             End If
         Loop
     End Sub
+    Private Function Last_Kal_Row(ByVal SkaKey As Short) As Short
+        Dim Ix As Short
+        For Ix = lvw_CAR_ASF_KALYPS.Items.Count() - 1 To 0 Step -1
+            If CShort(CDec(lvw_CAR_ASF_KALYPS.Items.Item(Ix).Text.Trim())) = SkaKey Then Return Ix
+        Next Ix
+        Return -1
+    End Function
     Private Sub SetDuplKal_ArrayElement(ByRef SkaKey As Short, ByRef ListPosition As Short, ByRef IsChecked As Boolean)
         Dim LastIx As Short
         Dim Ix As Short
