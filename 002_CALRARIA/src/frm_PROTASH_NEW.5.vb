@@ -232,8 +232,9 @@ Partial Public Class frm_PROTASH_NEW
 
                 chk_CAR_ASF_ADASM.Checked = .ADASM
                 txt_CAR_ASF_KEFAL.MyValue = .ASF_KEFALAIO
-                ' The transfer-of-right choice is restored only while its combo is shown.
-                If cmbMETAV_DIKEO.Visible Then
+                ' The transfer-of-right choice is restored only when its combo holds that item. The
+                ' combo is filled only when it is shown.
+                If cmbMETAV_DIKEO.Items.Count > .DIKEO_INDEX Then
                     cmbMETAV_DIKEO.SelectedIndex = .DIKEO_INDEX
                 End If
 
