@@ -22,10 +22,12 @@ Partial Public Class frm_PROTASH_NEW
         Dim J As Short
         Dim rs_PRW As ADODB.Recordset
         rs_PRW = New ADODB.Recordset
+        Try
 
         ' The picker is modal, so execution continues only after it closes. Its choice is read
         ' from varClipboard, not from the form object.
         frm_TPROTASH__Access.ShowDialog()
+        frm_TPROTASH__Access.Dispose()
 
 
         ' This runs even when the user picks nothing. If the coverage list has focus, focus moves
@@ -72,6 +74,7 @@ Partial Public Class frm_PROTASH_NEW
                 ' Closing here matters because the same Recordset object is reopened on every
                 ' later click.
                 .Close()
+                EventWasRaisedByLoadDetails = False
                 Exit Sub
             End If
 
@@ -499,11 +502,14 @@ Partial Public Class frm_PROTASH_NEW
         Call Eliminate_Duplicate_Kalypseis()
 
         ' This is reset only after all loading steps are done. The early exit on an empty header
-        ' leaves it as it was set above.
+        ' resets it before leaving.
         EventWasRaisedByLoadDetails = False
         ' Clearing this means a later click without a new choice in the picker stops at the blank
         ' check and does not reload the same proposal.
         varClipboard = ""
 
+        Finally
+            If rs_PRW.State <> ADODB.ObjectStateEnum.adStateClosed Then rs_PRW.Close()
+        End Try
     End Sub
 End Class
