@@ -86,6 +86,7 @@ Partial Public Class frm_PROTASH_NEW
         ' Everything from here to CommitTrans belongs to one transaction. The Cancel choice rolls
         ' it back.
         connPROTAS.BeginTrans()
+        Try
 
         ' This reads the highest PROSF_ID. An empty table gives 0, so the first new proposal gets
         ' 1. If the highest is 41, a new proposal gets 42.
@@ -132,6 +133,7 @@ Partial Public Class frm_PROTASH_NEW
             ' Only the max-id read has happened so far, so the rollback discards nothing the user
             ' entered.
             If myResult = System.Windows.Forms.DialogResult.Cancel Then ' 
+                ProceedWithEmail = False
                 connPROTAS.RollbackTrans()
                 rs.Close()
                 Exit Sub
@@ -406,6 +408,14 @@ Partial Public Class frm_PROTASH_NEW
 
 
         connPROTAS.CommitTrans()
+        Catch
+            If rs.State = ObjectStateEnum.adStateOpen Then
+                If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            connPROTAS.RollbackTrans()
+            Throw
+        End Try
 
         rs.Close()
         txt_TODAYS_DATE.MyText = STOC(Todays_Date) 'Με να δηλώσουμε ημερομηνία στον χρήστη!!
