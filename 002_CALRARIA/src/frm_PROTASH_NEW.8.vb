@@ -297,6 +297,7 @@ cnt_main_ser_po:
         SaveReportData()
         print_form = New frm_PRINT_PROTASH
         print_form.ShowDialog()
+        print_form.Dispose()
     End Sub
 
 End Class
