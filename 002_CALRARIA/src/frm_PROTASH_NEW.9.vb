@@ -34,6 +34,7 @@ Partial Public Class frm_PROTASH_NEW
 		
 		
 		connSERVER.BeginTrans()
+		Try
 		
 		
 		
@@ -349,7 +350,14 @@ Partial Public Class frm_PROTASH_NEW
 		Next 
 		
 		connSERVER.CommitTrans()
-		
+		Catch
+			If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+				If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+				rs.Close()
+			End If
+			connSERVER.RollbackTrans()
+			Throw
+		End Try
 		
 		rs.Close()
 	End Sub
