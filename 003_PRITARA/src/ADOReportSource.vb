@@ -28,47 +28,50 @@ Public Class ADOReportSource
         Dim fieldTypes(rsADO.Fields.Count - 1) As System.Type
         Dim i As Integer
         For i = 0 To fieldTypes.Length - 1
-            Dim t As Object
+            Dim t As Object = Nothing
             Select Case rsADO.Fields(i).Type
                 Case ADODB.DataTypeEnum.adBigInt
-                    t = System.Type.GetType("Long")
+                    t = GetType(Long)
                 Case ADODB.DataTypeEnum.adBoolean
-                    t = System.Type.GetType("Boolean")
-                Case ADODB.DataTypeEnum.adBSTR
-                Case ADODB.DataTypeEnum.adLongVarChar
-                Case ADODB.DataTypeEnum.adLongVarWChar
-                    t = System.Type.GetType("String")
+                    t = GetType(Boolean)
+                Case ADODB.DataTypeEnum.adBSTR, _
+                     ADODB.DataTypeEnum.adLongVarChar, _
+                     ADODB.DataTypeEnum.adLongVarWChar, _
+                     ADODB.DataTypeEnum.adVarChar, _
+                     ADODB.DataTypeEnum.adVarWChar, _
+                     ADODB.DataTypeEnum.adWChar
+                    t = GetType(String)
                 Case ADODB.DataTypeEnum.adChar
-                    t = System.Type.GetType("Char")
-                Case ADODB.DataTypeEnum.adCurrency
-                Case ADODB.DataTypeEnum.adDecimal
-                Case ADODB.DataTypeEnum.adNumeric
-                    t = System.Type.GetType("Decimal")
-                Case ADODB.DataTypeEnum.adDate
-                Case ADODB.DataTypeEnum.adDBDate
-                Case ADODB.DataTypeEnum.adDBTime
-                Case ADODB.DataTypeEnum.adDBTimeStamp
-                Case ADODB.DataTypeEnum.adFileTime
-                    t = System.Type.GetType("DateTime")
+                    t = GetType(Char)
+                Case ADODB.DataTypeEnum.adCurrency, _
+                     ADODB.DataTypeEnum.adDecimal, _
+                     ADODB.DataTypeEnum.adNumeric
+                    t = GetType(Decimal)
+                Case ADODB.DataTypeEnum.adDate, _
+                     ADODB.DataTypeEnum.adDBDate, _
+                     ADODB.DataTypeEnum.adDBTime, _
+                     ADODB.DataTypeEnum.adDBTimeStamp, _
+                     ADODB.DataTypeEnum.adFileTime
+                    t = GetType(DateTime)
                 Case ADODB.DataTypeEnum.adDouble
-                    t = System.Type.GetType("Double")
+                    t = GetType(Double)
                 Case ADODB.DataTypeEnum.adInteger
-                    t = System.Type.GetType("Integer")
+                    t = GetType(Integer)
                 Case ADODB.DataTypeEnum.adLongVarBinary
-                    t = System.Type.GetType("Byte[]")
+                    t = GetType(Byte())
                 Case ADODB.DataTypeEnum.adSingle
-                    t = System.Type.GetType("Float")
+                    t = GetType(Single)
                 Case ADODB.DataTypeEnum.adSmallInt
-                    t = System.Type.GetType("Short")
-                Case ADODB.DataTypeEnum.adUnsignedTinyInt
-                Case ADODB.DataTypeEnum.adTinyInt
-                    t = System.Type.GetType("Byte")
+                    t = GetType(Short)
+                Case ADODB.DataTypeEnum.adUnsignedTinyInt, _
+                     ADODB.DataTypeEnum.adTinyInt
+                    t = GetType(Byte)
                 Case ADODB.DataTypeEnum.adUnsignedBigInt
-                    t = System.Type.GetType("ULong")
+                    t = GetType(ULong)
                 Case ADODB.DataTypeEnum.adUnsignedInt
-                    t = System.Type.GetType("UInt32")
+                    t = GetType(UInteger)
                 Case ADODB.DataTypeEnum.adUnsignedSmallInt
-                    t = System.Type.GetType("UShort")
+                    t = GetType(UShort)
             End Select
             fieldTypes(i) = t
         Next
@@ -110,8 +113,10 @@ Public Class ADOReportSource
     Public Sub SetBookmark(ByVal bkmk As Integer) Implements IC1ReportRecordset.SetBookmark
         ' Moving past the last record positions at EOF, so a -1 saved at BOF comes back as EOF.
         If bkmk = -1 Then
-            rsADO.MoveLast()
-            rsADO.MoveNext()
+            If Not (rsADO.BOF And rsADO.EOF) Then
+                rsADO.MoveLast()
+                rsADO.MoveNext()
+            End If
         Else
             rsADO.Bookmark = CDbl(bkmk)
         End If
