@@ -51,6 +51,7 @@ Public Class PRITARA_CLASS
         Else
             ModalForm = True
             FRM02.ShowDialog()
+            FRM02.Dispose()
             ' Hand back the clipboard text, then clear it so the next modal call does not return
             ' stale text.
             parClipboard = varClipboard
@@ -133,6 +134,7 @@ Public Class PRITARA_CLASS
         Else
             ModalForm = True
             FRM02.ShowDialog()
+            FRM02.Dispose()
             parClipboard = varClipboard
             varClipboard = ""
         End If
