@@ -12,6 +12,7 @@ Partial Public Class frm_PROTASH_NEW
         ' end, so the whole proposal is one record, and every field's position depends on the
         ' widths of the fields before it.
         FileOpen(1, Filename, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+        Try
 
         ' Each field has a fixed width. Changing a width, or adding or removing a Print, shifts
         ' every later field the insurer reads.
@@ -71,7 +72,7 @@ Partial Public Class frm_PROTASH_NEW
         ' The usage combo item holds the usage code in characters 101-110 and the vehicle
         ' description in characters 5-100. The description is cut to 14 characters.
         Print(1, STRZERO(CDec(Trim(Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 101, 10))), 3, ""))  ' kodikos xrhsis
-        Print(1, str_size(Mid(Trim(Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 5, 96)), 14), 14)) ' eidos ochimatos
+        Print(1, str_size(Mid(Trim(Mid(cmb_CAR_ASF_XRH_KEY.Items(cmb_CAR_ASF_XRH_KEY.SelectedIndex), 5, 96)), 1, 14), 14)) ' eidos ochimatos
         Print(1, "0") ' mhkos ochimatos
         If txt_CAR_ASF_IPPOI.MyText.Trim = "" Then
             Print(1, STRZERO(0, 5, ""))  ' hppoi
@@ -135,7 +136,7 @@ Partial Public Class frm_PROTASH_NEW
         Dim mstr As String
 
         mstr = Replace(STRZERO(txt_CAR_ASF_COMM_VALUE.MyValue.ToString.Trim, 4, ""), ".", "")
-        mstr = Replace(STRZERO(txt_CAR_ASF_COMM_VALUE.MyValue.ToString.Trim, 7, ""), ",", "")
+        mstr = Replace(Replace(STRZERO(txt_CAR_ASF_COMM_VALUE.MyValue.ToString.Trim, 7, ""), ".", ""), ",", "")
         Print(1, STRZERO(CLng(mstr), 7, ""))
 
         ' The rate is scaled to hundredths for the 4-digit field, for example 12.5 gives 1250. It
@@ -143,13 +144,13 @@ Partial Public Class frm_PROTASH_NEW
         ' code.
         tmpILIKIA_POS *= 100
         mstr = Replace(STRZERO(CDec(tmpILIKIA_POS), 4, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpILIKIA_POS), 4, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 4, ""))
         tmpILIKIA_POS /= 100
 
         tmpETHDIPL_POS *= 100
         mstr = Replace(STRZERO(CDec(tmpETHDIPL_POS), 4, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpETHDIPL_POS), 4, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 4, ""))
         tmpETHDIPL_POS /= 100
 
@@ -163,7 +164,7 @@ Partial Public Class frm_PROTASH_NEW
                 b = CDec(lvw_CAR_ASF_EPIVAR.Items(ll).SubItems.Item(2).Text.Trim)
                 b *= 100
                 mstr = Replace(STRZERO(CDec(b), 4, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 4, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 4, ""))
                 Exit For
             End If
@@ -182,7 +183,7 @@ Partial Public Class frm_PROTASH_NEW
                 b = CDec(lvw_CAR_ASF_EPIVAR.Items(ll).SubItems.Item(2).Text.Trim)
                 b *= 100
                 mstr = Replace(STRZERO(CDec(b), 4, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 4, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 4, ""))
                 Exit For
             End If
@@ -198,7 +199,7 @@ Partial Public Class frm_PROTASH_NEW
                 b = CDec(lvw_CAR_ASF_EPIVAR.Items(ll).SubItems.Item(2).Text.Trim)
                 b *= 100
                 mstr = Replace(STRZERO(CDec(b), 4, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 4, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 4, ""))
                 Exit For
             End If
@@ -213,7 +214,7 @@ Partial Public Class frm_PROTASH_NEW
                 b = CDec(lvw_CAR_ASF_EPIVAR.Items(ll).SubItems.Item(2).Text.Trim)
                 b *= 100
                 mstr = Replace(STRZERO(CDec(b), 4, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 4, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 4, ""))
                 Exit For
             End If
@@ -235,7 +236,7 @@ Partial Public Class frm_PROTASH_NEW
                 b = CDec(lvw_CAR_ASF_EKPTOS.Items(ll).SubItems.Item(2).Text.Trim)
                 b *= 100
                 mstr = Replace(STRZERO(CDec(b), 4, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 4, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 4, ""))
                 Exit For
             End If
@@ -250,7 +251,7 @@ Partial Public Class frm_PROTASH_NEW
                 b = CDec(lvw_CAR_ASF_EKPTOS.Items(ll).SubItems.Item(2).Text.Trim)
                 b *= 100
                 mstr = Replace(STRZERO(CDec(b), 4, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 4, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 4, ""))
                 Exit For
             End If
@@ -267,28 +268,28 @@ Partial Public Class frm_PROTASH_NEW
         Print(1, STRZERO(0, 4, ""))
         ' Each total takes an 11-digit field.
         mstr = Replace(STRZERO(CDec(tmpTOTAL_KATH), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_KATH), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_DIKEO), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_DIKEO), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_FKE_DEKA), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_FKE_DEKA), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_FKE_EIKOSI), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_FKE_EIKOSI), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_TEOAY), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_TEOAY), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_EPIKU), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_EPIKU), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_XARTO), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_XARTO), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         mstr = Replace(STRZERO(CDec(tmpTOTAL_OLIKA), 11, ""), ".", "")
-        mstr = Replace(STRZERO(CDec(tmpTOTAL_OLIKA), 11, ""), ",", "")
+        mstr = Replace(mstr, ",", "")
         Print(1, STRZERO(CLng(mstr), 11, ""))
         Print(1, Space(62)) 'KENO
         ' The count is taken from the checked covers in lvw_CAR_ASF_KALYPS. The cover rows that
@@ -312,15 +313,15 @@ Partial Public Class frm_PROTASH_NEW
                 ' written as 025.
                 b *= 10
                 mstr = Replace(STRZERO(CDec(b), 3, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 3, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 3, ""))
                 b = CDec(Trim(lvw_CAR_ASF_ANAL.Items(ll).SubItems.Item(5).Text))
                 b *= 10
                 mstr = Replace(STRZERO(CDec(b), 3, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(b), 3, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 3, ""))
                 mstr = Replace(STRZERO(CDec(Trim(lvw_CAR_ASF_ANAL.Items(ll).SubItems.Item(6).Text)), 9, ""), ".", "")
-                mstr = Replace(STRZERO(CDec(Trim(lvw_CAR_ASF_ANAL.Items(ll).SubItems.Item(6).Text)), 9, ""), ",", "")
+                mstr = Replace(mstr, ",", "")
                 Print(1, STRZERO(CLng(mstr), 9, ""))
                 ' Five blanks close each cover record.
                 Print(1, Space(5))
@@ -328,6 +329,8 @@ Partial Public Class frm_PROTASH_NEW
         Next
         ' The only line break in the file ends the single record.
         Print(1, vbCrLf)
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
     End Sub
 End Class
