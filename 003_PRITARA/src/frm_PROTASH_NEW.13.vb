@@ -68,7 +68,8 @@ Partial Public Class frm_PROTASH_NEW
                                     MsgBox("ΥΠΕΝΘΥΜΙΣΗ: " & vbCrLf & "Η Κάλυψη " & lvw_CAR_ASF_KALYPS.Items(i).Text & "-" & lvw_CAR_ASF_KALYPS.Items(i).SubItems(1).Text & _
                                            " πρέπει να συμπεριληφθεί μαζί ή με μία από τις Καλύψεις: " & VKalyp_BindedForCheck & vbCrLf & _
                                            " (Η ΤΙΜΟΛΟΓΗΣΗ ΘΑ ΠΡΟΧΩΡΗΣΕΙ ΚΑΝΟΝΙΚΑ! )", vbOKOnly + vbOKOnly, "ΥΠΕΝΘΥΜΙΣΗ ΑΛΛΗΛΕΝΔΕΤΩΝ ΚΑΛΥΨΕΩΝ")
-                                    Return True
+                                    j = UBound(VBindedKalypseis)
+                                    Exit For
                                 End If
                             Next
                         Next
@@ -277,10 +278,9 @@ Partial Public Class frm_PROTASH_NEW
             .Open("SELECT DISTINCT EKP_EPI_KEY " & _
                   "FROM   KALYPS_EKPTOS " & _
                   "WHERE  SKA_KALYPS IN (" & VStrKalyp & ") ")
-            ' With no linked discounts, the sub ends here. No discount or surcharge is unticked in
-            ' that case.
-            If .EOF Then .Close() : Exit Sub
-            .MoveFirst()
+            ' With no linked discounts, the key list stays empty, so every checked discount is
+            ' unticked below.
+            If .EOF Then myQr_Kalypseis_Ekptoseis = New Int16() {} Else .MoveFirst()
             Do Until .EOF
                 ReDim Preserve myQr_Kalypseis_Ekptoseis(i_Selected_Kalypsies)
                 myQr_Kalypseis_Ekptoseis(i_Selected_Kalypsies) = .Fields("EKP_EPI_KEY").Value
@@ -291,7 +291,7 @@ Partial Public Class frm_PROTASH_NEW
         End With
 
         QR_Lvw_Flag = False
-        ' The array is filled, because the query returned at least one row. A checked discount
+        ' The array is empty when the query returned no rows. A checked discount
         ' stays checked only if its key appears among the keys linked to the coverages.
         For j = 0 To lvw_CAR_ASF_EKPTOS.Items.Count - 1
             If lvw_CAR_ASF_EKPTOS.Items(j).Checked Then
@@ -324,10 +324,9 @@ Partial Public Class frm_PROTASH_NEW
             .Open("SELECT DISTINCT EKP_EPI_KEY " & _
                   "FROM   KALYPS_EPIVAR " & _
                   "WHERE  SKA_KALYPS IN (" & VStrKalyp & ")  ")
-            ' With no linked surcharges, the sub ends here. The discounts above have already been
-            ' unticked and stay that way.
-            If .EOF Then .Close() : Exit Sub
-            .MoveFirst()
+            ' With no linked surcharges, the key list stays empty, so every checked surcharge is
+            ' unticked below.
+            If .EOF Then myQr_Kalypseis_Epikarsioys = New Int16() {} Else .MoveFirst()
             Do Until .EOF
                 ReDim Preserve myQr_Kalypseis_Epikarsioys(i_Selected_Kalypsies)
                 myQr_Kalypseis_Epikarsioys(i_Selected_Kalypsies) = .Fields("EKP_EPI_KEY").Value
