@@ -333,6 +333,7 @@ Partial Public Class frm_PROTASH_NEW
 
 				' The same recordset and connection are reused, so the vehicle row joins the
 				' client's transaction.
+				Try
 				With recPELCIF
 					.Close()
 					'ItemKey - ItemKey
@@ -354,6 +355,14 @@ Partial Public Class frm_PROTASH_NEW
 					.Update()
 					.Close()
 				End With
+				Catch
+					connPROTAS.RollbackTrans()
+					If recPELCIF.State <> ADODB.ObjectStateEnum.adStateClosed Then
+						If recPELCIF.EditMode <> ADODB.EditModeEnum.adEditNone Then recPELCIF.CancelUpdate()
+						recPELCIF.Close()
+					End If
+					Throw
+				End Try
 			End If
 			' One commit covers the client and, when chosen, the vehicle.
 			connPROTAS.CommitTrans()
