@@ -106,6 +106,7 @@ Partial Public Class frm_PROTASH_NEW
             cmb_PEL_FYLO.SelectedIndex = .Fields("PEL_FYLO").Value
             txt_PEL_HM_ADEIAS.MyText = STOC(.Fields("PEL_HM_ADEIAS").Value)
             txt_PEL_ARI_DIPLOM.MyText = .Fields("PEL_ARI_DIPLOM").Value
+            .Close()
         End With
 
     End Sub
@@ -172,14 +173,14 @@ Partial Public Class frm_PROTASH_NEW
             For iLoopCn2 = 0 To UBound(DuplKalInList)
 
                 If DuplKalInList(iLoopCn2).Kal_Count > 1 Then
-                    ' Resetting the count to 1 keeps this key from matching again, and the jump
-                    ' restarts the scan from the first entry; a full pass with no count above 1
-                    ' ends the loop.
-                    DuplKalInList(iLoopCn2).Kal_Count = 1
-                    ' Each removal shifts later items up by one, so the recorded position minus
-                    ' the removals made so far gives the current index; a position recorded as 7
-                    ' after two removals is removed at index 5.
-                    lvw_CAR_ASF_KALYPS.Items.RemoveAt(CShort(DuplKalInList(iLoopCn2).Kal_Position - ListPosition))
+                    ' The count drops by one per removal, so a key keeps losing rows until only
+                    ' one is left, and the jump restarts the scan from the first entry; a full
+                    ' pass with no count above 1 ends the loop.
+                    DuplKalInList(iLoopCn2).Kal_Count = DuplKalInList(iLoopCn2).Kal_Count - 1
+                    ' Each removal shifts later items up by one, so the last item holding this key
+                    ' is found again by searching the list from the end, which gives its current
+                    ' index.
+                    lvw_CAR_ASF_KALYPS.Items.RemoveAt(Last_Kal_Index(DuplKalInList(iLoopCn2).Kal_Key))
                     ListPosition = CShort(ListPosition + 1)
                     GoTo EnableLoop
                 End If
@@ -190,6 +191,16 @@ EnableLoop:
         Loop
 
     End Sub
+
+    Private Function Last_Kal_Index(ByVal SkaKey As Short) As Short
+        Dim iLoop As Short
+        For iLoop = CShort(lvw_CAR_ASF_KALYPS.Items.Count - 1) To 0 Step -1
+            If Convert.ToInt16(CDec(lvw_CAR_ASF_KALYPS.Items(iLoop).Text.Trim())) = SkaKey Then
+                Return iLoop
+            End If
+        Next
+        Return -1
+    End Function
 
     ''' <summary>
     ''' Finds the entry for SkaKey or appends a zeroed one, then stores the list position and
