@@ -2149,7 +2149,7 @@ Partial Class frm_PROTASH_NEW
         '
         Me.cmdC1Anal.Image = CType(resources.GetObject("cmdC1Anal.Image"), System.Drawing.Image)
         Me.cmdC1Anal.Name = "cmdC1Anal"
-        Me.cmdC1Anal.Shortcut = System.Windows.Forms.Shortcut.CtrlN
+        Me.cmdC1Anal.Shortcut = System.Windows.Forms.Shortcut.CtrlL
         Me.cmdC1Anal.Text = "Ανάλυση Ασφαλίστρων"
         '
         'C1ContextMenu
