@@ -209,7 +209,9 @@ Partial Public Class frm_PROTASH_NEW
             txt_CAR_ASF_MODEL.MyText = SyntomhValues.MODEL
             cmb_CAR_ASF_XROMA.SelectedIndex = SyntomhValues.XROMA_INDEX
             txt_CAR_ASF_KEFAL.MyValue = SyntomhValues.ASF_KEFALAIO
-            If cmbMETAV_DIKEO.Visible = True Then
+            ' The transfer-of-right choice is restored only when its combo holds that item. The
+            ' combo is filled only when it is shown.
+            If cmbMETAV_DIKEO.Items.Count > SyntomhValues.DIKEO_INDEX Then
                 cmbMETAV_DIKEO.SelectedIndex = SyntomhValues.DIKEO_INDEX
             End If
 
