@@ -22,6 +22,7 @@ Partial Public Class frm_PROTASH_NEW
         Dim dlg_TPROTASH As frm_TPROTASH
         dlg_TPROTASH = New frm_TPROTASH
         dlg_TPROTASH.ShowDialog()
+        dlg_TPROTASH.Dispose()
 
         ' Focus is moved off the coverage list before its items are reset and rechecked below.
         If Me.ActiveControl.Name = lvw_CAR_ASF_KALYPS.Name Then
@@ -60,6 +61,8 @@ Partial Public Class frm_PROTASH_NEW
             ' other field is changed.
             If .EOF = True Then
                 .Close()
+                EventWasRaisedByLoadDetails = False
+                varClipboard = ""
                 Exit Sub
             End If
 
@@ -382,6 +385,7 @@ Partial Public Class frm_PROTASH_NEW
                 .MoveNext()
             End While
             Call Arrange_Epivarinseis()
+            .Close()
 
         End With
 
