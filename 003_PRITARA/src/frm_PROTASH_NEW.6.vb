@@ -73,6 +73,7 @@ Partial Public Class frm_PROTASH_NEW
         ' The transaction starts only after every check has passed, so the early exits above never
         ' leave it open.
         connPROTAS.BeginTrans()
+        Try
 
         With rs
             .Open("SELECT TOP 1 * FROM PROTMAS   " & _
@@ -150,6 +151,7 @@ Partial Public Class frm_PROTASH_NEW
                 If result = DialogResult.Cancel Then
                     connPROTAS.RollbackTrans()
                     .Close()
+                    ProceedWithEmail = False
 
                     Exit Sub
 
@@ -436,6 +438,15 @@ Partial Public Class frm_PROTASH_NEW
         Next irow
 
         ' ----  ΤΕΛΟΣ ΣΥΓΚΕΚΡΙΜΕΝΗΣ ΕΓΓΡΑΦΗΣ ΤΡΕΧΟΥΣΑΣ ΠΡΟΤΑΣΗΣ
+
+        Catch
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            connPROTAS.RollbackTrans()
+            Throw
+        End Try
 
         connPROTAS.CommitTrans()
 
