@@ -43,6 +43,7 @@ Partial Public Class frm_PROTASH_NEW
         ' transaction. They become permanent together only at CommitTrans after the last table is
         ' written.
         connSERVER.BeginTrans() ' Initializes a given transaction
+        Try
 
 
         ' Main Subscriber's Information.
@@ -356,6 +357,14 @@ Partial Public Class frm_PROTASH_NEW
 
         ' END ΔΗΜΙΟΥΡΓΙΑ ΕΓΓΡΑΦΩΝ ΜΗ ΕΠΙΛΕΓΜΕΝΩΝ ΑΝΑΛΥΤΙΚΩΝ ΚΑΛΥΨΕΩΝ ΓΙΑ ΤΗΝ ΕΚΤΥΠΩΣΗ ΤΟΥΣ ΣΤΗ ΜΕΓΑΛΗ ΜΟΡΦΗ ΚΑΛΥΨΗΣ
         connSERVER.CommitTrans() 'Γίνονται permanent όλες οι αλλαγές πάνω στη βάση
+        Catch
+            connSERVER.RollbackTrans()
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            Throw
+        End Try
         rs.Close()
 
 
