@@ -148,6 +148,7 @@ Partial Public Class frm_PROTASH_NEW
             .Fields("PROT_SEND").Value = .Fields("PROT_SEND").Value + 1
             Try
                 .Update()
+                .Close()
             Catch ex As Exception
                 ' Output mode replaces any earlier PROTNET.ERR, so it holds only the latest
                 ' failure.
