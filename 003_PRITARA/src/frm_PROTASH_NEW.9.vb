@@ -85,7 +85,10 @@ Partial Public Class frm_PROTASH_NEW
                 .SetDataSource(Rec_Prot)
                 .Refresh()
                 .ExportToDisk(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat, Filename)
+                .Close()
+                .Dispose()
             End With
+            Rec_Prot.Close()
             create_report_file = True
         End If
 
@@ -112,6 +115,7 @@ Partial Public Class frm_PROTASH_NEW
         End If
 
         connPROTAS.BeginTrans()
+        Try
         With tmp_Rec
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenKeyset
@@ -133,6 +137,14 @@ Partial Public Class frm_PROTASH_NEW
             .Close()
         End With
         connPROTAS.CommitTrans()
+        Catch
+            If tmp_Rec.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If tmp_Rec.EditMode <> ADODB.EditModeEnum.adEditNone Then tmp_Rec.CancelUpdate()
+                tmp_Rec.Close()
+            End If
+            connPROTAS.RollbackTrans()
+            Throw
+        End Try
         MessageBox.Show("Ο Αριθμός Συμβολαίου αποθηκεύτηκε επιτυχώς!", "ΕΠΙΤΥΧΗΣ ΑΠΟΘΗΚΕΥΣΗ ΑΡΙΘΜΟΥ ΣΥΜΒΟΛΑΙΟΥ", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
@@ -197,14 +209,11 @@ Partial Public Class frm_PROTASH_NEW
             Exit Function
         End If
 
-        ' The anniversary is the start date plus 365 days, plus one extra day when the resulting
-        ' year is divisible by 4. For example, 2023-03-01 gives 2024-02-29, and since 2024 Mod 4 =
-        ' 0 this moves to 2024-03-01.
-        txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(CTOS(txt_CAR_ASF_HM_ENARKS.MyText), 365))
-        Dim ETOS_BM As Short = Val(Mid(CTOS(txt_CAR_ASF_HM_BM.MyText), 1, 4))
-        If ETOS_BM Mod 4 = 0 Then
-            txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(CTOS(txt_CAR_ASF_HM_BM.MyText), 1))
-        End If
+        ' The anniversary is the same date one year after the start, so the year counts 366 days
+        ' when February 29 lies within it. For example, 2023-03-01 gives 2024-03-01.
+        Dim dtENARKS As String = CTOS(txt_CAR_ASF_HM_ENARKS.MyText)
+        Dim dtStart As New DateTime(CInt(Mid(dtENARKS, 1, 4)), CInt(Mid(dtENARKS, 5, 2)), CInt(Mid(dtENARKS, 7, 2)))
+        txt_CAR_ASF_HM_BM.MyText = STOC(Date_Add(dtENARKS, (dtStart.AddYears(1) - dtStart).Days))
         ' The result is set before recalculating, so the recalculation does not change the return
         ' value.
         Validate_CAR_ASF_HM_ENARKS = True
