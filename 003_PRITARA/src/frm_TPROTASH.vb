@@ -411,7 +411,7 @@ Public Class frm_TPROTASH
     ''' </summary>
     Private Sub txt_PROT_ID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_PROT_ID.Validating
 
-        If Trim(txt_PROT_ID.MyText) <> "" Then
+        If Trim(txt_PROT_ID.MyText) <> "0" Then
             cmbSortBy.SelectedIndex = 0
         End If
 
@@ -666,7 +666,7 @@ Public Class frm_TPROTASH
 
     Private Sub txt_ARITH_SYMV_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_ARITH_SYMV.Validating
 
-        If Trim(txt_ARITH_SYMV.MyText) <> "" Then
+        If Trim(txt_ARITH_SYMV.MyText) <> "0" Then
             cmbSortBy.SelectedIndex = 7
         End If
 
