@@ -304,7 +304,13 @@ Partial Public Class frm_PELCIF_NEW
         End If
 
         If validate_HM_ADEIAS() = False Then
-            txt_PEL_HMGEN.Focus()
+            txt_PEL_HM_ADEIAS.Focus()
+            Exit Sub
+        End If
+
+        If txt_PEL_TAXKO.MyText.Trim() <> "" AndAlso Not IsNumeric(txt_PEL_TAXKO.MyText.Trim()) Then
+            lblStatus.Text = "Ο Ταχυδρομικός Κώδικας πρέπει να είναι αριθμητικός"
+            txt_PEL_TAXKO.Focus()
             Exit Sub
         End If
 
@@ -403,6 +409,7 @@ Partial Public Class frm_PELCIF_NEW
                 Else
                     With rsPELCIFBDisplay
                         .AddNew()
+                        Try
                         .Fields("PEL_CIF").Value = CDec(txt_PEL_CIF.MyText)
                         .Fields("PEL_ARITH_KYKL").Value = Trim(C1OximGrid.Item(tblIndex, 1))
                         .Fields("PEL_KYB").Value = CDec(C1OximGrid.Item(tblIndex, 2))
@@ -414,17 +421,23 @@ Partial Public Class frm_PELCIF_NEW
                         ' e.g. "005 ..." is stored as 5. The cell text must therefore start with
                         ' the numeric code.
                         .Fields("PEL_XROMA").Value = CDec(Mid(C1OximGrid.Item(tblIndex, 7), 1, 3))
-                        Try
                             .Update()
+                        Catch ex As InvalidCastException
+                            rsPELCIFBDisplay.CancelUpdate()
+                            connPROTAS.RollbackTrans()
+                            lblStatus.Text = "Δώστε αριθμητικές τιμές στη γραμμή " & tblIndex
+                            Exit Sub
                         Catch ex As COMException
                             comexception = ex
                             Select Case comexception.ErrorCode
-                                ' For this error code the row is dropped without a message. Any
-                                ' other code shows the message and also drops the row. In both
-                                ' cases the loop goes on and the transaction is still committed.
+                                ' For this error code no message box is shown. Any other code
+                                ' shows the message first. In both cases the transaction is
+                                ' rolled back and the save stops.
                                 Case -2147467259
                                     rsPELCIFBDisplay.CancelUpdate()
-                                    Exit Try
+                                    connPROTAS.RollbackTrans()
+                                    lblStatus.Text = "ΣΦΑΛΜΑ ΚΑΤΑ ΤΗΝ ΑΠΟΘΗΚΕΥΣΗ"
+                                    Exit Sub
                                 Case Else
                                     Dim strMessage As String = ""
                                     strMessage = "ΣΦΑΛΜΑ ΚΑΤΑ ΤΗΝ ΑΠΟΘΗΚΕΥΣΗ : " & _
@@ -435,7 +448,8 @@ Partial Public Class frm_PELCIF_NEW
                                     MsgBox(strMessage, MsgBoxStyle.OkOnly, "ΣΦΑΛΜΑ ΑΠΟΘΗΚΕΥΣΗΣ")
 
                                     rsPELCIFBDisplay.CancelUpdate()
-                                    Exit Try
+                                    connPROTAS.RollbackTrans()
+                                    Exit Sub
                             End Select
                         End Try
                     End With
@@ -535,6 +549,7 @@ Partial Public Class frm_PELCIF_NEW
 
         Dim frm As New frm_PRINT_PELCIF_NEW
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -551,6 +566,7 @@ Partial Public Class frm_PELCIF_NEW
         varClipboard = Trim(txt_PEL_CIF.MyText)
 
         msg.ShowDialog()
+        msg.Dispose()
 
         If Trim(varClipboard) <> "" Then
             txt_PEL_CIF.MyText = CStr(CDec(varClipboard))
@@ -683,6 +699,10 @@ Partial Public Class frm_PELCIF_NEW
 
             lbl_EPAGE_PERIGR.Text = ""
             validate_EPAGE = True
+        ElseIf Not IsNumeric(txt_PEL_CODEPAG.MyText) Then
+            lbl_EPAGE_PERIGR.Text = ""
+            lblStatus.Text = "Ανύπαρκτος Κωδικός Επαγγέλματος"
+            validate_EPAGE = False
         Else
             ' The text goes through Decimal into Integer, so a fraction is rounded, e.g. "12.5"
             ' becomes 12.
