@@ -180,6 +180,7 @@ Partial Public Class frm_PELCIF_NEW
         ' The delete and all inserts share one transaction. Other readers of the connection never
         ' see an empty table with only part of the rows inserted.
         connSELTEVIO.BeginTrans()
+        Try
 
         With rs
             .CursorLocation = CursorLocationEnum.adUseClient
@@ -249,6 +250,11 @@ Partial Public Class frm_PELCIF_NEW
         rs = Nothing
 
 
+        Catch
+            FileClose(1)
+            connSELTEVIO.RollbackTrans()
+            Throw
+        End Try
         ' The commit comes before the file is deleted. The source file is removed only after the
         ' rows are stored.
         connSELTEVIO.CommitTrans()
