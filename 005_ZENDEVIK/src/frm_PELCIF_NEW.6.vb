@@ -74,6 +74,7 @@ Partial Public Class frm_PELCIF_NEW
     Private Sub cmdTBLInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTBLInsert.Click
 
         C1OximGrid.Rows.Add()
+        C1OximGrid.Row = C1OximGrid.Rows.Count - 1
 
         ' Row -1 means there is no current row. Editing then starts at row 1, the first row below
         ' the fixed header.
