@@ -83,8 +83,12 @@ Public Class frm_PRINT_PELCIF_NEW
         " PELCIF LEFT JOIN PELCIFB ON PELCIF.PEL_CIF = PELCIFB.PEL_CIF" & _
         " WHERE " & _
         " PELCIF.PEL_CIF >= " & CDec(Me.txt_PEL_FROM.MyText) & _
-        " AND    PELCIF.PEL_CIF <= " & CDec(Me.txt_PEL_TO.MyText) & _
         " "
+
+        ' A "to" code of 0 means no upper limit.
+        If CDec(Me.txt_PEL_TO.MyText) <> 0 Then
+            strSQL = strSQL & " AND    PELCIF.PEL_CIF <= " & CDec(Me.txt_PEL_TO.MyText) & " "
+        End If
 
         ' cmb_ORDER_BY is hidden and set to index 0 on load, so the list is sorted by code unless
         ' something else changes the index.
@@ -138,6 +142,7 @@ Public Class frm_PRINT_PELCIF_NEW
 
         varClipboard = Trim(txt_PEL_FROM.MyText)
         FormListSearch.ShowDialog()
+        FormListSearch.Dispose()
 
         If Trim(varClipboard) <> "" Then
             txt_PEL_FROM.MyText = CDec(varClipboard)
@@ -164,6 +169,7 @@ Public Class frm_PRINT_PELCIF_NEW
 
         varClipboard = Trim(Me.txt_PEL_TO.MyText)
         FormListSearch.ShowDialog()
+        FormListSearch.Dispose()
 
         If Trim(varClipboard) <> "" Then
             Me.txt_PEL_TO.MyText = CDec(varClipboard)
