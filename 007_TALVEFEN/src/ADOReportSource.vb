@@ -34,46 +34,42 @@ Public Class ADOReportSource
 		Dim i As Integer
 		
 		For i = 0 To t.Length - 1
+			strType = Nothing
 			Select Case rsADO.Fields(i).Type
                 Case ADODB.DataTypeEnum.adBigInt
-                    strType = Type.GetType("Long")
+                    strType = GetType(Long)
                 Case ADODB.DataTypeEnum.adBoolean
-                    strType = Type.GetType("Boolean")
-                Case ADODB.DataTypeEnum.adBSTR, ADODB.DataTypeEnum.adLongVarChar
-                    'Do Nothing
-                Case ADODB.DataTypeEnum.adLongVarWChar
-                    strType = Type.GetType("String")
-                Case ADODB.DataTypeEnum.adChar
-                    strType = Type.GetType("Char")
-                Case ADODB.DataTypeEnum.adCurrency, ADODB.DataTypeEnum.adDecimal
-                    'Do Nothing
-                Case ADODB.DataTypeEnum.adNumeric
-                    strType = Type.GetType("Decimal")
-                Case ADODB.DataTypeEnum.adDate, ADODB.DataTypeEnum.adDBDate
-                    'Do Nothing
-                Case ADODB.DataTypeEnum.adDBTime, ADODB.DataTypeEnum.adDBTimeStamp
-                    'Do Nothing
-                Case ADODB.DataTypeEnum.adFileTime
-                    strType = Type.GetType("DateTime")
+                    strType = GetType(Boolean)
+                Case ADODB.DataTypeEnum.adBSTR, ADODB.DataTypeEnum.adLongVarChar, _
+                     ADODB.DataTypeEnum.adLongVarWChar, ADODB.DataTypeEnum.adChar, _
+                     ADODB.DataTypeEnum.adVarChar, ADODB.DataTypeEnum.adVarWChar, _
+                     ADODB.DataTypeEnum.adWChar
+                    strType = GetType(String)
+                Case ADODB.DataTypeEnum.adCurrency, ADODB.DataTypeEnum.adDecimal, _
+                     ADODB.DataTypeEnum.adNumeric
+                    strType = GetType(Decimal)
+                Case ADODB.DataTypeEnum.adDate, ADODB.DataTypeEnum.adDBDate, _
+                     ADODB.DataTypeEnum.adDBTime, ADODB.DataTypeEnum.adDBTimeStamp, _
+                     ADODB.DataTypeEnum.adFileTime
+                    strType = GetType(DateTime)
                 Case ADODB.DataTypeEnum.adDouble
-                    strType = Type.GetType("Double")
+                    strType = GetType(Double)
                 Case ADODB.DataTypeEnum.adInteger
-                    strType = Type.GetType("Integer")
+                    strType = GetType(Integer)
                 Case ADODB.DataTypeEnum.adLongVarBinary
-                    strType = Type.GetType("Byte[]")
+                    strType = GetType(Byte())
                 Case ADODB.DataTypeEnum.adSingle
-                    strType = Type.GetType("Float")
+                    strType = GetType(Single)
                 Case ADODB.DataTypeEnum.adSmallInt
-                    strType = Type.GetType("Short")
-                Case ADODB.DataTypeEnum.adUnsignedTinyInt
-                Case ADODB.DataTypeEnum.adTinyInt
-                    strType = Type.GetType("Byte")
+                    strType = GetType(Short)
+                Case ADODB.DataTypeEnum.adUnsignedTinyInt, ADODB.DataTypeEnum.adTinyInt
+                    strType = GetType(Byte)
                 Case ADODB.DataTypeEnum.adUnsignedBigInt
-                    strType = Type.GetType("ULong")
+                    strType = GetType(ULong)
                 Case ADODB.DataTypeEnum.adUnsignedInt
-                    strType = Type.GetType("UInt32")
+                    strType = GetType(UInteger)
                 Case ADODB.DataTypeEnum.adUnsignedSmallInt
-                    strType = Type.GetType("UShort")
+                    strType = GetType(UShort)
             End Select
             t(i) = strType
         Next
@@ -118,8 +114,10 @@ Public Class ADOReportSource
 	Public Sub SetBookmark(ByVal bkmk As Integer) Implements C1.Win.C1Report.IC1ReportRecordset.SetBookmark
 		' -1 is restored by stepping past the last row, which leaves EOF true.
 		If (bkmk = -1) Then
-			rsADO.MoveLast()
-			rsADO.MoveNext()
+			If Not (rsADO.BOF And rsADO.EOF) Then
+				rsADO.MoveLast()
+				rsADO.MoveNext()
+			End If
 		Else
 			rsADO.Bookmark = CDbl(bkmk)
 		End If
