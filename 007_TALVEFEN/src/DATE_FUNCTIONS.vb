@@ -558,9 +558,9 @@ Module DATE_FUNCTIONS
             End If
 
             ReDim Preserve Tmp_ArrayDosewn(Num_Rows_Calc_Doseis)
-            ' Kept rows are renumbered downward from UBound of the full array. With 4 entries all
-            ' kept, Dosi becomes 3, 2, 1, 0.
-            Tmp_ArrayDosewn(Num_Rows_Calc_Doseis).Dosi = UBound(ArrayDosewn) - Num_Rows_Calc_Doseis
+            ' Kept rows are renumbered downward from UBound of the full array plus one. With 4
+            ' entries all kept, Dosi becomes 4, 3, 2, 1.
+            Tmp_ArrayDosewn(Num_Rows_Calc_Doseis).Dosi = UBound(ArrayDosewn) - Num_Rows_Calc_Doseis + 1
             Tmp_ArrayDosewn(Num_Rows_Calc_Doseis).HmEnarksDosis = ArrayDosewn(i).HmEnarksDosis
             Tmp_ArrayDosewn(Num_Rows_Calc_Doseis).HmLhksDosis = ArrayDosewn(i).HmLhksDosis
             Tmp_ArrayDosewn(Num_Rows_Calc_Doseis).PosoDosis = ArrayDosewn(i).PosoDosis
