@@ -189,6 +189,10 @@ Partial Module DECODE_CORPORATE_TABLES
                 EtAntasf = False
                 MaxDeiarkAsfEt = 0
                 EtPeriox = ""
+                EmailAddr = ""
+                EmailHost = ""
+                EmailUsr = ""
+                EmailPwd = ""
                 get_param_etair = False
             Else
                 ' Fields are read by name, so the order of columns in the SELECT does not need to
@@ -235,6 +239,10 @@ Partial Module DECODE_CORPORATE_TABLES
                 MaxDeiarkAsfEt = .Fields("PRME_MAX_DIARKETH_CAR_ASF").Value
                 EtAntasf = .Fields("PRME_ANTASF").Value
                 EtPeriox = CStr(.Fields("PRME_PERIOX").Value)
+                EmailAddr = CStr(.Fields("PRME_EMAIL_ACC").Value)
+                EmailHost = CStr(.Fields("PRME_EMAIL_HOST").Value)
+                EmailUsr = CStr(.Fields("PRME_EMAIL_USERNAME").Value)
+                EmailPwd = CStr(.Fields("PRME_EMAIL_PWD").Value)
 
 
                 get_param_etair = True
