@@ -122,6 +122,7 @@ Partial Module DECODE_CORPORATE_TABLES
             .Update()
             .Close()
             Rs = Nothing
+            Change_Hm_Metab = True
             Update_HM_TEL_METAB_ZHMIAS = Change_Hm_Metab
         End With
 
