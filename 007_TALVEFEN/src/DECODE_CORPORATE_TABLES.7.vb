@@ -20,7 +20,7 @@ Partial Module DECODE_CORPORATE_TABLES
             .Open("SELECT   TOP 1 SYN_BRAND,SYN_EIDOS    " & _
                     "FROM     SYNERGEIA                    " & _
                     "WHERE    SYN_AA =  " & CodeSynergeio & " ")
-            If .RecordCount < 1 Then
+            If .EOF Then
                 Perigr = ""
                 Eidos = 0
                 get_synergeio_per = False
@@ -47,7 +47,7 @@ Partial Module DECODE_CORPORATE_TABLES
             .Open("SELECT   TOP 1 PERIGR          " & _
                     "FROM     SYNERGEIA_EKPT        " & _
                     "WHERE    CODE =  " & Code & " ")
-            If .RecordCount < 1 Then
+            If .EOF Then
                 Perigr = ""
                 get_synergeia_ekpt = False
             Else
@@ -72,7 +72,7 @@ Partial Module DECODE_CORPORATE_TABLES
             .Open("SELECT TOP 1 TYP_CODE                  " & _
                     "FROM   PYRTYPKIN                       " & _
                     "WHERE  TYP_CODE = " & TYP_KIN & "      ")
-            If .RecordCount < 1 Then
+            If .EOF Then
                 get_pyrtypkin_onom = False
             Else
                 get_pyrtypkin_onom = True
@@ -94,7 +94,7 @@ Partial Module DECODE_CORPORATE_TABLES
             .PageSize = 1
             .Open("SELECT  TOP 1 PRME_YSAE " & _
                     "FROM    PARAMETAIR      ")
-            If .RecordCount < 1 Then
+            If .EOF Then
                 Ysae = 0
                 get_param_etair_ysae = False
             Else
@@ -170,7 +170,7 @@ Partial Module DECODE_CORPORATE_TABLES
                         NumPrPrax & " , " & _
                         olika_decimal & " ) AS CODE_ANATH " & _
                     "FROM     NOMOI        ")
-            If .RecordCount < 1 Then
+            If .EOF Then
                 get_DIAS_CODE_ANATH = False
             Else
                 Code_anath = .Fields("CODE_ANATH").Value
@@ -433,7 +433,7 @@ skip_char:
                             "FROM     ZHMSXOLIA                              " & _
                             "WHERE    ZHM_ARITH_ZHMIAS  = " & arith_zhm & " ")
 
-            If .RecordCount < 1 Then
+            If .EOF Then
                 Zhmia_Sxolia = False
             Else
                 If .Fields("ZHM_SXOLIA").Value = "" Then
@@ -459,7 +459,7 @@ skip_char:
             .PageSize = 1
             .Open("SELECT TOP 1 PRME_DOCPIC_PATH  " & _
                     "FROM   PARAMETAIR              ")
-            If .RecordCount < 1 Then
+            If .EOF Then
                 path = ""
                 get_docpic_path = False
                 .Close()
