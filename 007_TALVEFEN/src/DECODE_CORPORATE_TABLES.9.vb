@@ -21,7 +21,7 @@ Partial Module DECODE_CORPORATE_TABLES
             ' this method's parameter order.
             .Open("SELECT [dbo].[GET_PYRSYMBAS_COMADJ_GROUP] (" & KATHG & " ," & ETOS & ")  AS CAG ")
         End With
-        If rs.RecordCount < 1 Then
+        If rs.RecordCount < 1 OrElse IsDBNull(rs.Fields("CAG").Value) Then
             CAG = Nothing
             get_pyrsymbas_cag = False
         Else
