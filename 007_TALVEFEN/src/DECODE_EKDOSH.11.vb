@@ -109,7 +109,7 @@ Partial Module DECODE_EKDOSH
             End If
 
             ' Drops the trailing comma so the list can go straight into IN (...).
-            If Mid(EidosAsf.Trim, Len(EidosAsf.Trim), 1).Trim = "," Then
+            If EidosAsf.Trim.EndsWith(",") Then
                 EidosAsf = Mid(EidosAsf, 1, Len(EidosAsf.Trim) - 1).Trim
             End If
 
@@ -152,7 +152,7 @@ Partial Module DECODE_EKDOSH
 
         '----------------------------------------------------------------------------
 
-        If KatSymbas <> 0 Then
+        If KatSymbas <> 0 AndAlso EidosAsf.Trim <> "" Then
             ' TOP 1 opens the target table only to append to it; the row it returns is never
             ' changed.
             rs.Open("SELECT TOP 1 *" & _
@@ -347,6 +347,7 @@ Partial Module DECODE_EKDOSH
         ' Optional rows are added only when the SYMV amount for type 6 or type 7 is non-zero; the
         ' MAST amounts are not checked here.
         If SYMV_SYMBAS_PESW_POSO = 0 And SYMV_SYMBAS_PEKS_POSO = 0 Then
+            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
             Exit Sub
         End If
 
@@ -427,6 +428,7 @@ Partial Module DECODE_EKDOSH
                                 End If
                                 .Filter = "    PYR_MASK_DIEYTH      = " & Dieyth_RECORD & " "
                                 If .EOF Then
+                                    rs.Close()
                                     Exit Sub
                                 End If
                             End If
