@@ -235,6 +235,7 @@ Partial Module DECODE_EKDOSH
                 MessageBox.Show("ΑΝΥΠΑΡΚΤA ΚΑΘΑΡΑ ΑΣΦΑΛΙΣΤΡΑ (TABLE D) ΓΙΑ ΤΗΝ MASTER ΔΙΕΥΘΥΝΣΗ " & rs4.Fields("PYR_MASI_DIEYTH").Value & "ΟΜΑΔΑ ΣΥΣ. " & rs4.Fields("PYR_MASI_SYS_OMAD").Value & " ! ", "ΔΗΜΙΟΥΡΓΙΑ ΚΑΤΑΝΟΜΗΣ", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 rs3.Close()
                 rs4.Close()
+                If rs1.State = 1 Then rs1.Close()
                 Exit Sub
             End If
 
@@ -307,15 +308,16 @@ Partial Module DECODE_EKDOSH
 
                 Dim SumbaseisL As DialogResult
 
-                ' Answering Yes goes on with the period found by the query above.
+                ' Answering Yes goes on with the period found by the query above, if it found one.
                 SumbaseisL = MessageBox.Show("Η Κατηγορία Σύμβασης βρέθηκε σε διαφορετικό UY από αυτό του συμβολαίου. Θέλετε να προχωρήσετε? ", "ΠΡΟΕΙΔΟΠΟΙΗΣΗ ΓΙΑ ΤΟ UY ΤΗΣ ΣΥΜΒΑΣΗΣ!", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
 
-                If SumbaseisL = DialogResult.No Then
+                If SumbaseisL = DialogResult.No Or rs5.EOF Then
 
                     MessageBox.Show("[1]-ΑΝΥΠΑΡΚΤΟ PANEL ΑΝΤΑΣΦΑΛΙΣΤΩΝ" & " ΓΙΑ ΕΤΟΣ " & UyForSymbolEnarkshs.ToString.Trim & vbCrLf & " - ΜΗΝΑ " & MMForSymbolEnarkshs.ToString.Trim & vbCrLf & " - ΚΑΤΗΓΟΡΙΑ " & PanelKatSymbas.ToString.Trim & vbCrLf & "  ή ΘΑ ΔΟΘΕΙ 100% ΠΡΟΑΙΡ.ΑΝΤΑΣΦΑΛΕΙΑ ", "ΛΑΘΟΣ ΣΤΟ PANEL ΑΝΤΑΣΦΑΛΙΣΤΩΝ!", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                     rs5.Close()
                     rs4.Close()
+                    If rs1.State = 1 Then rs1.Close()
                     Exit Sub
                 End If
 
@@ -335,6 +337,7 @@ Partial Module DECODE_EKDOSH
                 MessageBox.Show("[2]-ΑΝΥΠΑΡΚΤΟ PANEL ΑΝΤΑΣΦΑΛΙΣΤΩΝ " & " (TABLE D) ΓΙΑ ΤΗΝ MASTER ΔΙΕΥΘΥΝΣΗ " & rs4.Fields("PYR_MASI_DIEYTH").Value & "ΟΜΑΔΑ ΣΥΣ. " & rs4.Fields("PYR_MASI_SYS_OMAD").Value & " ! ", "ΛΑΘΟΣ ΣΤΟ PANEL ΑΝΤΑΣΦΑΛΙΣΤΩΝ!", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 rs5.Close()
                 rs4.Close()
+                If rs1.State = 1 Then rs1.Close()
                 Exit Sub
             End If
 
@@ -434,6 +437,7 @@ To_PanelYparxei:
             rs4.MoveNext()
         Loop
         rs4.Close()
+        If rs1.State = 1 Then rs1.Close()
 
     End Sub
 End Module
