@@ -241,6 +241,7 @@ Partial Module DECODE_EKDOSH
                     .Open("SELECT TOP 1 CAR_MAS_NUMBER   AS NUMBER              FROM   CAREKDOSH                                     WHERE  CAR_MAS_NUMBER >  " & CStr(NEW_ARITH) & _
                           "     AND    CAR_MAS_HM_EKD < '" & HmEkd & _
                           "'    AND    CAR_MAS_TYPOS  =  " & CStr(Typos) & _
+                          "     AND   (CAR_MAS_NUMBER <= 9100000000 OR CAR_MAS_TYPOS NOT IN (50, 52))" & _
                           "     ")
 
                     If .EOF Then
@@ -251,6 +252,7 @@ Partial Module DECODE_EKDOSH
                         .Open("SELECT TOP 1 CAR_MAS_NUMBER   AS NUMBER            FROM   CARHIST                                     WHERE  CAR_MAS_NUMBER >  " & CStr(NEW_ARITH) & _
                               "   AND    CAR_MAS_HM_EKD < '" & HmEkd & _
                               "'  AND    CAR_MAS_TYPOS  =  " & CStr(Typos) & _
+                              "   AND   (CAR_MAS_NUMBER <= 9100000000 OR CAR_MAS_TYPOS NOT IN (50, 52))" & _
                               "   ")
                     End If
                 Else
@@ -279,6 +281,7 @@ Partial Module DECODE_EKDOSH
                     .Open("SELECT TOP 1 PYR_MAS_NUMBER   AS NUMBER              FROM   PYREKDOSH                                     WHERE  PYR_MAS_NUMBER >  " & CStr(NEW_ARITH) & _
                           "     AND    PYR_MAS_HM_EKD < '" & HmEkd & _
                           "'    AND    PYR_MAS_TYPOS  =  " & CStr(Typos) & _
+                          "     AND   (PYR_MAS_NUMBER <= 9100000000 OR PYR_MAS_TYPOS NOT IN (50, 52))" & _
                           "     AND    PYR_MAS_KLAD   =  " & CStr(Klados) & _
                           "     ")
 
@@ -290,6 +293,7 @@ Partial Module DECODE_EKDOSH
                         .Open("SELECT TOP 1 PYR_MAS_NUMBER   AS NUMBER            FROM   PYRHIST                                     WHERE  PYR_MAS_NUMBER >  " & CStr(NEW_ARITH) & _
                               "   AND    PYR_MAS_HM_EKD < '" & HmEkd & _
                               "'  AND    PYR_MAS_TYPOS  =  " & CStr(Typos) & _
+                              "   AND   (PYR_MAS_NUMBER <= 9100000000 OR PYR_MAS_TYPOS NOT IN (50, 52))" & _
                               "   AND    PYR_MAS_KLAD   =  " & CStr(Klados) & _
                               "   ")
                     End If
@@ -324,9 +328,8 @@ Partial Module DECODE_EKDOSH
                 ' first.
                 ARITH_EXISTS = .Fields("NUMBER").Value
                 If Typos = 50 Or Typos = 52 Then
-                    ' For types 50 and 52 a number above this limit does not count, but
-                    ' ARITH_EXISTS is still set to it. Only this one returned row is tested
-                    ' against the limit.
+                    ' For types 50 and 52 a number above this limit does not count; the
+                    ' queries above already leave such rows out.
                     If ARITH_EXISTS > 9100000000 Then
                         BiggerAsfalPrPrWithSmallerHmEkdExists = False
                     Else
