@@ -263,13 +263,13 @@ Partial Module DECODE_EKDOSH
                       )
             End If
 
+            AsfalHasPrPrax_Akyr = False
+
             If Not .EOF Then
                 AsfalHasPrPrax_Akyr = True
             End If
             .Close()
         End With
-
-        AsfalHasPrPrax_Akyr = False
 
     End Function
 
