@@ -30,11 +30,13 @@ Partial Module DECODE_EKDOSH
 		Dim TIMBKANON0 As New Recordset
 		Dim TABLEX As String
 		Dim MoneyReturn As Decimal
+		Dim MastKefalOrig As Decimal
 		
 		TABLEkef = New Recordset
 		TABLEX = ""
 		akyrwsh = False
 		MoneyReturn = 0
+		MastKefalOrig = MAST_SYMBAS_KEFAL
 		
 		'Routine Body
 		
@@ -79,7 +81,7 @@ Partial Module DECODE_EKDOSH
 						.Close()
 						' MoneyReturn is the amount of the band whose range contains the step, or
 						' 1 when no band does.
-						.Open("" & "SELECT TIMB_POSO AS POSO " & "                                                  " & " FROM   PYRTIMB_ANTASF " & "                                                     " & " WHERE  " & BathmosTimolDikaio & "  BETWEEN TIMB_TIMI_APO AND TIMB_TIMI_EOS " & "            ")
+						.Open("" & "SELECT TIMB_POSO AS POSO " & "                                                  " & " FROM   PYRTIMB_ANTASF " & "                                                     " & " WHERE  " & BathmosTimolDikaio & "  BETWEEN TIMB_TIMI_APO AND TIMB_TIMI_EOS " & "   AND TIMB_CODE = " & Timologio & "            ")
 						If Not .EOF Then
 							MoneyReturn = .Fields("POSO").Value
 						Else
@@ -87,6 +89,7 @@ Partial Module DECODE_EKDOSH
 						End If
 					End If
 				End If
+				.Close()
 			End With
 		End If
 		
@@ -149,6 +152,9 @@ Partial Module DECODE_EKDOSH
 				End If
 				
 				If PrPraxi <> 0 And akyrwsh Then
+					If MAST_SYMBAS_KEFAL = 0 Then
+						MAST_SYMBAS_KEFAL = 1
+					End If
 					If .Fields("PYR_MASK_SYMBAS_EIDOS").Value = 1 Then
 						PosoSymmAsf = System.Math.Abs(MAST_SYMBAS_QSHA_POSO / MAST_SYMBAS_KEFAL)
 					ElseIf .Fields("PYR_MASK_SYMBAS_EIDOS").Value = 2 Then 
@@ -419,7 +425,7 @@ Partial Module DECODE_EKDOSH
 					.Fields("PYR_MASK_ANTASF_MAST_KEFAL").Value = System.Math.Abs(((.Fields("PYR_MASK_ANTASF_TOTAL_MAST_PERC").Value) * MAST_SYMBAS_KEFAL) / 100)
 				End If
 				.Fields("PYR_MASK_SYMBAS_KEFAL").Value = SYMV_SYMBAS_KEFAL
-				.Fields("PYR_MASK_SYMBAS_MAST_KEFAL").Value = MAST_SYMBAS_KEFAL
+				.Fields("PYR_MASK_SYMBAS_MAST_KEFAL").Value = MastKefalOrig
 				' PYR_MASK_ANTASF_EIDOS picks the premium method: 1 proportional, 2 rate per
 				' thousand, 3 fixed amount, 4 age scale. For any other value the stored premium is
 				' left as it was.
