@@ -396,9 +396,11 @@ Partial Module DECODE_EKDOSH
 
                 rsEis_Upd.MoveNext()
             End While
-            ' rsEis_Upd is never closed here; only the insert recordset is.
+            ' Both the insert recordset and the instalment reader are closed here.
             rsEis.Close()
+            rsEis_Upd.Close()
         End With
+        Update_EisprEtair_Aithsh = True
     End Function
 
     '-------------------------------------------------------------------------------------------
