@@ -60,6 +60,7 @@ Partial Module DECODE_EKDOSH
             PEL_IN_PELCIF = False
             PEL_CIF_IN_PELCIF = 0
             PEL_KATHG_IN_PELCIF = 0
+            PEL_FYLO = 0
             PEL_PERIOX = ""
             PEL_ADT = ""
             PEL_FAX = ""
