@@ -162,6 +162,7 @@ Partial Module DECODE_EKDOSH
                 KAL_FKE = 0
                 KAL_KTIRPER = ""
                 KAL_PERIG_BIG = ""
+                KAL_EKP_PAKET = False
                 KAL_OMAD = 0
                 KAL_MONAS = 0
                 ' Under Option Strict Off the integer 0 converts to False for these Boolean
@@ -223,6 +224,7 @@ Partial Module DECODE_EKDOSH
                 KAL_FKE = .Fields("SKA_FKE").Value
                 KAL_KTIRPER = .Fields("SKA_KTIRPER").Value
                 KAL_PERIG_BIG = .Fields("SKA_PERIG_BIG").Value
+                KAL_EKP_PAKET = .Fields("SKA_EKP_PAKET").Value
                 KAL_OMAD = .Fields("SKA_OMAD").Value
                 KAL_MONAS = .Fields("SKA_MONAS").Value
                 KAL_NOTIMOL = .Fields("SKA_NOTIMOL").Value
