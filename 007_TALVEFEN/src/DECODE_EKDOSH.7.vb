@@ -49,9 +49,15 @@ Partial Module DECODE_EKDOSH
                             .Close()
                             Exit Function
                         ' This is the second test of the same row: its end value lies inside the
-                        ' range, ends included. The first row passing either test wins, and later
+                        ' range, ends included. The first row passing any test wins, and later
                         ' rows are not read.
                         ElseIf .Fields("CAR_MAS_HM_LHKS").Value >= HmEnarks And .Fields("CAR_MAS_HM_LHKS").Value <= HmLhks Then
+                            PrKarta = .Fields("CAR_MAS_PR_KARTA").Value
+                            PrKartaEnIsxyExists = True
+                            .Close()
+                            Exit Function
+                        ' The third test of the same row: its period encloses the whole range.
+                        ElseIf .Fields("CAR_MAS_HM_ENARKS").Value <= HmEnarks And .Fields("CAR_MAS_HM_LHKS").Value >= HmLhks Then
                             PrKarta = .Fields("CAR_MAS_PR_KARTA").Value
                             PrKartaEnIsxyExists = True
                             .Close()
