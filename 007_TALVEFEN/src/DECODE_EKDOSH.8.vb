@@ -503,6 +503,7 @@ Again:
             If InStr(X.Message, "Dupl", CompareMethod.Text) > 0 Then
                 GoTo Again
             End If
+            Throw
         End Try
 
         rs = Nothing
