@@ -118,6 +118,7 @@ Partial Module DECODE_EKDOSH
                 KAL_EPIKU = 0
                 KAL_PERIG_BIG = ""
                 KAL_ADASM = False
+                KAL_EKP_PAKET = False
                 KAL_NEOHL = False
                 KAL_NEODH = False
                 KAL_OMAD = 0
