@@ -290,9 +290,11 @@ Module DECODE_PRAKTORES
             If .RecordCount < 1 Then
                 Parakrat = False
                 HmParakrat = ""
+                get_prakt_Parakrat = False
             Else
                 Parakrat = .Fields("PRA_PARAKRAT").Value
                 HmParakrat = .Fields("PRA_HM_PARAKRAT").Value
+                get_prakt_Parakrat = True
             End If
             .Close()
         End With
@@ -1174,7 +1176,7 @@ Module DECODE_PRAKTORES
             Else
                 edra = .Fields("PRA_EDRA").Value
                 autedra = .Fields("PRA_AUTEDRA").Value
-                get_prakt_edra = False
+                get_prakt_edra = True
             End If
             .Close()
         End With
