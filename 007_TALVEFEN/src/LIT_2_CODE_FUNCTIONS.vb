@@ -22,7 +22,7 @@ Module LIT_2_CODE_FUNCTIONS
         str_code = Replace(str_code, "N", "Ν")
         str_code = Replace(str_code, "O", "Ο")
         str_code = Replace(str_code, "P", "Π")
-        str_code = Replace(str_code, "Q", " ")
+        str_code = Replace(str_code, "Q", ";")
         str_code = Replace(str_code, "R", "Ρ")
         str_code = Replace(str_code, "S", "Σ")
         str_code = Replace(str_code, "T", "Τ")
