@@ -15,7 +15,7 @@ Module NUMERIC_FUNCTIONS
         ' An empty or omitted FillChar means zero padding.
         FillChar = IIf(FillChar = "", "0", FillChar)
         ' A value wider than size comes back as size asterisks, so a column never overflows.
-        If (size < Len(NumAbs)) Then
+        If (size < Len(NumAbs) OrElse (NUM < 0 AndAlso size = Len(NumAbs))) Then
             For i = 1 To size
                 Substring = Substring & "*"
             Next i
@@ -54,8 +54,8 @@ Module NUMERIC_FUNCTIONS
         ElseIf (NUM < 0) Then
             ' NUM is compared as a number through implicit conversion, so text that is not numeric
             ' throws at the comparison above.
-            Substring = "-" & NumAbs
-            For I = 1 To size - Len(NumAbs) - 1
+            Substring = NumAbs
+            For I = 1 To size - Len(NumAbs)
                 Substring = Substring & FillChar
             Next I
         Else
@@ -173,11 +173,11 @@ Module NUMERIC_FUNCTIONS
                 My_Rounding = Number
             Else
                 'H TROPOPOIΣH EINAI NEONOMH AN 5 TA TELEFAIA PSHFIA TOY ΣΥΝΟΛΟΥ ΑΡΙΘΜΟΥ ΙΣΑ-ΙΣΑ
-                If Trim(Mid(ArithmosSe_String, Len(ArithmosSe_String), 1)) = "0" Then
-                    ' Only one trailing zero is dropped, so 4.85650 is still treated as an exact
+                Do While Trim(Mid(ArithmosSe_String, Len(ArithmosSe_String), 1)) = "0"
+                    ' Every trailing zero is dropped, so 4.85650 is still treated as an exact
                     ' half.
                     ArithmosSe_String = Trim(Mid(ArithmosSe_String, 1, Len(ArithmosSe_String) - 1))
-                End If
+                Loop
                 ' This holds the integer part including any minus sign, not the decimals.
                 DecimalString = Mid(ArithmosSe_String, 1, IntValue - 1)
                 FinalNumberString = Mid(ArithmosSe_String, (IntValue + 1), Len(ArithmosSe_String) - IntValue)
@@ -405,7 +405,7 @@ Module NUMERIC_FUNCTIONS
         Dim i As Integer, Substring As String
 
         FillChar = IIf(FillChar = "", "0", FillChar)
-        If (size < Len(NumAbs)) Then
+        If (size < Len(NumAbs) OrElse (NUM < 0 AndAlso size = Len(NumAbs))) Then
             For i = 1 To size
                 Substring = Substring & "*"
             Next i
