@@ -23,6 +23,7 @@ Public Class TALVEFEN_CLASS
         Else
             TALVEFEN_MODULE.ModalForm = True
             frm.ShowDialog()
+            frm.Dispose()
             ' The copied value is handed back, then cleared so the next modal call starts empty.
             parClipboard = TALVEFEN_MODULE.varClipboard
             TALVEFEN_MODULE.varClipboard = ""
