@@ -21,10 +21,11 @@ Partial Public Class frm_PYRSYNTOMH_NEW
             cmb_PYR_ASF_PAKETO.Visible = True
 
             If cmb_PYR_ASF_PAKETO.Items.Count > 0 Then
-                ' The direct call runs the package fill even when the index was already 0 and no
-                ' change event fired. When the index does change, the handler runs twice.
-                cmb_PYR_ASF_PAKETO.SelectedIndex = 0
-                cmb_PYR_ASF_PAKETO_SelectedIndexChanged(sender, e)
+                ' The direct call reruns the package fill for the package already chosen. Index 0
+                ' is the no-package entry, so nothing is filled or cleared while it is selected.
+                If cmb_PYR_ASF_PAKETO.SelectedIndex > 0 Then
+                    cmb_PYR_ASF_PAKETO_SelectedIndexChanged(sender, e)
+                End If
             End If
 
         Else
@@ -209,8 +210,9 @@ Partial Public Class frm_PYRSYNTOMH_NEW
                         COMM_TOTAL_VALUE = COMM_TOTAL_VALUE * PAR43_PER_NAVLOSIAS / 100
                     End If
 
+                    Dim PER_COMM_VALUE As Decimal = Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue
                     If PAR43_PER_NAVLOSIAS <> 0 Then
-                        Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue = Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue * PAR43_PER_NAVLOSIAS / 100
+                        PER_COMM_VALUE = PER_COMM_VALUE * PAR43_PER_NAVLOSIAS / 100
                     End If
 
                     ' KEF_COMM is a Long, so a decimal result is rounded half to even on
@@ -237,12 +239,12 @@ Partial Public Class frm_PYRSYNTOMH_NEW
 
                     If PAR29_ACFR = "P" Then
                         If rs.Fields("PYRSPAB_KEF").Value = 0 Then
-                            If Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue < PAR03_KEF_APO Then
+                            If PER_COMM_VALUE < PAR03_KEF_APO Then
                                 KEF_COMM = PAR03_KEF_APO
-                            ElseIf Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue > PAR04_KEF_EOS Then
+                            ElseIf PER_COMM_VALUE > PAR04_KEF_EOS Then
                                 KEF_COMM = PAR04_KEF_EOS
                             Else
-                                KEF_COMM = Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue
+                                KEF_COMM = PER_COMM_VALUE
                             End If
                         Else
                             KEF_COMM = rs.Fields("PYRSPAB_KEF").Value
@@ -276,7 +278,7 @@ Partial Public Class frm_PYRSYNTOMH_NEW
                     ElseIf PAR29_ACFR = "K" Or PAR29_ACFR = "N" Then
                         lvw_PYR_ASF_KALYPS.Items.Item(KAL).SubItems(4).Text = NUMERIC_FUNCTIONS.number_format(COMM_TOTAL_VALUE, 0, 14, 1)
                     ElseIf PAR29_ACFR = "P" Then
-                        lvw_PYR_ASF_KALYPS.Items.Item(KAL).SubItems(4).Text = NUMERIC_FUNCTIONS.number_format(Me.txt_PYR_ASF_PER_COMM_VALUE.MyValue, 0, 14, 1)
+                        lvw_PYR_ASF_KALYPS.Items.Item(KAL).SubItems(4).Text = NUMERIC_FUNCTIONS.number_format(PER_COMM_VALUE, 0, 14, 1)
                     End If
 
                     ' Column 5 keeps no decimals, column 6 keeps five, and the discount and
