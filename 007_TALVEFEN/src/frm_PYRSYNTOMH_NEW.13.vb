@@ -280,10 +280,11 @@ LAB001:
 
         End If
         Do While Not rs_PYRKALYP.EOF
-            strOmad_EKtyp = strOmad_EKtyp & rs_PYRKALYP.Fields("SKA_OMAD_EKTYP").Value & ","
+            If Not IsDBNull(rs_PYRKALYP.Fields("SKA_OMAD_EKTYP").Value) Then strOmad_EKtyp = strOmad_EKtyp & rs_PYRKALYP.Fields("SKA_OMAD_EKTYP").Value & ","
             rs_PYRKALYP.MoveNext()
         Loop
         rs_PYRKALYP.Close()
+        If strOmad_EKtyp = "" Then Exit Sub
 
         If Mid(strOmad_EKtyp, Len(strOmad_EKtyp), 1) = "," Then strOmad_EKtyp = Mid(strOmad_EKtyp, 1, Len(strOmad_EKtyp) - 1)
         rs_PYRKALYP.Open("SELECT   OME_YPOORIO" & _
