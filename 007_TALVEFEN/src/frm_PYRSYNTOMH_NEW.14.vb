@@ -376,6 +376,7 @@ EMPTY_APALLAG:
         ' The transaction starts only after all checks pass, so the early exits above need no
         ' rollback.
         connPROTAS.BeginTrans()
+        Try
 
         'ΕΛΕΓΧΩ ΜΗΠΩΣ ΥΠΑΡΧΕΙ Ο ΠΕΛΑΤΗΣ ΜΕ ΑΥΤΟ ΤΟ CIF
         '-----------------------------------------------------
@@ -410,7 +411,9 @@ EMPTY_APALLAG:
         ' separator, so "A " and " B" give "AB" before collation.
         rsPELCIF.Fields("PEL_KEYON").Value = COLLATING_SEQUENCE.COLLATING_SEQUENCE_STRING(txt_PEL_EPON.MyText.Trim & txt_PEL_ONOM.MyText.Trim)
         rsPELCIF.Fields("PEL_ONOM").Value = Trim(txt_PEL_ONOM.MyText)
-        rsPELCIF.Fields("PEL_PATRON").Value = ""
+        If rsPELCIF.EditMode = EditModeEnum.adEditAdd Then
+            rsPELCIF.Fields("PEL_PATRON").Value = ""
+        End If
         rsPELCIF.Fields("PEL_ODOS").Value = Trim(txt_PEL_ODOS.MyText)
         rsPELCIF.Fields("PEL_ODARI").Value = Trim(txt_PEL_ODARI.MyText)
         rsPELCIF.Fields("PEL_POLIS").Value = Trim(txt_PEL_POLIS.MyText)
@@ -424,21 +427,35 @@ EMPTY_APALLAG:
         rsPELCIF.Fields("PEL_AFM").Value = Trim(txt_PEL_AFM.MyText)
         rsPELCIF.Fields("PEL_ADT").Value = Trim(txt_PEL_ADT.MyText)
         rsPELCIF.Fields("PEL_DOY_ONOM").Value = Trim(txt_PEL_DOY_ONOM.MyText)
-        rsPELCIF.Fields("PEL_CODEPAG").Value = 0
+        If rsPELCIF.EditMode = EditModeEnum.adEditAdd Then
+            rsPELCIF.Fields("PEL_CODEPAG").Value = 0
+        End If
         rsPELCIF.Fields("PEL_THLEF").Value = Trim(txt_PEL_THLEF.MyText)
-        rsPELCIF.Fields("PEL_FAX").Value = ""
-        rsPELCIF.Fields("PEL_MOBILE").Value = ""
-        ' Fields that the form does not show are rewritten with blanks, zeros or zero-filled dates
-        ' on every save, so confirming an update wipes whatever an existing customer had in them.
-        rsPELCIF.Fields("PEL_HMGEN").Value = "00000000"
-        rsPELCIF.Fields("PEL_OIK_KATAST").Value = 0
-        rsPELCIF.Fields("PEL_CODE_TEKN").Value = 0
-        rsPELCIF.Fields("PEL_FYLO").Value = 0
-        rsPELCIF.Fields("PEL_HM_ADEIAS").Value = "00000000"
-        rsPELCIF.Fields("PEL_ARI_DIPLOM").Value = ""
-        rsPELCIF.Fields("PEL_SYSTINON").Value = ""
-        rsPELCIF.Fields("PEL_SXOLIA").Value = ""
+        If rsPELCIF.EditMode = EditModeEnum.adEditAdd Then
+            rsPELCIF.Fields("PEL_FAX").Value = ""
+            rsPELCIF.Fields("PEL_MOBILE").Value = ""
+            ' Fields that the form does not show are filled with blanks, zeros or zero-filled
+            ' dates only when a new customer is added, so an update keeps what an existing
+            ' customer had.
+            rsPELCIF.Fields("PEL_HMGEN").Value = "00000000"
+            rsPELCIF.Fields("PEL_OIK_KATAST").Value = 0
+            rsPELCIF.Fields("PEL_CODE_TEKN").Value = 0
+            rsPELCIF.Fields("PEL_FYLO").Value = 0
+            rsPELCIF.Fields("PEL_HM_ADEIAS").Value = "00000000"
+            rsPELCIF.Fields("PEL_ARI_DIPLOM").Value = ""
+            rsPELCIF.Fields("PEL_SYSTINON").Value = ""
+            rsPELCIF.Fields("PEL_SXOLIA").Value = ""
+        End If
         rsPELCIF.Update()
+
+        Catch ex As Exception
+            connPROTAS.RollbackTrans()
+            If rsPELCIF.State = ObjectStateEnum.adStateOpen Then
+                If rsPELCIF.EditMode <> EditModeEnum.adEditNone Then rsPELCIF.CancelUpdate()
+                rsPELCIF.Close()
+            End If
+            Throw
+        End Try
 
         ' The commit comes before Close, so the update is already applied when the recordset is
         ' released.
@@ -457,6 +474,7 @@ EMPTY_APALLAG:
         ' next use starts empty.
         varClipboard = Trim(txt_PEL_CIF.MyText)
         frm.ShowDialog()
+        frm.Dispose()
         If Trim(varClipboard) <> "" Then
             txt_PEL_CIF.MyText = CDec(varClipboard)
         End If
