@@ -211,8 +211,9 @@ Partial Public Class frm_PYRSYNTOMH_NEW
 
         If PROT_COMMON.My_ASFYSAE = 1163 Then
 
-            Dim F As New frm_PRINT_PROTASH_BRIVELIA_NEW
-            F.ShowDialog()
+            Using F As New frm_PRINT_PROTASH_BRIVELIA_NEW
+                F.ShowDialog()
+            End Using
 
         Else
 
