@@ -27,6 +27,7 @@ Partial Public Class frm_PYRSYNTOMH_NEW
         ' All deletes and inserts belong to one transaction, so the emptied tables and their new
         ' rows become visible together at CommitTrans.
         connSERVER.BeginTrans()
+        Try
 
         ' The DELETE is run through the recordset. The same object is then reopened with SELECT
         ' TOP 1 so that AddNew has an updatable cursor with the table's columns.
@@ -385,6 +386,14 @@ Partial Public Class frm_PYRSYNTOMH_NEW
                 End If
             Next c
         End With
+        Catch
+            If rsPYR_FLEX.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If rsPYR_FLEX.EditMode <> ADODB.EditModeEnum.adEditNone Then rsPYR_FLEX.CancelUpdate()
+                rsPYR_FLEX.Close()
+            End If
+            connSERVER.RollbackTrans()
+            Throw
+        End Try
         ' The last recordset stays open through the commit and is closed only afterwards.
         connSERVER.CommitTrans()
         rsPYR_FLEX.Close()
