@@ -32,6 +32,9 @@ Public Class frm_PRINT_SYNTOMH_NEW
     End Sub
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         If rsSYNT.State = 1 Then rsSYNT.Close()
+        crViewer.ReportSource = Nothing
+        Report.Close()
+        Report.Dispose()
     End Sub
 
     ''' <summary>
