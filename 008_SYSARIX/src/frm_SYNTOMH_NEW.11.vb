@@ -63,8 +63,8 @@ Partial Public Class frm_SYNTOMH_NEW
                         For l = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
                             If CDec(lvw_CAR_ASF_KALYPS.Items.Item(l).Text.Trim) = OliKal(k) And Not lvw_CAR_ASF_KALYPS.Items.Item(l).Checked Then
                                 MsgBox("ΥΠΕΝΘΥΜΙΣΗ: " & vbCrLf & "Η Κάλυψη " & lvw_CAR_ASF_KALYPS.Items.Item(i).Text & "-" & lvw_CAR_ASF_KALYPS.Items.Item(i).SubItems(1).Text & " πρέπει να συμπεριληφθεί μαζί ή με μία από τις Καλύψεις: " & sKalypseis_Group & vbCrLf & " (Η ΤΙΜΟΛΟΓΗΣΗ ΘΑ ΠΡΟΧΩΡΗΣΕΙ ΚΑΝΟΝΙΚΑ! )", MsgBoxStyle.OkOnly, "ΥΠΕΝΘΥΜΙΣΗ ΑΛΛΗΛΕΝΔΕΤΩΝ ΚΑΛΥΨΕΩΝ")
-                                Validations_ForTimologisi = True
-                                Exit Function
+                                k = UBound(OliKal)
+                                Exit For
                             End If
                         Next
                     Next
