@@ -1157,7 +1157,7 @@ Partial Public Class frm_SYNTOMH_NEW
         '
         Me.cmdC1Anal.Image = CType(resources.GetObject("cmdC1Anal.Image"), System.Drawing.Image)
         Me.cmdC1Anal.Name = "cmdC1Anal"
-        Me.cmdC1Anal.Shortcut = System.Windows.Forms.Shortcut.CtrlN
+        Me.cmdC1Anal.Shortcut = System.Windows.Forms.Shortcut.CtrlL
         Me.cmdC1Anal.Text = "Ανάλυση Ασφαλίστρων"
         '
         'C1CommandDock
