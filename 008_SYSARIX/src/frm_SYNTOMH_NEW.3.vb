@@ -16,6 +16,7 @@ Partial Public Class frm_SYNTOMH_NEW
         Dim SQLstring As String
 
         frm_TSYNTOMH_NEW_INST.ShowDialog()
+        frm_TSYNTOMH_NEW_INST.Dispose()
 
         ' Focus is moved off the coverage list before its items are reset and refilled below.
         If Me.ActiveControl.Name = Me.lvw_CAR_ASF_KALYPS.Name Then
@@ -61,6 +62,8 @@ Partial Public Class frm_SYNTOMH_NEW
             ' With no header row for this pair of IDs, the form keeps its previous contents.
             If .EOF Then
                 .Close()
+                EventWasRaisedByLoadDetails = False
+                varClipboard = ""
                 Exit Sub
             End If
             ' DILOSI ΠΕΔΙΑ ΟΧΗΜΑΤΟΣ
@@ -357,7 +360,8 @@ Partial Public Class frm_SYNTOMH_NEW
             .Open(SQLstring)
 
 
-            ' Only check state and colour are reset here. Matched rows then get their percentage
+            ' Only check state and colour are reset here; unchecking a row raises ItemCheck, which
+            ' puts back its default percentage and amount. Matched rows then get their percentage
             ' in cell 2 and their amount in cell 3.
             For j = 0 To lvw_CAR_ASF_EKPTOS.Items.Count - 1
 
