@@ -37,6 +37,7 @@ Partial Public Class frm_SYNTOMH_NEW
         ' discount/surcharge rows below are then committed together, and Cancel can roll back
         ' before anything is written.
         connPROTAS.BeginTrans()
+        Try
         With rs_PROTMAC
             ' The highest PROSF_ID is the base for a new number. If 1057 is the highest, a new
             ' quote gets 1058. On an empty table the base is 0 and the first quote gets 1.
@@ -266,6 +267,14 @@ Partial Public Class frm_SYNTOMH_NEW
 
         ' The commit comes only after all three tables are written.
         connPROTAS.CommitTrans()
+        Catch
+            connPROTAS.RollbackTrans()
+            If rs_PROTMAC.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                If rs_PROTMAC.EditMode <> ADODB.EditModeEnum.adEditNone Then rs_PROTMAC.CancelUpdate()
+                rs_PROTMAC.Close()
+            End If
+            Throw
+        End Try
         rs_PROTMAC.Close()
 
         txt_TODAYS_DATE.MyText = STOC(Todays_Date)
