@@ -45,6 +45,7 @@ Partial Public Class frm_SYNTOMH_NEW
 
         '----------------------------------------
         connSERVER.BeginTrans()
+        Try
         '----------------------------------------
 
 
@@ -256,12 +257,21 @@ Partial Public Class frm_SYNTOMH_NEW
         End With
         ' The commit comes before the preview opens, so the report reads the new rows.
         connSERVER.CommitTrans()
+        Catch
+            connSERVER.RollbackTrans()
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            Throw
+        End Try
 
         ' This closes the recordset left open by the last block.
         rs.Close()
 
         Dim FORM_PRINT As New frm_PRINT_SYNTOMH_NEW()
         FORM_PRINT.ShowDialog()
+        FORM_PRINT.Dispose()
 
     End Sub
 	Private Sub cmdExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As C1.Win.C1Command.ClickEventArgs) Handles cmdEXIT.Click
