@@ -427,21 +427,25 @@ Partial Public Class frm_SYNTOMH_NEW
                 IsOtPremSxVal, IsEpDlPremSxVal, IsAltPremSxVal, IsOtExtraFlag, IsEpDlExtraFlag, IsAltExtraFlag, OtSxetCode_num, OtValue, EpDlValue, IsAutPremOt, Ay_TmFixed)
                 KalypsQty = AsfQty
                 ' Coverage types "1" and "3" need an insured capital. With zero in
-                ' txt_CAR_ASF_KEFAL, the row is set back to unchecked and focus moves to the
+                ' txt_CAR_ASF_KEFAL, the pending check is cancelled and focus moves to the
                 ' capital box.
                 If KalypsTY = "1" Or KalypsTY = "3" Then KalypsMeKef = True
                 If KalypsMeKef = True AndAlso txt_CAR_ASF_KEFAL.MyValue = 0 Then
                     MsgBox("Η ΚΑΛΥΨΗ ΕΧΕΙ ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ!", MsgBoxStyle.Information, "ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ!")
-                    lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False
+                    e.NewValue = CheckState.Unchecked
+                    ' Mono's ListView does not take NewValue back, so the row is also unchecked
+                    ' once this event is over.
+                    BeginInvoke(New MethodInvoker(Sub() lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False))
                     txt_CAR_ASF_KEFAL.Focus()
                     Exit Sub
                 End If
                 Dim KalypsKAra_Kef As Long
-                ' On failure the row is set back to unchecked the same way. On success column 2
+                ' On failure the pending check is cancelled the same way. On success column 2
                 ' shows the capital that ValidateASF_KEF returns in KalypsKAra_Kef.
                 Dim retval = ValidateASF_KEF(Ay_ApoKf, KalypsDT, KalypsKF, KalypsKAra_Kef)
                 If Not retval Then
-                    lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False
+                    e.NewValue = CheckState.Unchecked
+                    BeginInvoke(New MethodInvoker(Sub() lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False))
                     txt_CAR_ASF_KEFAL.Focus()
                     Exit Sub
                 Else
