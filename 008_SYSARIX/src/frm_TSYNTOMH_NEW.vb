@@ -31,7 +31,7 @@ Public Class frm_TSYNTOMH_NEW
                     Exit Sub
                 End If
             ElseIf Me.ActiveControl.Name = txt_PROT_ID.Name Then
-                If Trim(txt_PROT_ID.MyText) = "" Then
+                If Trim(txt_PROT_ID.MyText) = "0" Then
                     cmdSelect_click(sender, Nothing)
                     e.Handled = True
                     Exit Sub
@@ -332,7 +332,7 @@ Public Class frm_TSYNTOMH_NEW
     End Sub
 
     Private Sub txt_PROT_ID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_PROT_ID.Validating
-        If Trim(txt_PROT_ID.MyText) <> "" Then cmbSortBy.SelectedIndex = 1
+        If Trim(txt_PROT_ID.MyText) <> "0" Then cmbSortBy.SelectedIndex = 1
         If Trim(txt_PROT_ID.MyText) <> "0" And Trim(txt_PROSF_ID.MyText) <> "0" Then txt_PROSF_ID.MyText = "0"
         If Trim(txt_PROT_ID.MyText) <> "0" And Trim(txt_PEL_CIF.MyText) <> "0" Then txt_PEL_CIF.MyText = "0"
         If Trim(txt_PROT_ID.MyText) <> "0" And Trim(txt_PEL_EPON.MyText) <> "" Then txt_PEL_EPON.MyText = ""
