@@ -377,9 +377,10 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
         ' would keep sections hidden on the previous run, because the only thing below that sets
         ' sections back to visible is the section list from the view. The viewer is detached first
         ' so it holds no document from the old instance.
-        C1BriveliaReport = Nothing
-
         C1crviewer.Document = Nothing
+
+        If C1BriveliaReport IsNot Nothing Then C1BriveliaReport.Dispose()
+        C1BriveliaReport = Nothing
 
 
         C1BriveliaReport = New C1.Win.C1Report.C1Report
