@@ -163,6 +163,7 @@ Partial Public Class frm_PYRSYNTOMH_NEW
             Dim frm_PROT_ASH_PRINT2_NEW As New frm_PRINT_PROTASH_BRIVELIA_NEW
 
             frm_PROT_ASH_PRINT2_NEW.ShowDialog()
+            frm_PROT_ASH_PRINT2_NEW.Dispose()
 
         Else
             MessageBox.Show("ΔΕΝ ΥΠΑΡΧΕΙ ΕΚΤΥΠΩΣΞ ΓΙΑ ΤΗΝ ΕΤΑΙΡΕΙΑ ! ", "ΕΚΤΥΠΩΣΗ ΠΡΟΣΦΟΡΑΣ", MessageBoxButtons.OK, MessageBoxIcon.Information)
