@@ -30,6 +30,7 @@ Partial Public Class frm_PYRSYNTOMH_NEW
 		' Every delete and insert below runs inside this one transaction, committed at the end, so
 		' the four tables are refilled together.
 		connSERVER.BeginTrans()
+		Try
 		
 		' The delete has no WHERE, so it clears every row and not only this offer's. The report
 		' tables hold one offer at a time.
@@ -387,6 +388,15 @@ Partial Public Class frm_PYRSYNTOMH_NEW
         Next ind
 
 
+
+		Catch
+			If w_rs.State <> ObjectStateEnum.adStateClosed Then
+				If w_rs.EditMode <> EditModeEnum.adEditNone Then w_rs.CancelUpdate()
+				w_rs.Close()
+			End If
+			connSERVER.RollbackTrans()
+			Throw
+		End Try
 
 		' The commit comes before Close, so all four tables are replaced in one step.
 		connSERVER.CommitTrans()
