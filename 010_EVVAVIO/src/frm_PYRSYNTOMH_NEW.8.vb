@@ -141,7 +141,7 @@ Bye_Alla3:
         End Try
 
         ' Only column 1 gets a fixed visible width. Zero width hides the other listed columns but
-        ' keeps their values. Columns 0 and 4 keep their designer widths.
+        ' keeps their values. Columns 0, 4 and 10 keep their designer widths.
         lvw_PYR_ASF_KALYPS.Columns(1).Width = 210
         lvw_PYR_ASF_KALYPS.Columns(2).Width = 0
         lvw_PYR_ASF_KALYPS.Columns(3).Width = 0
@@ -311,6 +311,7 @@ Bye_Alla3:
         ' open.
         connPROTAS.BeginTrans()
 
+        Try
 		With rs
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
 			' A keyset cursor with optimistic locking is needed so AddNew and Update can write
@@ -375,6 +376,14 @@ Bye_Alla3:
             .Fields("PEL_SXOLIA").Value = ""
             .Update()
         End With
+        Catch
+            connPROTAS.RollbackTrans()
+            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            Throw
+        End Try
 
         connPROTAS.CommitTrans()
 
@@ -390,6 +399,7 @@ Bye_Alla3:
 		' It is cleared afterwards so a later lookup does not reuse it.
 		varClipboard = VB.Trim(txt_PEL_CIF.MyText)
 		Call temp.ShowDialog()
+		temp.Dispose()
 
 		' CDec removes leading zeros. Example: "00125" becomes "125".
 		If VB.Trim(varClipboard) <> "" Then txt_PEL_CIF.MyText = CStr(CDec(varClipboard))
