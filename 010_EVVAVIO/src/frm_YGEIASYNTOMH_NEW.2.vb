@@ -182,6 +182,7 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
         If My_ASFYSAE = ASFKODIKOI.DEMCONET Then
             Dim formprint As New frm_PRINT_PROTASH_BRIVELIA_NEW
             formprint.ShowDialog()
+            formprint.Dispose()
         Else
             MessageBox.Show("ΔΕΝ ΥΠΑΡΧΕΙ ΕΚΤΥΠΩΣΗ ΓΙΑ ΤΗΝ ΕΤΑΙΡΕΙΑ ! ", "ΕΚΤΥΠΩΣΗ ΠΡΟΣΦΟΡΑΣ", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -210,6 +211,7 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
             l_PROT_ID = 0
 
             .AddNew()
+            Try
 
             .Fields("PROSF_ID").Value = l_PROSF_ID
             .Fields("PROT_ID").Value = l_PROT_ID
@@ -289,6 +291,11 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
             .Fields("PYR_YPOORIA").Value = ""
             .Fields("PYR_APALLAG").Value = ""
             .Update()
+            Catch
+                .CancelUpdate()
+                .Close()
+                Throw
+            End Try
             .Close()
         End With
 
