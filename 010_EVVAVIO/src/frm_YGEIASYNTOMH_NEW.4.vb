@@ -33,6 +33,7 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
         '/*---   ΠΕΛΑΤΕΣ  (PELCIF)  -------*/
         connSELTEVIO.BeginTrans()
 
+        Try
         With rs
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenKeyset
@@ -98,6 +99,14 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
 
             .Update()
         End With
+        Catch
+            connSELTEVIO.RollbackTrans()
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            Throw
+        End Try
 
         ' The commit follows Update, so a failed Update never reaches CommitTrans.
         connSELTEVIO.CommitTrans()
@@ -120,10 +129,11 @@ Partial Public Class frm_YGEIASYNTOMH_NEW
     ''' lookup does not reuse it.
     ''' </summary>
     Private Sub txt_PEL_CIF_F4Pressed() Handles txt_PEL_CIF.F4Pressed
-        Dim varCIF As New frm_TPELCIF
+        Using varCIF As New frm_TPELCIF
 
-        varClipboard = Trim(txt_PEL_CIF.MyText)
-        varCIF.ShowDialog()
+            varClipboard = Trim(txt_PEL_CIF.MyText)
+            varCIF.ShowDialog()
+        End Using
         If Trim(varClipboard) <> "" Then txt_PEL_CIF.MyText = CDec(varClipboard)
         varClipboard = ""
     End Sub
