@@ -22,6 +22,11 @@ Namespace ADODB
         adStateClosed = 0
         adStateOpen = 1
     End Enum
+    Public Enum EditModeEnum
+        adEditNone = 0
+        adEditInProgress = 1
+        adEditAdd = 2
+    End Enum
     Public Enum ExecuteOptionEnum
         adExecuteNoRecords = 128
     End Enum
@@ -52,6 +57,7 @@ Namespace ADODB
         adUnsignedBigInt = 21
         adFileTime = 64
         adChar = 129
+        adWChar = 130
         adNumeric = 131
         adDBDate = 133
         adDBTime = 134

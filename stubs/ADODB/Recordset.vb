@@ -224,6 +224,14 @@ Namespace ADODB
             End Get
         End Property
 
+        ' Whether the current row is being added, edited or neither.
+        Public ReadOnly Property EditMode As EditModeEnum
+            Get
+                If _edit Is Nothing Then Return EditModeEnum.adEditNone
+                Return If(_edit.IsNew, EditModeEnum.adEditAdd, EditModeEnum.adEditInProgress)
+            End Get
+        End Property
+
         Public ReadOnly Property EOF As Boolean
             Get
                 CheckOpen()

@@ -127,6 +127,17 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub Refresh()
         End Sub
 
+        ''' <summary>Lets go of the rows that SetDataSource read.</summary>
+        Public Sub Close()
+            m_Columns = New List(Of String)
+            m_Rows = New List(Of Object())
+            m_Linked = New List(Of String)
+        End Sub
+
+        Public Sub Dispose()
+            Close()
+        End Sub
+
         ''' <summary>The report as pages of text lines.</summary>
         Public Function RenderPages() As List(Of List(Of String)) Implements IReportSource.RenderPages
             Dim lines As New List(Of String)
