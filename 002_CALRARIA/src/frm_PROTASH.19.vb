@@ -386,11 +386,10 @@ Partial Public Class frm_PROTASH
 								'ΥΠΕΝΘΥΜΙΣΗ ΑΛΛΗΛΕΝΔΕΤΩΝ ΚΑΛΥΨΕΩΝ
 								
 								MsgBox("ΥΠΕΝΘΥΜΙΣΗ: " & vbCrLf & "Η Κάλυψη " & lvw_CAR_ASF_KALYPS.Items(i).Text & "-" & lvw_CAR_ASF_KALYPS.Items(i).SubItems(1).Text & " πρέπει να συμπεριληφθεί μαζί ή με μία από τις Καλύψεις: " & κεφVal & vbCrLf & " (Η ΤΙΜΟΛΟΓΗΣΗ ΘΑ ΠΡΟΧΩΡΗΣΕΙ ΚΑΝΟΝΙΚΑ! )", MsgBoxStyle.OkOnly, "ΥΠΕΝΘΥΜΙΣΗ ΑΛΛΗΛΕΝΔΕΤΩΝ ΚΑΛΥΨΕΩΝ")
-								' The bound-cover reminder does not stop pricing. The function
-								' returns True here, and the checks below are not reached for this
-								' call.
-								Validations_ForTimologisi = True
-								Exit Function
+								' The bound-cover reminder does not stop pricing. It is shown once
+								' for this cover, and the checks below still run.
+								ii = UBound(bas_kalypsh1)
+								Exit For
 							End If
 						Next 
 					Next 
@@ -502,6 +501,7 @@ Partial Public Class frm_PROTASH
         SaveReportData()
         Dim print_form As New frm_PRINT_PROTASH
         print_form.ShowDialog()
+        print_form.Dispose()
     End Sub
 
     Private Sub cmdNEW_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdNEW.Click
