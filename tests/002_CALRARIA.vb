@@ -197,6 +197,22 @@ Public Class CALRARIA_Tests
     End Sub
 
     <Fact>
+    Public Sub The_old_form_refuses_a_cover_without_capital_and_dates_the_bonus_malus_a_year_on()
+        Using d As New Dialogs, db As New TestDb
+            Dim f = CType(Open(db, OldForm:=True), frm_PROTASH)
+            f.TabMaster.SelectedIndex = 1
+            f.txt_CAR_ASF_HM_ENARKS.MyText = "01/01/2027"
+            f.txt_CAR_ASF_HM_ENARKS.Focus()
+            f.txt_CAR_ASF_KEFAL.MyValue = 0
+            f.lvw_CAR_ASF_KALYPS.Focus()                   ' leaving the start date sets the anniversary
+            Assert.Equal("01/01/2028", f.txt_CAR_ASF_HM_BM.MyText)
+            Row(f.lvw_CAR_ASF_KALYPS, "5").Checked = True   ' fire needs a capital
+            Application.DoEvents()
+            Assert.False(Row(f.lvw_CAR_ASF_KALYPS, "5").Checked)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub The_contract_number_is_recorded()
         Using d As New Dialogs, db As New TestDb
             Dim f = Filled(db)
