@@ -163,13 +163,14 @@ Public Class CALRARIA_Tests
             v.HM_ENARKS = "01/01/2027" : v.HM_LHKS = "01/01/2028" : v.DIARKEIA = "12"
             v.HM_GENN = "15/01/1970" : v.HM_ADEIAS = "01/03/1990"
             v.IPPOI = "75" : v.KYBIKA = "1400" : v.THESEIS = "5" : v.ARITH_KYKL = "ΙΚΧ5678" : v.MARKA = "FIAT" : v.MODEL = "PUNTO"
-            v.BM_BATH_INDEX = 3 : v.EDRA_INDEX = 0 : v.XRHSH_INDEX = 0
+            v.BM_BATH_INDEX = 3 : v.EDRA_INDEX = 0 : v.XRHSH_INDEX = 0 : v.DIKEO_INDEX = 5
             Dim c As New CALVOVAN3_CLASS
             c.Show_Form_With_Values(db.connSERVER, db.connPROTAS, db.MdiParent, 1163, PROTNET.PROTNET_SHELL.Lic_Params(Of CALVOVAN3_CLASS.LIC_PARAMS)(), v, True)
             Dim f = CType(db.MdiParent.MdiChildren.Last, frm_PROTASH_NEW)
             Assert.Equal("ΙΚΧ5678", f.txt_CAR_ASF_ARITH_KYKL.MyText.Trim)
             Assert.Equal("FIAT", f.txt_CAR_ASF_MARKA.MyText.Trim)
             Assert.Equal("01/01/2028", f.txt_CAR_ASF_HM_LHKS.MyText)
+            Assert.Equal(5, f.cmbMETAV_DIKEO.SelectedIndex)
             Assert.False(CALRARIA_MODULE.UseSynValues)
         End Using
     End Sub
@@ -246,6 +247,33 @@ Public Class CALRARIA_Tests
             F4(f.txt_CAR_ASF_ARITH_KYKL)
             Assert.Contains(f.txt_CAR_ASF_ARITH_KYKL.MyText.Trim, {"ΥΖΑ1234", "ΙΚΧ5678"})
             Assert.Contains(f.txt_CAR_ASF_KYB.MyText.Trim, {"1400", "1600"})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub The_end_date_and_the_bonus_malus_anniversary_keep_the_day()
+        Using db As New TestDb
+            Dim f = Filled(db)
+            f.txt_CAR_ASF_HM_ENARKS.Focus()
+            f.txt_CAR_ASF_KEFAL.Focus()                    ' leaving the start date sets the anniversary
+            Assert.Equal("01/01/2028", f.txt_CAR_ASF_HM_BM.MyText)
+            f.txt_CAR_ASF_HM_ENARKS.MyText = "30/11/2027"
+            f.rdb_CAR_ASF_TRIM.Checked = True
+            Assert.Equal("29/02/2028", f.txt_CAR_ASF_HM_LHKS.MyText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_client_save_that_fails_leaves_no_transaction_open()
+        Using d As New Dialogs, db As New TestDb
+            Dim f = Filled(db)
+            f.TabMaster.SelectedIndex = 0
+            f.txt_PEL_CIF.MyText = "7"
+            f.txt_PEL_AFM.MyText = "094014201"
+            f.cmb_CAR_ASF_XROMA.SelectedIndex = -1
+            Assert.ThrowsAny(Of Exception)(Sub() f.cmdSAVEPEL.PerformClick())
+            Assert.Null(db.Scalar(db.connPROTAS, "SELECT PEL_CIF FROM PELCIF WHERE PEL_CIF = 7"))
+            Assert.Equal(1, db.connPROTAS.BeginTrans())
         End Using
     End Sub
 
