@@ -288,6 +288,19 @@ Public Class PRITARA_Tests
     End Sub
 
     <Fact>
+    Public Sub The_bonus_malus_anniversary_is_the_start_date_a_year_on()
+        Using db As New TestDb("1000")
+            Dim f = Filled(db)
+            ' a start in the year before a leap year, and one in a leap year before its 29 February
+            For Each y In {2027, 2028}
+                f.txt_CAR_ASF_HM_ENARKS.MyText = "15/01/" & y
+                GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txt_CAR_ASF_HM_ENARKS, {New System.ComponentModel.CancelEventArgs})
+                Assert.Equal("15/01/" & (y + 1), f.txt_CAR_ASF_HM_BM.MyText)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub The_agent_is_chosen_from_the_agency_s_agents()
         Using db As New TestDb("1000")
             Dim f = Open(db)
