@@ -263,6 +263,7 @@ Partial Public Class frm_PELCIF_NEW
         ' return means nothing was picked.
         varClipboard = Trim(txt_PEL_CODEPAG.MyText)
         EpageForm.ShowDialog()
+        EpageForm.Dispose()
         If Trim(varClipboard) <> "" Then
             ' CDec turns the returned text into a plain number, so a code like "007" is shown as
             ' 7.
