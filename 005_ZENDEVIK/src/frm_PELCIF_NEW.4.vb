@@ -27,6 +27,7 @@ Partial Public Class frm_PELCIF_NEW
         ' Deleting and reloading inside one transaction means the old rows disappear only when the
         ' new ones are committed.
         connSELTEVIO.BeginTrans()
+        Try
         With rs_PELCIF
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenKeyset
@@ -91,6 +92,11 @@ Partial Public Class frm_PELCIF_NEW
 
         rs_PELCIF.Close()
 
+        Catch
+            FileClose(1)
+            connSELTEVIO.RollbackTrans()
+            Throw
+        End Try
         ' Commit happens before Kill, so the source file is removed only once its rows are saved.
         connSELTEVIO.CommitTrans()
 
@@ -108,6 +114,7 @@ Partial Public Class frm_PELCIF_NEW
 
         ' Customers are already committed, so this second transaction covers vehicles only.
         connSELTEVIO.BeginTrans()
+        Try
         ' The recordset keeps its cursor settings and connection from the first Open.
         With rs_PELCIF
             .Open("DELETE * FROM PELCIFB ")
@@ -140,6 +147,11 @@ Partial Public Class frm_PELCIF_NEW
 
         rs_PELCIF.Close()
 
+        Catch
+            FileClose(1)
+            connSELTEVIO.RollbackTrans()
+            Throw
+        End Try
         connSELTEVIO.CommitTrans()
 
         If UCase(Dir$(My_License_Dir & PelatesB_Ascii_Filename)) = UCase(PelatesB_Ascii_Filename) Then
