@@ -118,6 +118,21 @@ Public Class ZENDEVIK_Tests
     End Sub
 
     <Fact>
+    Public Sub Save_OfAVehicleWithoutAColour_WritesNothing()
+        Using db As New TestDb
+            ' red (3) is no longer offered, so client 1's second car shows no colour code
+            db.connSERVER.Execute("UPDATE XROMA SET ADRAN = 1 WHERE CODE = 3")
+            Dim frm = Open(db)
+            frm.cmdModify.Invoke()
+            frm.txt_PEL_THLEF.MyText = "2100000000"
+            frm.cmdSave.Invoke()
+            Assert.StartsWith("Δώστε αριθμητικές", frm.lblStatus.Text)
+            Assert.NotEqual("2100000000", db.Scalar(db.connPROTAS, "SELECT PEL_THLEF FROM PELCIF WHERE PEL_CIF = 1"))
+            Assert.Equal(2L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PELCIFB WHERE PEL_CIF = 1")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Save_ChecksTheTaxNumber()
         Using db As New TestDb
             Dim frm = Open(db)
@@ -215,6 +230,21 @@ Public Class ZENDEVIK_Tests
     End Sub
 
     <Fact>
+    Public Sub ImportList_OfABadRecord_KeepsTheClients()
+        Using db As New TestDb
+            Dim frm = Open(db)
+            PROT_COMMON.My_License_Dir = db.Folder & Path.DirectorySeparatorChar
+            ' the old layout, then the current one: a record cut short, its number fields blank
+            For Each name In {"PELEXPORT.DAT", "PELCIF.DAT"}
+                File.WriteAllText(Path.Combine(db.Folder, name), "7" & vbCrLf)
+                Assert.ThrowsAny(Of Exception)(Sub() frm.cmdImportList.Invoke())
+                File.Delete(Path.Combine(db.Folder, name))
+                Assert.Equal(3L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PELCIF")))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Print_ClientList_ForACodeRange()
         Using db As New TestDb
             Dim frm = Open(db)
@@ -237,6 +267,26 @@ Public Class ZENDEVIK_Tests
             Assert.DoesNotContain("ΠΑΠΑΔΟΠΟΥΛΟΣ", body)
             ' client 5 has no vehicle now, and his line still starts with his code
             Assert.Contains("5" & vbTab & "ΝΙΚΟΛΑΟΥ ΠΕΤΡΟΣ", body)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Print_ClientList_WithTheDefaultRange_ListsEveryClient()
+        Using db As New TestDb
+            Dim frm = Open(db)
+            Dim body As String = ""
+            Dim answer = AnswerMessages()
+            OnDialog(Of frm_PRINT_PELCIF_NEW)(Sub(dlg)
+                                                  PROT_COMMON.My_License_Dir = Path.GetDirectoryName(GetType(ZENDEVIK_CLASS).Assembly.Location) & Path.DirectorySeparatorChar
+                                                  dlg.cmdPrint.Invoke()
+                                                  If dlg.C1crviewer.Visible Then body = CType(dlg.C1crviewer.Document, C1.C1Preview.ReportPrintDocument).BodyText()
+                                                  dlg.Close()
+                                                  dlg.Close()
+                                              End Sub)
+            frm.cmdPrint.Invoke()
+            answer.Stop()
+            Assert.Contains("ΠΑΠΑΔΟΠΟΥΛΟΣ", body)
+            Assert.Contains("ΝΙΚΟΛΑΟΥ", body)
         End Using
     End Sub
 End Class

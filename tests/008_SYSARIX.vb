@@ -139,6 +139,19 @@ Public Class SYSARIX_Tests
     End Sub
 
     <Fact>
+    Public Sub A_cover_with_a_capital_is_not_ticked_while_the_capital_is_zero()
+        Using db As New TestDb
+            Dim f = Quote(db)
+            f.txt_CAR_ASF_KEFAL.MyValue = 0
+            Using New OnDialog(Sub(d) OnDialog.Answer(d, DialogResult.OK))
+                Check(f.lvw_CAR_ASF_KALYPS, "6")
+            End Using
+            Application.DoEvents()
+            Assert.Equal({"1", "2"}, Checked(f))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A_saved_quote_is_written_with_its_covers_and_numbered_in_turn()
         Using db As New TestDb
             Dim f = Quote(db)
