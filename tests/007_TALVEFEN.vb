@@ -35,9 +35,12 @@ Public Class TALVEFEN_Tests
     Public Sub The_programme_fills_its_covers_and_pricing_shows_them_and_the_totals()
         Using db As New TestDb
             Dim f = Quote(db)
+            f.txt_PYR_ASF_PER_COMM_VALUE.MyValue = 1000
             Programme(f, 2)
             Assert.Equal({"1", "2", "3", "5"}, Checked(f.lvw_PYR_ASF_KALYPS))
             Assert.Equal("60,000", Row(f.lvw_PYR_ASF_KALYPS, "3").SubItems(4).Text.Trim)
+            ' Cover 3's 20 % scales its capital, not the value the user typed.
+            Assert.Equal(1000D, f.txt_PYR_ASF_PER_COMM_VALUE.MyValue)
 
             f.cmdC1Ypol.Invoke()
 
@@ -151,6 +154,8 @@ Public Class TALVEFEN_Tests
                 f.cmdSAVEPEL.PerformClick()
             End Using
             Assert.Equal("2310999999", db.Scalar(db.connPROTAS, "SELECT PEL_THLEF FROM PELCIF WHERE PEL_CIF = 2"))
+            ' What the form does not show stays as it was.
+            Assert.Equal("6907654321", db.Scalar(db.connPROTAS, "SELECT PEL_MOBILE FROM PELCIF WHERE PEL_CIF = 2"))
         End Using
     End Sub
 
@@ -210,6 +215,12 @@ Public Class TALVEFEN_Tests
             ' No duration: the months between the dates, 1/1 to 1/4.
             Assert.Equal(105D, Price(db, {1S}, {300000L}, m, Diarkeia:=0, Hm_Lhks:="20270401")(0))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Rounding_up_takes_an_exact_half_up_whatever_zeros_follow_it()
+        Dim n As Decimal = Decimal.Parse("12.345000", Globalization.CultureInfo.InvariantCulture)
+        Assert.Equal(12.35D, NUMERIC_FUNCTIONS.My_Rounding(n, 2, True))
     End Sub
 
     <Fact>
