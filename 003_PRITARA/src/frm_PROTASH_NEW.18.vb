@@ -201,9 +201,8 @@ Partial Public Class frm_PROTASH_NEW
         Adoxrha.Open("SELECT * FROM BASXRHA, BASXRHB " & _
                         "        WHERE BASXRHA_KEY = BASXRHB_KEY  " & _
                         "      AND   BASXRHA_KEY = " & Next_Kalypsh & "  ")
-        ' When the use has no base coverages, the method returns before clearing anything, so the
-        ' rows from the previous use stay in the list.
-        If Adoxrha.EOF Then Adoxrha.Close() : Exit Sub
+        ' When the use has no base coverages, the rows from the previous use are still cleared
+        ' below and no new base rows are added.
         If My_ASFYSAE <> 1029 Then
 L40:
             For IND_KIV2 = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
@@ -223,7 +222,7 @@ L40:
         'Πρώτα αρχικοποιώ όλα τα τετραγωνάκια της ListView
         For IND_KIV2 = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
             lvw_CAR_ASF_KALYPS.Items(IND_KIV2).SubItems(3).Text = number_format(0, 2, 7, 1)
-            If lvw_CAR_ASF_KALYPS.Items(IND_KIV2).SubItems(4).Text <> "" Then
+            If Trim(lvw_CAR_ASF_KALYPS.Items(IND_KIV2).SubItems(4).Text) <> "" Then
                 'εαν είναι έστω και μηδενικό αποτέλεσμα δεν το αγγίζω 
                 lvw_CAR_ASF_KALYPS.Items(IND_KIV2).Tag = "1"
             Else
@@ -282,7 +281,9 @@ L40:
 
     Private Sub lvw_CAR_ASF_KALYPS_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lvw_CAR_ASF_KALYPS.ItemCheck
         ' Checks set from code while another control has focus return here at once, so the package
-        ' and vehicle use handlers can tick or clear rows without this validation running.
+        ' and vehicle use handlers can tick or clear rows without this validation running. A refused
+        ' check is also taken back once the event is over, since Mono's ListView keeps the tick
+        ' whatever NewValue holds.
         If Me.ActiveControl.Name <> lvw_CAR_ASF_KALYPS.Name Then Exit Sub
         Dim Kalypsh_Index As Short
         'ΕΠΙΛΕΞΤΗ ΚΑΛΥΨΗ ΠΡΙΝ ΑΠΟ ΜΕΤΑΒΟΛΗ 
@@ -330,19 +331,22 @@ L40:
                  False, False, False, False, False, False, False, False, False, False, False, False, _
                  0, 0, KALYPSH_KEFPOS, False, 0)
                 ' State "1" or "3" marks a coverage that needs a nonzero insured capital.
+                KalypsMeKef = False
                 If KALYPSH_KATASTASH = "1" Or _
                 KALYPSH_KATASTASH = "3" Then _
                 KalypsMeKef = True
                 '!!!!!!!!!!!!!!!!!!!!!!!!!! ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ !!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!
                 If KalypsMeKef = True AndAlso txt_CAR_ASF_KEFAL.MyValue = 0 Then
                     MsgBox("Η ΚΑΛΥΨΗ ΕΧΕΙ ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ!", MsgBoxStyle.Information, "ΜΗΔΕΝΙΚΟ ΚΕΦΑΛΑΙΟ!")
-                    lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False
+                    e.NewValue = System.Windows.Forms.CheckState.Unchecked
+                    BeginInvoke(New MethodInvoker(Sub() lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False))
                     txt_CAR_ASF_KEFAL.Focus()
                     Exit Sub
                 End If
 
                 If Not ValidateASF_KEF(KALYPSH_KEFALAIO, KALYPSH_KEY, KALYPSH_KOSTOS, Kalypsh_Kef_Pedio, KALYPSH_KEFPOS) Then
-                    lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False
+                    e.NewValue = System.Windows.Forms.CheckState.Unchecked
+                    BeginInvoke(New MethodInvoker(Sub() lvw_CAR_ASF_KALYPS.Items(e.Index).Checked = False))
                     txt_CAR_ASF_KEFAL.Focus()
                     Exit Sub
                 End If
@@ -660,6 +664,7 @@ cnt_main_ser_po:
         SaveReportData()
         print_form = New frm_PRINT_PROTASH
         print_form.ShowDialog()
+        print_form.Dispose()
     End Sub
 
 End Class
