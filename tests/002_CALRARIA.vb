@@ -25,7 +25,7 @@ Public Class CALRARIA_Tests
         f.cmb_CAR_ASF_EDRA.SelectedIndex = 0
         f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 0
         f.cmb_CAR_ASF_BM_BATH.SelectedIndex = 3
-        f.txt_CAR_ASF_HM_ENARKS.MyText = "01/01/2027"
+        f.txt_CAR_ASF_HM_ENARKS.MyText = "15/01/2028"
         f.rdb_CAR_ASF_ETHS.Checked = True
         f.TabMaster.SelectedIndex = 1
         PROT_COMMON.My_License_Dir = db.Folder & Path.DirectorySeparatorChar     ' PROTNET's folder
@@ -186,7 +186,7 @@ Public Class CALRARIA_Tests
             f.cmb_CAR_ASF_EDRA.SelectedIndex = 0
             f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 0
             f.cmb_CAR_ASF_BM_BATH.SelectedIndex = 3
-            f.txt_CAR_ASF_HM_ENARKS.MyText = "01/01/2027"
+            f.txt_CAR_ASF_HM_ENARKS.MyText = "15/01/2028"
             f.rdb_CAR_ASF_ETHS.Checked = True
             f.cmdC1Ypol.Invoke()
             Assert.Equal(225D, CDec(f.lbl_CAR_ASF_OXHM_KATHARA.Text))
@@ -202,11 +202,11 @@ Public Class CALRARIA_Tests
         Using d As New Dialogs, db As New TestDb
             Dim f = CType(Open(db, OldForm:=True), frm_PROTASH)
             f.TabMaster.SelectedIndex = 1
-            f.txt_CAR_ASF_HM_ENARKS.MyText = "01/01/2027"
+            f.txt_CAR_ASF_HM_ENARKS.MyText = "15/01/2028"
             f.txt_CAR_ASF_HM_ENARKS.Focus()
             f.txt_CAR_ASF_KEFAL.MyValue = 0
             f.lvw_CAR_ASF_KALYPS.Focus()                   ' leaving the start date sets the anniversary
-            Assert.Equal("01/01/2028", f.txt_CAR_ASF_HM_BM.MyText)
+            Assert.Equal("15/01/2029", f.txt_CAR_ASF_HM_BM.MyText)
             Row(f.lvw_CAR_ASF_KALYPS, "5").Checked = True   ' fire needs a capital
             Application.DoEvents()
             Assert.False(Row(f.lvw_CAR_ASF_KALYPS, "5").Checked)
@@ -256,7 +256,7 @@ Public Class CALRARIA_Tests
             Dim f = Filled(db)
             f.txt_CAR_ASF_HM_ENARKS.Focus()
             f.txt_CAR_ASF_KEFAL.Focus()                    ' leaving the start date sets the anniversary
-            Assert.Equal("01/01/2028", f.txt_CAR_ASF_HM_BM.MyText)
+            Assert.Equal("15/01/2029", f.txt_CAR_ASF_HM_BM.MyText)
             f.txt_CAR_ASF_HM_ENARKS.MyText = "30/11/2027"
             f.rdb_CAR_ASF_TRIM.Checked = True
             Assert.Equal("29/02/2028", f.txt_CAR_ASF_HM_LHKS.MyText)

@@ -140,6 +140,12 @@ Public Class PRITARA_Tests
         Using db As New TestDb("1000")
             Dim f = Filled(db)
             Dim before = Price(f)
+            f.txt_CAR_ASF_KEFAL.MyValue = 0
+            Dim tm = AnswerMessages()
+            Tick(f, f.lvw_CAR_ASF_KALYPS, "6")                ' theft needs a capital: refused at 0
+            tm.Stop()
+            Application.DoEvents()
+            Assert.False(Row(f.lvw_CAR_ASF_KALYPS, "6").Checked)
             f.txt_CAR_ASF_KEFAL.MyValue = 20000
             Tick(f, f.lvw_CAR_ASF_KALYPS, "6")
             Assert.Equal("20,000", Row(f.lvw_CAR_ASF_KALYPS, "6").SubItems(2).Text.Trim)
