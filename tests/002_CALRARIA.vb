@@ -414,7 +414,7 @@ Public Class CALRARIA_Tariff_Tests
 
 End Class
 
-''' <summary>The keys, the tax number and the group checks that several parts call (issue 6).</summary>
+''' <summary>The keys, the tax number and the group checks that several parts call.</summary>
 Public Class CALRARIA_Shared_Tests
 
     <Fact>
