@@ -34,10 +34,10 @@ Public Class frm_PRINT_PROTASH
         Me.KeyPreview = True
     End Sub
     ''' <summary>
-    ''' A State of 1 means the recordset is open.
+    ''' The recordset is closed only if it is open.
     ''' </summary>
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        If rsPROT.State = 1 Then rsPROT.Close()
+        If rsPROT.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROT.Close()
         crViewer.ReportSource = Nothing
         Report.Close()
         Report.Dispose()
@@ -89,7 +89,7 @@ Public Class frm_PRINT_PROTASH
         Me.Refresh()
         strSQL = "SELECT * FROM REP_PROTMAS "
         With rsPROT
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
             .LockType = ADODB.LockTypeEnum.adLockReadOnly

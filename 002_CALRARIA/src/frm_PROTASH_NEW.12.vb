@@ -23,7 +23,7 @@ Partial Public Class frm_PROTASH_NEW
         Call SaveReportData() 'αποθήκευση δεδομένων στην τοπική
         '
         With rs
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
             .LockType = ADODB.LockTypeEnum.adLockReadOnly

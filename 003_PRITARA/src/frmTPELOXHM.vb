@@ -73,7 +73,7 @@ Partial Public Class frmTPELOXHM
     End Sub
 
     Private Sub FORM_UNLOAD(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Closed
-        If rsPELOXHMTrace.State = 1 Then rsPELOXHMTrace.Close()
+        If rsPELOXHMTrace.State = ADODB.ObjectStateEnum.adStateOpen Then rsPELOXHMTrace.Close()
     End Sub
 
 

@@ -57,7 +57,7 @@ Public Class frm_TEPAGE
 	End Sub
 	
 	Private Sub FORM_UNLOAD(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-		If rsEPAGETrace.State = 1 Then rsEPAGETrace.Close()
+		If rsEPAGETrace.State = ADODB.ObjectStateEnum.adStateOpen Then rsEPAGETrace.Close()
 	End Sub
 	
 	Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdSearch.Click
@@ -88,7 +88,7 @@ Public Class frm_TEPAGE
 		Else
 			strWhere = strWhere & " ORDER BY EPAG_PERIGRALF  ASC "
 		End If
-		If rsEPAGETrace.State = 1 Then rsEPAGETrace.Close()
+		If rsEPAGETrace.State = ADODB.ObjectStateEnum.adStateOpen Then rsEPAGETrace.Close()
 		rsEPAGETrace.Open(strWhere)
 		If rsEPAGETrace.EOF = False Then rsEPAGETrace.MoveFirst()
 		txt_EPAG_CODE.MyText = ""

@@ -160,8 +160,8 @@ Public Class frm_TPROTASH
         '================================================================
 
         With rsPROTASHTrace
-            ' A State of 1 means the recordset is open. It is closed here when the form closes.
-            If .State = 1 Then .Close()
+            ' An open recordset is closed here when the form closes.
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
         End With
 
     End Sub
@@ -291,7 +291,7 @@ Public Class frm_TPROTASH
 
         End If
 
-        If rsPROTASHTrace.State = 1 Then rsPROTASHTrace.Close()
+        If rsPROTASHTrace.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROTASHTrace.Close()
         rsPROTASHTrace.Open(strSQLString)
 
         ' On an empty result EOF is already true, so MoveFirst is skipped and the grid shows only

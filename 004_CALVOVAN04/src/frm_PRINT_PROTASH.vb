@@ -44,13 +44,13 @@ Public Class frm_PRINT_PROTASH
     End Sub
 
     Private Sub Form_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Closed
-        ' A State of 1 means the recordset is open. Closed or never-opened recordsets are skipped,
+        ' Only open recordsets are closed. Closed or never-opened recordsets are skipped,
         ' because Close on them raises an error.
-        If rsPROT.State = 1 Then rsPROT.Close()
-        If rsPROTBOITHXOR.State = 1 Then rsPROTBOITHXOR.Close()
-        If rsPROTKAL.State = 1 Then rsPROTKAL.Close()
-        If rsEKPEPI.State = 1 Then rsEKPEPI.Close()
-        If rsEPI.State = 1 Then rsEPI.Close()
+        If rsPROT.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROT.Close()
+        If rsPROTBOITHXOR.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROTBOITHXOR.Close()
+        If rsPROTKAL.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROTKAL.Close()
+        If rsEKPEPI.State = ADODB.ObjectStateEnum.adStateOpen Then rsEKPEPI.Close()
+        If rsEPI.State = ADODB.ObjectStateEnum.adStateOpen Then rsEPI.Close()
     End Sub
 
     ''' <summary>
@@ -85,7 +85,7 @@ Public Class frm_PRINT_PROTASH
         Me.Refresh()
         sSql = "SELECT * FROM REP_PYR_PROTMAS "
         With rsPROT
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = _
              CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
@@ -105,7 +105,7 @@ Public Class frm_PRINT_PROTASH
             End If
         End With
         With rsPROTBOITHXOR
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = _
              CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
@@ -117,7 +117,7 @@ Public Class frm_PRINT_PROTASH
         End With
 
         With rsPROTKAL
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = _
              CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
@@ -129,7 +129,7 @@ Public Class frm_PRINT_PROTASH
         End With
 
         With rsEKPEPI
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = _
              CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
@@ -142,7 +142,7 @@ Public Class frm_PRINT_PROTASH
             .Open("SELECT * FROM REP_PYR_PROTEKPEPI WHERE PYR_MASB_IS_EKPTOS  = TRUE")
         End With
         With rsEPI
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = _
              CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset

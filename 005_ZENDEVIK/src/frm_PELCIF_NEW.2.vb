@@ -385,7 +385,7 @@ Partial Public Class frm_PELCIF_NEW
         'Διαγραφή Πελάτολογίου
         With rsPELCIFBDisplay
 
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             ' Vehicle lines are fully replaced: every PELCIFB row for this customer is deleted,
             ' then the grid rows are inserted again. Running it inside the same transaction as the
             ' customer row lets both be committed together.
@@ -518,7 +518,7 @@ Partial Public Class frm_PELCIF_NEW
         'Διαγραφή Πελάτολογίου
         With rsPELCIFBDisplay
 
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .Open("DELETE  FROM PELCIFB                               " & _
                   "WHERE   PEL_CIF = " & CStr(CDec(txt_PEL_CIF.MyText)) & " ")
 

@@ -54,12 +54,12 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function Find_EkptEpiv_Details(ByVal Ekpt_Epi_Code As Short, ByVal Klados_Code As Short, ByRef VAR_POSOSTO As Boolean, ByRef VAR_POSO As Boolean, ByRef YP_HM_LHKS As Boolean, ByRef WORKS_WITH As String, Optional ByRef EkptEpivOnom As String = "", Optional ByRef MinValue As Decimal = 0, Optional ByRef MaxValue As Decimal = 0, Optional ByRef Pososto As Decimal = 0, Optional ByRef Poso As Decimal = 0, Optional ByRef Aytom As Boolean = False) As Boolean
         Dim rsEpiv As New ADODB.Recordset
         With rsEpiv
-            ' 3 is the client-side cursor location, and that is what makes RecordCount a real
+            ' The client-side cursor location is what makes RecordCount a real
             ' count. A server-side forward-only cursor reports -1, and then the test for 0 would
             ' never match.
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -106,9 +106,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_basxrh_perig(ByVal basxrh_key As Integer, ByRef basxrh_perig As String) As Boolean
         Dim basxrh_rs As New ADODB.Recordset
         With basxrh_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -130,9 +130,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_kentro_kostous_per(ByVal code_kentro As Integer, ByRef perigr As String) As Boolean
         Dim irs As New ADODB.Recordset
         With irs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -155,9 +155,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_diakon_perigr(ByVal code_diakano As Integer, ByRef perigr As String) As Boolean
         Dim irs As New ADODB.Recordset
         With irs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -184,9 +184,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_doy_onom(ByVal doy_key As Integer, ByRef doy_onom As String, Optional ByRef doy_adran As Boolean = False) As Boolean
         Dim doy_rs As New ADODB.Recordset
         With doy_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -210,9 +210,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_edra_perigr(ByVal code_edra As Integer, ByRef perigr As String) As Boolean
         Dim edr_rs As New ADODB.Recordset
         With edr_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -233,9 +233,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_yg_status_perigr(ByVal code_yg_status As Integer, ByRef perigr As String) As Boolean
         Dim ygsy_rs As New ADODB.Recordset
         With ygsy_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -256,9 +256,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_epimels_perigr(ByVal code_epimel As Integer, ByRef perigr As String) As Boolean
         Dim epimel_rs As New ADODB.Recordset
         With epimel_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -279,9 +279,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_eidapait_perigr(ByVal code_eidapait As Integer, ByRef perigr As String) As Boolean
         Dim epak_rs As New ADODB.Recordset
         With epak_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -302,9 +302,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_ekkremothta_perigr(ByVal code_ekkr As Integer, ByRef perigr As String) As Boolean
         Dim ekkr_rs As New ADODB.Recordset
         With ekkr_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -325,9 +325,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_end_sygentro_perigr(ByVal code_endsyg As Integer, ByRef perigr As String) As Boolean
         Dim endsyg_rs As New ADODB.Recordset
         With endsyg_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -351,9 +351,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_epage_perigr(ByVal cod_epage As Integer, ByRef perigr As String, Optional ByRef epkatepik As Short = 0) As Boolean
         Dim epage_rs As New ADODB.Recordset
         With epage_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -376,9 +376,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_Menu_Epilog_Title(ByVal belongs_to As Short, ByRef title As String) As Boolean
         Dim mnl_rs As New ADODB.Recordset
         With mnl_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -401,9 +401,9 @@ Partial Module DECODE_CORPORATE_TABLES
     Public Function get_odo_key(ByVal odo_odos As String, ByRef odo_key As Integer) As Boolean
         Dim odo_rs As New ADODB.Recordset
         With odo_rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1

@@ -235,7 +235,7 @@ Partial Module DECODE_EKDOSH
                 MessageBox.Show("ΑΝΥΠΑΡΚΤA ΚΑΘΑΡΑ ΑΣΦΑΛΙΣΤΡΑ (TABLE D) ΓΙΑ ΤΗΝ MASTER ΔΙΕΥΘΥΝΣΗ " & rs4.Fields("PYR_MASI_DIEYTH").Value & "ΟΜΑΔΑ ΣΥΣ. " & rs4.Fields("PYR_MASI_SYS_OMAD").Value & " ! ", "ΔΗΜΙΟΥΡΓΙΑ ΚΑΤΑΝΟΜΗΣ", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 rs3.Close()
                 rs4.Close()
-                If rs1.State = 1 Then rs1.Close()
+                If rs1.State = ADODB.ObjectStateEnum.adStateOpen Then rs1.Close()
                 Exit Sub
             End If
 
@@ -317,7 +317,7 @@ Partial Module DECODE_EKDOSH
 
                     rs5.Close()
                     rs4.Close()
-                    If rs1.State = 1 Then rs1.Close()
+                    If rs1.State = ADODB.ObjectStateEnum.adStateOpen Then rs1.Close()
                     Exit Sub
                 End If
 
@@ -337,7 +337,7 @@ Partial Module DECODE_EKDOSH
                 MessageBox.Show("[2]-ΑΝΥΠΑΡΚΤΟ PANEL ΑΝΤΑΣΦΑΛΙΣΤΩΝ " & " (TABLE D) ΓΙΑ ΤΗΝ MASTER ΔΙΕΥΘΥΝΣΗ " & rs4.Fields("PYR_MASI_DIEYTH").Value & "ΟΜΑΔΑ ΣΥΣ. " & rs4.Fields("PYR_MASI_SYS_OMAD").Value & " ! ", "ΛΑΘΟΣ ΣΤΟ PANEL ΑΝΤΑΣΦΑΛΙΣΤΩΝ!", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 rs5.Close()
                 rs4.Close()
-                If rs1.State = 1 Then rs1.Close()
+                If rs1.State = ADODB.ObjectStateEnum.adStateOpen Then rs1.Close()
                 Exit Sub
             End If
 
@@ -348,7 +348,7 @@ To_PanelYparxei:
             ' A command that returns no rows, like the DELETE above, leaves rs1 closed, while an
             ' earlier pass of the outer loop leaves it open. TOP 1 only gives AddNew an updatable
             ' recordset over the K table.
-            If rs1.State = 1 Then rs1.Close()
+            If rs1.State = ADODB.ObjectStateEnum.adStateOpen Then rs1.Close()
             rs1.Open("SELECT TOP 1 *             FROM   " & FromPyrHisto & "  ")
 
             Do While rs5.EOF = False
@@ -437,7 +437,7 @@ To_PanelYparxei:
             rs4.MoveNext()
         Loop
         rs4.Close()
-        If rs1.State = 1 Then rs1.Close()
+        If rs1.State = ADODB.ObjectStateEnum.adStateOpen Then rs1.Close()
 
     End Sub
 End Module

@@ -8,11 +8,10 @@ Partial Module DECODE_EKDOSH
 
         Dim sqlRs As ADODB.Recordset = New ADODB.Recordset
         With sqlRs
-            ' Cursor location 3 is adUseClient and lock type 1 is adLockReadOnly, so the single
-            ' row is read on the client and never written back.
-            .CursorLocation = 3
+            ' The single row is read on the client and never written back.
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -89,9 +88,9 @@ Partial Module DECODE_EKDOSH
 
         Dim sqlRs As ADODB.Recordset = New ADODB.Recordset
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -111,9 +110,9 @@ Partial Module DECODE_EKDOSH
 
         Dim sqlRs As ADODB.Recordset = New ADODB.Recordset
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -141,9 +140,9 @@ Partial Module DECODE_EKDOSH
         Dim sqlRs As ADODB.Recordset = New ADODB.Recordset
 
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -188,9 +187,9 @@ Partial Module DECODE_EKDOSH
 
         Dim sqlRs As ADODB.Recordset = New ADODB.Recordset
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -226,9 +225,9 @@ Partial Module DECODE_EKDOSH
         End If
 
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -290,9 +289,9 @@ Partial Module DECODE_EKDOSH
         End If
 
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -345,9 +344,9 @@ Partial Module DECODE_EKDOSH
         End If
 
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -376,9 +375,9 @@ Partial Module DECODE_EKDOSH
 
         Dim sqlRs As ADODB.Recordset = New ADODB.Recordset
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -407,9 +406,9 @@ Partial Module DECODE_EKDOSH
         End If
 
         With sqlRs
-            .CursorLocation = 3
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1

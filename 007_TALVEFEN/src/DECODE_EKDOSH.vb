@@ -70,10 +70,10 @@ Partial Module DECODE_EKDOSH
         With adoREC
             ' A client-side cursor fetches the whole result into memory. With TOP 1 that is at
             ' most one row.
-            .CursorLocation = 3     'adUseClient  (CLIENT SIDE)
-            .CursorType = 0         'adOpenForwardOnly
-            ' 1 is adLockReadOnly. The row is only read, never updated.
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            ' The row is only read, never updated.
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             ' One row at most is expected, so caching and paging are kept to a single record.
             .CacheSize = 1
@@ -224,10 +224,10 @@ Partial Module DECODE_EKDOSH
     Public Function Car_Paketo_IsAdran(ByVal Paket_Code As Int16) As Boolean
         Dim adoREC As New ADODB.Recordset
         With adoREC
-            .CursorLocation = 3     'adUseClient  (CLIENT SIDE)
-            .CursorType = 0         'adOpenForwardOnly
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
 
-            .LockType = 1
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
 
 
             .ActiveConnection = connSERVER
@@ -268,9 +268,9 @@ Partial Module DECODE_EKDOSH
                                          Optional ByRef Xrh_YpoxrMont As Boolean = False) As Boolean
         Dim adoREC As New ADODB.Recordset
         With adoREC
-            .CursorLocation = 3     'adUseClient  (CLIENT SIDE)
-            .CursorType = 0         'adOpenForwardOnly
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1

@@ -46,13 +46,13 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
         C1crviewer.PreviewOutlineView.Visible = False
     End Sub
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
-        ' State 1 is adStateOpen. Only open recordsets are closed, since the form may close before
+        ' Only open recordsets are closed, since the form may close before
         ' any print.
-        If rsPROT.State = 1 Then rsPROT.Close()
-        If rsPROTKAL.State = 1 Then rsPROTKAL.Close()
-        If rsPROTKAL_NOT.State = 1 Then rsPROTKAL_NOT.Close()
-        If rsEKPEPI.State = 1 Then rsEKPEPI.Close()
-        If rsEPI.State = 1 Then rsEPI.Close()
+        If rsPROT.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROT.Close()
+        If rsPROTKAL.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROTKAL.Close()
+        If rsPROTKAL_NOT.State = ADODB.ObjectStateEnum.adStateOpen Then rsPROTKAL_NOT.Close()
+        If rsEKPEPI.State = ADODB.ObjectStateEnum.adStateOpen Then rsEKPEPI.Close()
+        If rsEPI.State = ADODB.ObjectStateEnum.adStateOpen Then rsEPI.Close()
     End Sub
     ''' <summary>
     ''' While the preview is showing, closing only hides it and cancels the close. Escape or Return
@@ -83,7 +83,7 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
 
         sql = "SELECT * FROM REP_PYR_PROTMAS "
         With rsPROT
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             ' A client-side cursor gives a real RecordCount, which Prepare_Report uses to hide
             ' empty subreport headers.
             .CursorLocation = CursorLocationEnum.adUseClient
@@ -105,7 +105,7 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
         End If
 
         With rsPROTKAL
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
             .LockType = LockTypeEnum.adLockOptimistic
@@ -116,7 +116,7 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
         End With
 
         With rsPROTKAL_NOT
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
             .LockType = LockTypeEnum.adLockOptimistic
@@ -127,7 +127,7 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
         End With
 
         With rsEKPEPI
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
             .LockType = LockTypeEnum.adLockOptimistic
@@ -140,7 +140,7 @@ Public Class frm_PRINT_PROTASH_BRIVELIA_NEW
         End With
 
         With rsEPI
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = CursorLocationEnum.adUseClient
             .CursorType = CursorTypeEnum.adOpenKeyset
             .LockType = LockTypeEnum.adLockOptimistic

@@ -31,7 +31,7 @@ Public Class frm_PRINT_SYNTOMH_NEW
         Me.KeyPreview = True
     End Sub
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        If rsSYNT.State = 1 Then rsSYNT.Close()
+        If rsSYNT.State = ADODB.ObjectStateEnum.adStateOpen Then rsSYNT.Close()
         crViewer.ReportSource = Nothing
         Report.Close()
         Report.Dispose()
@@ -116,9 +116,9 @@ Public Class frm_PRINT_SYNTOMH_NEW
 
         mySQL = "SELECT * FROM REP_PROTMAS "
         With rsSYNT
-            ' State 1 means open; an open recordset must be closed before its cursor settings can
+            ' An open recordset must be closed before its cursor settings can
             ' change.
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .CursorType = ADODB.CursorTypeEnum.adOpenKeyset
             .LockType = ADODB.LockTypeEnum.adLockOptimistic

@@ -126,9 +126,9 @@ Partial Public Class frm_PYRSYNTOMH_NEW
         With rs
             ' Client-side, forward-only and read-only cursor. The client-side cursor is what lets
             ' RecordCount give the row count rather than -1.
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -166,9 +166,9 @@ End_myRec:
 
 
         With rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -200,9 +200,9 @@ End_myRec:
         If lvw_PYR_ASF_KALYPS.CheckedItems.Count = 0 Then Exit Sub
 
         With rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
@@ -255,9 +255,9 @@ EndSelectPyrsKatas1:
         If Mid(Kalyps, Len(Kalyps), 1) = "," Then Kalyps = Mid(Kalyps, 1, Len(Kalyps) - 1)
 
         With rs
-            .CursorLocation = 3
-            .CursorType = 0
-            .LockType = 1
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .CursorType = ADODB.CursorTypeEnum.adOpenForwardOnly
+            .LockType = ADODB.LockTypeEnum.adLockReadOnly
             .ActiveConnection = connSERVER
             .CacheSize = 1
             .PageSize = 1
