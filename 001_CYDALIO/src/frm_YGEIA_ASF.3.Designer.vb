@@ -1194,7 +1194,7 @@ Partial Class frm_YGEIA_ASF
         Me.tabMASTER.SelectedTabBold = True
         Me.tabMASTER.Size = New System.Drawing.Size(749, 547)
         Me.tabMASTER.TabIndex = 184
-        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.SizeToFit
+        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.Fit
         Me.tabMASTER.TabsSpacing = 5
         Me.tabMASTER.TabStyle = C1.Win.C1Command.TabStyleEnum.Office2003
         Me.tabMASTER.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2007Blue

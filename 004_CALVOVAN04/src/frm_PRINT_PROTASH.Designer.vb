@@ -314,7 +314,7 @@ Partial Class frm_PRINT_PROTASH
         'C1ToolBar2
         '
         Me.C1ToolBar2.AccessibleName = "Tool Bar"
-        Me.C1ToolBar2.ButtonLayoutHorz = C1.Win.C1Command.ButtonLayoutEnum.Stacked
+        Me.C1ToolBar2.ButtonLayoutHorz = C1.Win.C1Command.ButtonLayoutEnum.TextBelow
         Me.C1ToolBar2.ButtonLookHorz = C1.Win.C1Command.ButtonLookFlags.TextAndImage
         Me.C1ToolBar2.CommandHolder = Nothing
         Me.C1ToolBar2.CommandLinks.AddRange(New C1.Win.C1Command.C1CommandLink() {Me.C1CommandLink5, Me.C1CommandLink7})

@@ -98,7 +98,7 @@ Partial Class frm_PRINT_PROTASH_BRIVELIA_NEW
         'C1ToolBar2
         '
         Me.C1ToolBar2.AccessibleName = "Tool Bar"
-        Me.C1ToolBar2.ButtonLayoutHorz = C1.Win.C1Command.ButtonLayoutEnum.TextBeside
+        Me.C1ToolBar2.ButtonLayoutHorz = C1.Win.C1Command.ButtonLayoutEnum.TextOnRight
         Me.C1ToolBar2.ButtonLookHorz = C1.Win.C1Command.ButtonLookFlags.Image Or C1.Win.C1Command.ButtonLookFlags.Text
         Me.C1ToolBar2.CommandHolder = Nothing
         Me.C1ToolBar2.CommandLinks.AddRange(New C1.Win.C1Command.C1CommandLink() {Me.C1CommandLink5, Me.C1CommandLink7})

@@ -459,7 +459,7 @@ Partial Public Class frm_PYRSYNTOMH_NEW
         Me.tabMASTER.SelectedTabBold = True
         Me.tabMASTER.Size = New System.Drawing.Size(749, 415)
         Me.tabMASTER.TabIndex = 184
-        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.Fill
+        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.FillToEnd
         Me.tabMASTER.TabsSpacing = 5
         Me.tabMASTER.TabStyle = C1.Win.C1Command.TabStyleEnum.Office2007
         Me.tabMASTER.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2007Silver

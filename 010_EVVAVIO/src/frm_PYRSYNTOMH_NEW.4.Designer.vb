@@ -2580,9 +2580,9 @@ Partial Public Class frm_PYRSYNTOMH_NEW
         Me.tabMASTER.SelectedTabBold = True
         Me.tabMASTER.Size = New System.Drawing.Size(749, 415)
         Me.tabMASTER.TabIndex = 184
-        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.EvenlySized
+        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.FillToEnd
         Me.tabMASTER.TabsSpacing = 5
-        Me.tabMASTER.TabStyle = C1.Win.C1Command.TabStyleEnum.TopLeftCorner
+        Me.tabMASTER.TabStyle = C1.Win.C1Command.TabStyleEnum.Sloping
         Me.tabMASTER.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2003
         '
         'tab_PYR_ASF_BAS

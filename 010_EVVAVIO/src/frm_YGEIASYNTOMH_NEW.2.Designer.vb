@@ -1101,7 +1101,7 @@ Partial Class frm_YGEIASYNTOMH_NEW
         Me.tabMASTER.SelectedTabBold = True
         Me.tabMASTER.Size = New System.Drawing.Size(754, 574)
         Me.tabMASTER.TabIndex = 184
-        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.Fixed
+        Me.tabMASTER.TabSizeMode = C1.Win.C1Command.TabSizeModeEnum.Normal
         Me.tabMASTER.TabsSpacing = 5
         Me.tabMASTER.TabStyle = C1.Win.C1Command.TabStyleEnum.Office2007
         Me.tabMASTER.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2003Blue

@@ -41,9 +41,6 @@ Namespace C1.Win.C1Command
         TextOnLeft = 1
         TextBelow = 2
         TextAbove = 3
-        Stacked = 4
-        TextBeside = 5
-        IconsTextBelow = 6
     End Enum
 
     Public Enum TabSizeModeEnum
@@ -52,10 +49,6 @@ Namespace C1.Win.C1Command
         Fit = 2
         FillToEnd = 3
         User = 4
-        SizeToFit = 5
-        Fill = 6
-        EvenlySized = 7
-        Fixed = 8
     End Enum
 
     Public Enum TabStyleEnum
@@ -66,7 +59,6 @@ Namespace C1.Win.C1Command
         Office2003 = 4
         Office2007 = 5
         Office2010 = 6
-        TopLeftCorner = 7
     End Enum
 
     Public Class ClickEventArgs
@@ -410,7 +402,7 @@ Namespace C1.Win.C1Command
                     Case Else : b.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
                 End Select
                 Select Case _layout
-                    Case ButtonLayoutEnum.TextBelow, ButtonLayoutEnum.Stacked, ButtonLayoutEnum.IconsTextBelow
+                    Case ButtonLayoutEnum.TextBelow
                         b.TextImageRelation = TextImageRelation.ImageAboveText
                     Case ButtonLayoutEnum.TextAbove : b.TextImageRelation = TextImageRelation.TextAboveImage
                     Case ButtonLayoutEnum.TextOnLeft : b.TextImageRelation = TextImageRelation.TextBeforeImage
@@ -469,10 +461,10 @@ Namespace C1.Win.C1Command
             Set(ByVal value As TabSizeModeEnum)
                 _sizeMode = value
                 Select Case value
-                    Case TabSizeModeEnum.Fill, TabSizeModeEnum.FillToEnd, TabSizeModeEnum.EvenlySized
+                    Case TabSizeModeEnum.FillToEnd
                         SizeMode = Windows.Forms.TabSizeMode.FillToRight
                     Case Else
-                        ' Fixed too: the code gives no tab size, and Mono's fixed default is narrower than a caption,
+                        ' The code gives no tab size, and Mono's fixed default is narrower than a caption,
                         ' whose text then runs over the next tabs. Each tab takes its caption's width.
                         SizeMode = Windows.Forms.TabSizeMode.Normal
                 End Select
