@@ -150,7 +150,7 @@ Bye_Alla3:
         lvw_PYR_ASF_KALYPS.Columns(7).Width = 0
         lvw_PYR_ASF_KALYPS.Columns(8).Width = 0
         lvw_PYR_ASF_KALYPS.Columns(9).Width = 0
-        lvw_PYR_ASF_KALYPS.Columns(YGIAKLADOS).Width = 0
+        lvw_PYR_ASF_KALYPS.Columns(11).Width = 0
 
     End Sub
 
