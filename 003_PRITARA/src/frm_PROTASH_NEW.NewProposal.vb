@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The members that this form calls and its handlers, taken from the same form in 002_CALRARIA
-''' (frm_PROTASH_NEW.14.vb, .15.vb, .8.vb).
+''' (frm_PROTASH_NEW.DiscountLists.vb, .CoverList.vb, .NewProposal.vb).
 ''' </summary>
 Partial Public Class frm_PROTASH_NEW
     Inherits System.Windows.Forms.Form

@@ -2,8 +2,8 @@ Partial Public Class frm_PYRSYNTOMH_NEW
     Inherits System.Windows.Forms.Form
 
     ' The members that this health copy of the form calls and lacks, joined from 007's copy of
-    ' the same form (TALVEFEN frm_PYRSYNTOMH_NEW). Its Calculate_Asf (frm_PYRSYNTOMH_NEW.12.vb) and
-    ' its covers-list and change-capital handlers (.17.vb) are linked as they stand; they name the
+    ' the same form (TALVEFEN frm_PYRSYNTOMH_NEW). Its Calculate_Asf (frm_PYRSYNTOMH_NEW.PremiumCalculation.vb) and
+    ' its covers-list and change-capital handlers (.CoverList.vb) are linked as they stand; they name the
     ' branch DIAFKLADOS and the minimum-premium label lblMINASF, which this copy does not show.
     ' The members below follow 007's copy, whose pieces also hold the technical insurance's own
     ' fields (machinery values) and so can't be linked here.
