@@ -1,5 +1,5 @@
 ''' <summary>
-''' The members that this form calls and its handlers, taken from the same form in 002_CALRARIA
+''' The members that this form calls and its handlers, taken from the same form in CALRARIA
 ''' (frm_PROTASH_NEW.DiscountLists.vb, .CoverList.vb, .NewProposal.vb).
 ''' </summary>
 Partial Public Class frm_PROTASH_NEW

@@ -1,6 +1,6 @@
 Imports ZENDEVIK
 ''' <summary>
-''' 005_ZENDEVIK, the client file, as PROTNET opens it (ZENDEVIK_CLASS.Show_Form), on the clients
+''' ZENDEVIK, the client file, as PROTNET opens it (ZENDEVIK_CLASS.Show_Form), on the clients
 ''' 1, 2 (vehicles) and 5 and the occupations of db/. A dialog the form opens is driven from a timer.
 ''' </summary>
 Public Class ZENDEVIK_Tests

@@ -1,7 +1,7 @@
 Imports PRITARA
 
 ''' <summary>
-''' 003_PRITARA, the car proposal variant and its lookups, opened as PROTNET opens it:
+''' PRITARA, the car proposal variant and its lookups, opened as PROTNET opens it:
 ''' PRITARA_CLASS.Show_Form with PROTNET's LIC_PARAMS, as an MDI child, on databases made from db/.
 ''' The tests run with insurer 1000: without PROTOXHM.CFG beside the runner, insurer 1163's form
 ''' loads with no vehicle use; 1163 is opened through the quick quote's prefill, which gives one.

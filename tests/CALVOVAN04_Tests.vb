@@ -1,6 +1,6 @@
 Imports CALVOVAN04
 ''' <summary>
-''' 004_CALVOVAN04, the boat quick quote, as PROTNET opens it (CALVOVAN04_CLASS.Show_Form), and the
+''' CALVOVAN04, the boat quick quote, as PROTNET opens it (CALVOVAN04_CLASS.Show_Form), and the
 ''' quick-quote print that its cmdPRINT opens, on the REP_PYR_* rows a quote left in SERVER.db.
 ''' </summary>
 Public Class CALVOVAN04_Tests
