@@ -235,7 +235,6 @@ Partial Public Class frm_PROTASH
 		Dim Kal_Key As Short
 		Dim tmpKalIDX As Short
 		Dim IsChecked As Boolean
-		Dim ListDeletionsCount As Short
 		
 		DuplKalInList = Nothing
 		
@@ -248,7 +247,6 @@ Partial Public Class frm_PROTASH
 			
 		Next 
 		If DuplKalInList Is Nothing Then Exit Sub
-		ListDeletionsCount = 0
 continue_listing: 
 		
 		'DuplKalInList
@@ -260,7 +258,6 @@ continue_listing:
 				DuplKalInList(ListPosition).Kal_Count = DuplKalInList(ListPosition).Kal_Count - 1
 				' The last row still in the list with this code is removed.
 				lvw_CAR_ASF_KALYPS.Items.RemoveAt(FindLastKalRow(DuplKalInList(ListPosition).Kal_Key))
-				ListDeletionsCount = ListDeletionsCount + 1
 				' The scan restarts from the first entry after every removal.
 				GoTo continue_listing
 			End If

@@ -144,7 +144,7 @@ Partial Public Class frm_PROTASH_NEW
     Private Sub Eliminate_Duplicate_Kalypseis()
 
         Erase DuplKalInList
-        Dim iLoopCn1, iLoopCn2, ListPosition As Short
+        Dim iLoopCn1, iLoopCn2 As Short
         Dim Ischeck1 As Boolean
         Dim SkaKey As Short
         Dim position As Short
@@ -162,7 +162,6 @@ Partial Public Class frm_PROTASH_NEW
 
         Next
 
-        ListPosition = 0
         Do
 
             ' Erase left the array as Nothing, so an empty list exits here with nothing removed.
@@ -181,7 +180,6 @@ Partial Public Class frm_PROTASH_NEW
                     ' is found again by searching the list from the end, which gives its current
                     ' index.
                     lvw_CAR_ASF_KALYPS.Items.RemoveAt(Last_Kal_Index(DuplKalInList(iLoopCn2).Kal_Key))
-                    ListPosition = CShort(ListPosition + 1)
                     GoTo EnableLoop
                 End If
 
