@@ -117,6 +117,16 @@ Public Class EVVAVIO_Tests
     End Sub
 
     <Fact>
+    Public Sub An_occupation_longer_than_its_list_width_is_listed_whole()
+        Using dialogs As New OnDialog(Sub(f) f.Close()), db As New TestDb
+            Dim Name As New String("Α"c, 160)
+            db.connSERVER.Execute("INSERT INTO EPAGE VALUES (6, '" & Name & "', 'ΩΩ', 1)")
+            Dim q As EVVAVIO.frm_PYRSYNTOMH_NEW = Quote(db, 1)
+            Assert.Equal(Name & "6   ", CStr(q.cmb_PYR_ASF_KATHG_KIN.Items(5)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A_cover_ticked_by_hand_takes_the_capital_entered_and_can_change_it()
         Using dialogs As New OnDialog(Sub(f) f.Close()), db As New TestDb
             Dim q As EVVAVIO.frm_PYRSYNTOMH_NEW = Quote(db, 1)
