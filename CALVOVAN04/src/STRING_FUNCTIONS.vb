@@ -2,13 +2,13 @@ Option Explicit On
 Module STRING_FUNCTIONS
 
     ''' <summary>
-    ''' Text longer than size makes Space throw; text is never truncated.
+    ''' Text longer than size is returned unpadded; text is never truncated.
     ''' </summary>
     Public Function str_size(ByVal txt As String, ByVal size As Integer) As String
-        str_size = txt & Space(size - Len(txt))
+        str_size = txt & Space(Math.Max(0, size - Len(txt)))
     End Function
     Public Function lead_str_size(ByVal txt As String, ByVal size As Integer) As String
-        lead_str_size = Space(size - Len(txt)) & txt
+        lead_str_size = Space(Math.Max(0, size - Len(txt))) & txt
     End Function
 
 End Module

@@ -5,14 +5,14 @@ Module STRING_FUNCTIONS
     '--------------------------------------------------------------------------
     Public Function str_size(ByVal txt As String, ByVal size As Integer) As String
 
-        ' Pads on the right, so str_size("AB", 5) gives "AB   "; size must be at least Len(txt).
-        str_size = txt & Space(size - Len(txt))
+        ' Pads on the right, so str_size("AB", 5) gives "AB   "; longer text is returned unpadded.
+        str_size = txt & Space(Math.Max(0, size - Len(txt)))
 
     End Function
     '--------------------------------------------------------------------------
     Public Function lead_str_size(ByVal txt As String, ByVal size As Integer) As String
         ' Pads on the left, so lead_str_size("AB", 5) gives "   AB".
-        lead_str_size = Space(size - Len(txt)) & txt
+        lead_str_size = Space(Math.Max(0, size - Len(txt))) & txt
 
     End Function
 
