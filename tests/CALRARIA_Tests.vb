@@ -144,6 +144,21 @@ Public Class CALRARIA_Tests
     End Sub
 
     <Fact>
+    Public Sub The_sent_record_keeps_the_father_s_name_to_its_five_places()
+        Using db As New TestDb
+            Dim f = Filled(db)
+            Dim Record = Function(Patron As String) As String
+                             f.txt_ODHG1_PATRON.MyText = Patron
+                             Dim car = Path.Combine(db.Folder, "T.CAR")
+                             GetType(frm_PROTASH_NEW).GetMethod("create_ascii_file", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {car})
+                             Return File.ReadAllText(car)
+                         End Function
+            ' a father's name longer than its field is cut, and the fields after it keep their places
+            Assert.Equal(Record("ΚΩΝ").Replace("ΓΙΑΝΝΗΣ        ΚΩΝ  ", "ΓΙΑΝΝΗΣ        ΓΕΩΡΓ"), Record("ΓΕΩΡΓΙΟΣ"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub The_client_and_the_vehicle_are_saved()
         Using d As New Dialogs, db As New TestDb
             Dim f = Filled(db)
