@@ -145,16 +145,20 @@ Public Class CALRARIA_Tests
 
     <Fact>
     Public Sub The_sent_record_keeps_the_father_s_name_to_its_five_places()
-        Using db As New TestDb
+        Using d As New Dialogs, db As New TestDb
             Dim f = Filled(db)
-            Dim Record = Function(Patron As String) As String
-                             f.txt_ODHG1_PATRON.MyText = Patron
+            Dim o = CType(Open(db, OldForm:=True), frm_PROTASH)
+            o.txt_ODHG1_ONOM.MyText = "ΓΙΑΝΝΗΣ"
+            o.cmb_CAR_ASF_EDRA.SelectedIndex = 0 : o.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 0 : o.cmb_CAR_ASF_BM_BATH.SelectedIndex = 3
+            Dim Record = Function(t As Form, Box As TextBox, Patron As String) As String
+                             Box.Text = Patron
                              Dim car = Path.Combine(db.Folder, "T.CAR")
-                             GetType(frm_PROTASH_NEW).GetMethod("create_ascii_file", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {car})
+                             t.GetType.GetMethod("create_ascii_file", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, {car})
                              Return File.ReadAllText(car)
                          End Function
             ' a father's name longer than its field is cut, and the fields after it keep their places
-            Assert.Equal(Record("ΚΩΝ").Replace("ΓΙΑΝΝΗΣ        ΚΩΝ  ", "ΓΙΑΝΝΗΣ        ΓΕΩΡΓ"), Record("ΓΕΩΡΓΙΟΣ"))
+            Assert.Equal(Record(f, f.txt_ODHG1_PATRON, "ΚΩΝ").Replace("ΓΙΑΝΝΗΣ        ΚΩΝ  ", "ΓΙΑΝΝΗΣ        ΓΕΩΡΓ"), Record(f, f.txt_ODHG1_PATRON, "ΓΕΩΡΓΙΟΣ"))
+            Assert.Equal(Record(o, o.txt_ODHG1_PATRON, "ΚΩΝ").Replace("ΓΙΑΝΝΗΣ        ΚΩΝ  ", "ΓΙΑΝΝΗΣ        ΓΕΩΡΓ"), Record(o, o.txt_ODHG1_PATRON, "ΓΕΩΡΓΙΟΣ"))
         End Using
     End Sub
 

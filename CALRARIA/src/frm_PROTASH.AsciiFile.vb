@@ -64,7 +64,7 @@ Partial Public Class frm_PROTASH
         Print(1, STRING_FUNCTIONS.str_size(VB.Mid(txt_ODHG1_EPON.MyText, 1, 30), 30))
 
         Print(1, STRING_FUNCTIONS.str_size(VB.Mid(txt_ODHG1_ONOM.MyText, 1, 15), 15))
-        Print(1, STRING_FUNCTIONS.str_size(VB.Mid(txt_ODHG1_PATRON.MyText, 1, 15), 5))
+        Print(1, STRING_FUNCTIONS.str_size(VB.Mid(txt_ODHG1_PATRON.MyText, 1, 5), 5))
 
         ' This field is exactly one character. An index outside 0 to 2, including no selection,
         ' writes a single space here.
