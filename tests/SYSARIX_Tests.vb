@@ -65,6 +65,21 @@ Public Class SYSARIX_Tests
     End Sub
 
     <Fact>
+    Public Sub A_use_change_drops_repeated_covers_and_keeps_the_others()
+        Using db As New TestDb
+            Dim f = Quote(db)
+            Check(f.lvw_CAR_ASF_KALYPS, "6")
+            ' The use's covers 2 and 1 stand once more in the list, unticked.
+            f.lvw_CAR_ASF_KALYPS.Items.Add(New ListViewItem({"2", "", "", "0.00", " "}))
+            f.lvw_CAR_ASF_KALYPS.Items.Add(New ListViewItem({"1", "", "", "0.00", ""}))
+            f.ActiveControl = f.cmb_CAR_ASF_XRH_KEY
+            f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 1
+            Assert.Equal({"1", "2", "6"}, Checked(f))
+            Assert.Equal({"1", "2", "6", "3", "4", "5", "7"}, f.lvw_CAR_ASF_KALYPS.Items.Cast(Of ListViewItem).Select(Function(i) i.Text.Trim).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Pricing_shows_the_covers_and_the_totals_in_the_breakdown()
         Using db As New TestDb
             Dim f = Quote(db)

@@ -321,19 +321,15 @@ Partial Public Class frm_SYNTOMH_NEW
 			Call SetDuplKal_ArrayElement(Kal_Key, Kal_Position, Kal_Checked)
 		Next 
 		
-		Dim B_RIA As Short
-		B_RIA = 0
-		
 		Do While True
 			
-			' Each repeated code loses one row, the one at the last position recorded for it.
-			' Kal_Count is reset to 1 so the rescan passes over it, and B_RIA lowers positions by
-			' the number of rows already removed.
+			' Each repeated code loses one row, the last one that still holds the code, found by
+			' searching the list as it stands after the earlier removals. Kal_Count is reset to 1
+			' so the rescan passes over it.
 			For A = 0 To UBound(DuplKalInList)
 				If DuplKalInList(A).Kal_Count > 1 Then
 					DuplKalInList(A).Kal_Count = 1
-					lvw_CAR_ASF_KALYPS.Items.RemoveAt(DuplKalInList(A).Kal_Position - B_RIA)
-					B_RIA = B_RIA + 1
+					lvw_CAR_ASF_KALYPS.Items.RemoveAt(FindLastKalRow(DuplKalInList(A).Kal_Key))
 					GoTo REDO
 				End If
 			Next 
@@ -342,6 +338,16 @@ REDO:
 		Loop 
 		
 	End Sub
+	
+	Private Function FindLastKalRow(ByVal Kal_Key As Short) As Short
+		Dim RowIdx As Short
+		For RowIdx = lvw_CAR_ASF_KALYPS.Items.Count - 1 To 0 Step -1
+			If CShort(CDec(lvw_CAR_ASF_KALYPS.Items(RowIdx).Text.Trim)) = Kal_Key Then
+				Return RowIdx
+			End If
+		Next
+		Return -1
+	End Function
 	''' <summary>
 	''' Keeps one entry per code in DuplKalInList. A new code is appended; a known code gets its
 	''' count raised and its position and checked state overwritten by the latest row.
