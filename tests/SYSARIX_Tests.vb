@@ -47,6 +47,9 @@ Public Class SYSARIX_Tests
     <Fact>
     Public Sub A_new_quote_starts_from_the_settings()
         Using db As New TestDb
+            ' A third use, whose base use has no default covers.
+            db.connSERVER.Execute("INSERT INTO BASXRHA VALUES (2, 'ΦΟΡΤΗΓΑ')")
+            db.connSERVER.Execute("INSERT INTO XRHSEIS VALUES (3, 'ΦΟΡΤΗΓΟ', 3, 'ΦΟΡΤΗΓΟ ΙΔΙΩΤΙΚΗΣ ΧΡΗΣΗΣ', 2, '0', '1', 0, 0, 0, 0)")
             Dim f = Quote(db)
             Assert.Equal("01/01/1980", f.txt_CAR_ASF_HM_GENN.MyText)
             Assert.Equal("2018", f.txt_CAR_ASF_PROTO_ETOS.MyText)
@@ -61,6 +64,16 @@ Public Class SYSARIX_Tests
             Assert.Equal("", f.txt_CAR_ASF_ARITH_KYKL.MyText)
             Assert.Equal({"1", "2"}, Checked(f))
             Assert.Equal("0", f.lblPROSFID.Text)
+
+            ' New with that use selected resets the quote all the same.
+            Vehicle(f, "ABC1234", 90)
+            f.cmdC1Ypol.Invoke()
+            f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 2
+            f.cmdNEW.Invoke()
+            Assert.Equal("", f.txt_CAR_ASF_ARITH_KYKL.MyText)
+            Assert.Equal(0, f.lvw_CAR_ASF_ANAL.Items.Count)
+            Assert.Equal(0, f.cmb_CAR_ASF_XRH_KEY.SelectedIndex)
+            Assert.Equal({"1", "2"}, Checked(f))
         End Using
     End Sub
 

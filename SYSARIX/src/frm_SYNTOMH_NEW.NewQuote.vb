@@ -64,13 +64,6 @@ Partial Public Class frm_SYNTOMH_NEW
 			.PageSize = 1
 			.Open("SELECT * FROM BASXRHA, BASXRHB         WHERE BASXRHA_KEY = BASXRHB_KEY        AND   BASXRHA_KEY = " & nBasXrhKey & "  ")
 			
-			' With no default coverages, the method stops here and leaves the coverage list, dates
-			' and vehicle fields as they were.
-			If .EOF Then
-				.Close()
-				Exit Sub
-			End If
-			
 ' Removing an item shifts the later indexes, and the For bound was fixed at the start, so the scan
 ' restarts after every removal. Rows tagged "0" are the defaults added by an earlier run of this
 ' method.
