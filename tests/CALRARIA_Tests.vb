@@ -93,6 +93,9 @@ Public Class CALRARIA_Tests
     <Fact>
     Public Sub A_proposal_is_saved_and_opened_again()
         Using d As New Dialogs, db As New TestDb
+            ' A third use, whose base use has no default covers.
+            db.connSERVER.Execute("INSERT INTO BASXRHA VALUES (2, 'ΦΟΡΤΗΓΑ')")
+            db.connSERVER.Execute("INSERT INTO XRHSEIS VALUES (3, 'ΦΟΡΤΗΓΟ', 3, 'ΦΟΡΤΗΓΟ ΙΔΙΩΤΙΚΗΣ ΧΡΗΣΗΣ', 2, '0', '1', 0, 0, 0, 0)")
             Dim f = Filled(db)
             f.cmdSAVE.Invoke()
             Assert.Equal(1L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PROTMAS")))
@@ -100,6 +103,7 @@ Public Class CALRARIA_Tests
             Assert.Equal(2L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PROTKAL")))
             Assert.Equal(225D, CDec(db.Scalar(db.connPROTAS, "SELECT SUM(CAR_MASC_KATH_ASF) FROM PROTKAL")))
 
+            f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 2
             f.cmdNEW.Invoke()
             Assert.Equal("0", f.lblPROTID.Text)
             Assert.Equal("", f.txt_CAR_ASF_ARITH_KYKL.MyText.Trim)
@@ -197,6 +201,9 @@ Public Class CALRARIA_Tests
     <Fact>
     Public Sub The_old_form_prices_a_proposal()
         Using d As New Dialogs, db As New TestDb
+            ' A third use, whose base use has no default covers.
+            db.connSERVER.Execute("INSERT INTO BASXRHA VALUES (2, 'ΦΟΡΤΗΓΑ')")
+            db.connSERVER.Execute("INSERT INTO XRHSEIS VALUES (3, 'ΦΟΡΤΗΓΟ', 3, 'ΦΟΡΤΗΓΟ ΙΔΙΩΤΙΚΗΣ ΧΡΗΣΗΣ', 2, '0', '1', 0, 0, 0, 0)")
             Dim f = CType(Open(db, OldForm:=True), frm_PROTASH)
             f.txt_ODHG1_EPON.MyText = "ΠΑΠΑΔΟΠΟΥΛΟΣ"
             f.txt_ODHG1_HMGEN.MyText = "15/01/1970" : f.txt_ODHG1_HM_ADEIAS.MyText = "01/03/1990"
@@ -213,6 +220,11 @@ Public Class CALRARIA_Tests
             f.cmdPRINT.Invoke()
             Assert.Contains("frm_PRINT_PROTASH", d.Seen)
             Assert.Equal(2L, CLng(db.Scalar(db.connSERVER, "SELECT COUNT(*) FROM REP_PROTKAL")))
+
+            f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 2
+            f.cmdNEW.Invoke()
+            Assert.Equal("0", f.txt_CAR_ASF_IPPOI.MyText)
+            Assert.Equal(0, f.lvw_CAR_ASF_ANAL.Items.Count)
         End Using
     End Sub
 

@@ -177,6 +177,9 @@ Public Class PRITARA_Tests
     <Fact>
     Public Sub A_proposal_is_saved_opened_and_a_new_one_started()
         Using db As New TestDb("1000")
+            ' A third use, whose base use has no default covers.
+            db.connSERVER.Execute("INSERT INTO BASXRHA VALUES (2, 'ΦΟΡΤΗΓΑ')")
+            db.connSERVER.Execute("INSERT INTO XRHSEIS VALUES (3, 'ΦΟΡΤΗΓΟ', 3, 'ΦΟΡΤΗΓΟ ΙΔΙΩΤΙΚΗΣ ΧΡΗΣΗΣ', 2, '0', '1', 0, 0, 0, 0)")
             Dim f = Filled(db)
             Save(f)
             Assert.Equal(1L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PROTMAS")))
@@ -185,6 +188,7 @@ Public Class PRITARA_Tests
             Assert.Equal("ΥΖΑ1234", db.Scalar(db.connPROTAS, "SELECT CAR_MAS_ARITH_KYKL FROM PROTMAS"))
             Assert.Equal(5L, CLng(db.Scalar(db.connPROTAS, "SELECT COUNT(*) FROM PROTKAL")))
 
+            f.cmb_CAR_ASF_XRH_KEY.SelectedIndex = 2
             f.cmdNEW.Invoke()
             Assert.Equal("0", f.lblPROTID.Text)
             Assert.Equal("", f.txt_CAR_ASF_ARITH_KYKL.MyText)

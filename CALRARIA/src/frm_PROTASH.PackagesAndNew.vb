@@ -549,13 +549,6 @@ Partial Public Class frm_PROTASH
         r_xrhsh.Open("SELECT * FROM BASXRHA, BASXRHB " & _
                      "        WHERE BASXRHA_KEY = BASXRHB_KEY" & _
                      "        AND   BASXRHA_KEY = " & CStr(xrhsh_key) & "  ")
-        ' A use with no covers stops here. The customer panel and lists are already reset, but the
-        ' old covers stay and none of the dates, vehicle fields or defaults below are set.
-        If r_xrhsh.EOF Then
-            r_xrhsh.Close()
-            Exit Sub
-        End If
-
         ' Each pass removes one row tagged "0" and starts over, because RemoveAt shifts the later
         ' rows down while the For bound stays fixed. The loop ends on a pass that finds no such
         ' row.
