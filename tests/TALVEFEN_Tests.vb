@@ -75,6 +75,33 @@ Public Class TALVEFEN_Tests
     End Sub
 
     <Fact>
+    Public Sub Two_discounts_or_two_surcharges_of_one_group_are_not_priced()
+        Using db As New TestDb
+            ' Discount 12 joins discount 11's group; surcharges 1 and 2 share a group of their own.
+            db.connSERVER.Execute("UPDATE EKPTOS_EPIVAR SET EKP_EPI_OMAD = 1 WHERE EKP_EPI_KLAD_KEY = 18 AND EKP_EPI_KEY = 12")
+            db.connSERVER.Execute("UPDATE EKPTOS_EPIVAR SET EKP_EPI_OMAD = 2 WHERE EKP_EPI_KLAD_KEY = 18 AND EKP_EPI_KEY IN (1, 2)")
+            Dim f = Quote(db)
+            Programme(f, 2)
+            Dim shown As New List(Of String)
+            Using New OnDialog(Sub(d)
+                                   shown.Add(d.Text)
+                                   OnDialog.Answer(d, DialogResult.OK)
+                               End Sub)
+                Row(f.lvw_PYR_ASF_EKPTOS, "11").Checked = True
+                Row(f.lvw_PYR_ASF_EKPTOS, "12").Checked = True
+                f.cmdC1Ypol.Invoke()
+                Assert.Equal("", f.lbl_PYR_ASF_OXHM_KATHARA.Text)
+                Row(f.lvw_PYR_ASF_EKPTOS, "12").Checked = False
+                Row(f.lvw_PYR_ASF_EPIVAR, "1").Checked = True
+                Row(f.lvw_PYR_ASF_EPIVAR, "2").Checked = True
+                f.cmdC1Ypol.Invoke()
+                Assert.Equal("", f.lbl_PYR_ASF_OXHM_KATHARA.Text)
+            End Using
+            Assert.Equal({"ΟΜΟΕΙΔΕΙΣ ΕΚΠΤΩΣΕΙΣ", "ΟΜΟΕΙΔΕΙΣ ΕΠΙΒΑΡΥΝΣΕΙΣ"}, shown.ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A_cover_ticked_by_hand_gets_its_capital_which_the_capital_command_changes()
         Using db As New TestDb
             Dim f = Quote(db)

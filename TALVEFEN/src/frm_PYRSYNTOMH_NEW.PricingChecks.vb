@@ -157,6 +157,24 @@ Partial Public Class frm_PYRSYNTOMH_NEW
             End If
         End If
 
+        ' The checked discounts and surcharges are gathered the same way, by their codes; each
+        ' array stays Nothing when nothing of its list is checked.
+        For c = 0 To lvw_PYR_ASF_EKPTOS.Items.Count - 1
+            If lvw_PYR_ASF_EKPTOS.Items.Item(c).Checked Then
+                ReDim Preserve eps_pakcodes(j)
+                eps_pakcodes(j) = CDec(lvw_PYR_ASF_EKPTOS.Items.Item(c).Text)
+                j = j + 1
+            End If
+        Next c
+
+        For c = 0 To lvw_PYR_ASF_EPIVAR.Items.Count - 1
+            If lvw_PYR_ASF_EPIVAR.Items.Item(c).Checked Then
+                ReDim Preserve cep_pakcodes(m)
+                cep_pakcodes(m) = CDec(lvw_PYR_ASF_EPIVAR.Items.Item(c).Text)
+                m = m + 1
+            End If
+        Next c
+
         If Not eps_pakcodes Is Nothing Then
 
             If DECODE_EKDOSH.EkpEpi_Omad_Has_Duplicates(eps_pakcodes, 18) Then
