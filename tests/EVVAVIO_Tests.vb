@@ -113,6 +113,11 @@ Public Class EVVAVIO_Tests
             q.lvw_PYR_ASF_EKPTOS.Items(0).Checked = True
             q.cmdArrangeKalypseis.PerformClick()
             Assert.Equal(Math.Round(total * 0.9D, 2), CDec(q.lbl_PYR_ASF_OXHM_OLIKA.Text))
+
+            ' Discount 7 is of discount 3's group, so the two are not priced together.
+            q.lvw_PYR_ASF_EKPTOS.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "7").Checked = True
+            q.cmdArrangeKalypseis.PerformClick()
+            Assert.Equal("", q.lbl_PYR_ASF_OXHM_OLIKA.Text)
         End Using
     End Sub
 

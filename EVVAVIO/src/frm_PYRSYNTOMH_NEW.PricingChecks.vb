@@ -83,6 +83,25 @@ Partial Public Class frm_PYRSYNTOMH_NEW
             End If
         End If
 
+        ' The checked discounts and surcharges are gathered the same way, by their codes; each
+        ' array stays Nothing when nothing of its list is checked.
+        Dim n As Short = 0
+        For i As Short = 0 To lvw_PYR_ASF_EKPTOS.Items.Count - 1
+            If lvw_PYR_ASF_EKPTOS.Items(i).Checked = True Then
+                ReDim Preserve arrEkp(n)
+                arrEkp(n) = CDec(lvw_PYR_ASF_EKPTOS.Items(i).Text)
+                n += 1
+            End If
+        Next
+        n = 0
+        For i As Short = 0 To lvw_PYR_ASF_EPIVAR.Items.Count - 1
+            If lvw_PYR_ASF_EPIVAR.Items(i).Checked = True Then
+                ReDim Preserve arrEpi(n)
+                arrEpi(n) = CDec(lvw_PYR_ASF_EPIVAR.Items(i).Text)
+                n += 1
+            End If
+        Next
+
         If Not arrEkp Is Nothing Then
             If DECODE_EKDOSH.EkpEpi_Omad_Has_Duplicates(arrEkp, YGIAKLADOS) Then
                 MsgBox("Έχετε Συμπεριλάβει Εκπτώσεις που Ανήκουν στη Ίδια Ομάδα!", MsgBoxStyle.OkOnly, "ΟΜΟΕΙΔΕΙΣ ΕΚΠΤΩΣΕΙΣ")
