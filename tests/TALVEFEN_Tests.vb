@@ -245,6 +245,27 @@ Public Class TALVEFEN_Tests
     End Sub
 
     <Fact>
+    Public Sub An_endorsement_that_leaves_the_capital_as_it_was_gets_its_reinsurer_share_from_the_master()
+        Using db As New TestDb
+            TALVEFEN_MODULE.connSERVER = db.connSERVER
+            db.connSERVER.Execute("CREATE TABLE PYREKDOSH (PYR_MAS_KLAD INTEGER, PYR_MAS_NUMBER INTEGER, PYR_MAS_PR_PRAXI INTEGER, PYR_MAS_FREE_FLAG INTEGER, PYR_MAS_HM_ENARKS TEXT, PYR_MAS_HM_LHKS TEXT, PYR_MAS_PRP_AITYSAE INTEGER)")
+            db.connSERVER.Execute("INSERT INTO PYREKDOSH VALUES (18, 100, 1, 0, '20270101', '20280101', 0)")
+            Dim Money = {"KEF_PERC", "ANTASF_TOTAL_PERC", "ANTASF_KEFAL", "ANTASF_TOTAL_MAST_PERC", "ANTASF_MAST_KEFAL", "SYMBAS_KEFAL", "SYMBAS_MAST_KEFAL", "ANTASF_PERC", "ANTASF_ASFAL", "IDIA_LOADING_ASFAL", "SYMBAS_ASFAL"}
+            db.connSERVER.Execute("CREATE TABLE PYREKDOSHK (" & String.Join(", ", {"KLAD", "NUMBER", "PR_PRAXI", "DIEYTH", "SYS_OMAD", "KAT_SYMBAS", "SYMBAS_EIDOS", "BROKER_CIF", "ANTASF_CIF", "ANTASF_EIDOS", "USERID"}.Select(Function(c) "PYR_MASK_" & c & " INTEGER")) & ", " & _
+                                  String.Join(", ", Money.Select(Function(c) "PYR_MASK_" & c & " NUMERIC DEFAULT 0")) & ", PYR_MASK_ADD_KEFAL TEXT)")
+            db.connSERVER.Execute("INSERT INTO PYREKDOSHK (PYR_MASK_KLAD, PYR_MASK_NUMBER, PYR_MASK_PR_PRAXI, PYR_MASK_DIEYTH, PYR_MASK_SYS_OMAD, PYR_MASK_KAT_SYMBAS, PYR_MASK_SYMBAS_EIDOS, PYR_MASK_BROKER_CIF, PYR_MASK_ANTASF_CIF, PYR_MASK_ANTASF_EIDOS, PYR_MASK_KEF_PERC) VALUES (18, 100, 1, 1, 1, 1, 1, 0, 7, 1, 40)")
+            ' Endorsement 1 changes no capital (its totals are 0); the master holds 30,000 of 100,000
+            ' in the quota share, of which this reinsurer takes 40 %.
+            DECODE_EKDOSH.CalculatePosostaAntasfalistwn("PYREKDOSHK", 18, 100, 0, 1, 1, 1, 1, 1, 0, 7, 0, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, _
+                                                        100000D, 30000D, 0D, 0D, 0D, 0D, 0D, 0D, 0D, 1, 500D, 1163, 0D, 365, 365, 0)
+            Dim Saved = Function(c As String) CDec(db.Scalar(db.connSERVER, "SELECT PYR_MASK_" & c & " FROM PYREKDOSHK"))
+            Assert.Equal(12D, Saved("ANTASF_TOTAL_PERC"))
+            Assert.Equal(12000D, Saved("ANTASF_MAST_KEFAL"))
+            Assert.Equal(60D, Saved("ANTASF_ASFAL"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Rounding_up_takes_an_exact_half_up_whatever_zeros_follow_it()
         Dim n As Decimal = Decimal.Parse("12.345000", Globalization.CultureInfo.InvariantCulture)
         Assert.Equal(12.35D, NUMERIC_FUNCTIONS.My_Rounding(n, 2, True))

@@ -124,11 +124,12 @@ Partial Module DECODE_EKDOSH
 			.Open("" & "SELECT * " & "                           " & " FROM   " & TableName & "                           " & "WHERE  PYR_MASK_KLAD          = " & Klados & " AND " & "   PYR_MASK_NUMBER        = " & AsfNumber & " AND " & "   PYR_MASK_PR_PRAXI      = " & PrPraxi & " AND " & "   PYR_MASK_DIEYTH        = " & Dieyth & " AND " & "   PYR_MASK_SYS_OMAD      = " & SysOmad & " AND " & "   PYR_MASK_KAT_SYMBAS    = " & KatSymbas & " AND " & "   PYR_MASK_SYMBAS_EIDOS  = " & SymbasEidos & " AND " & "   PYR_MASK_BROKER_CIF    = " & BrokerCif & " AND " & "   PYR_MASK_ANTASF_CIF    = " & Antasf_cif & " " & "")
 			
 			If Not .EOF Then
-				If PrPraxi = 0 Or PrPraxi <> 0 And Not akyrwsh Then
+				' A zero SYMV total leaves these shares at 0 instead of dividing by it; with
+				' PosoProair 0 the percentages below then come from the MAST amounts.
+				If (PrPraxi = 0 Or PrPraxi <> 0 And Not akyrwsh) And SYMV_SYMBAS_KEFAL <> 0 Then
 					If .Fields("PYR_MASK_SYMBAS_EIDOS").Value = 1 Then
 						' Share of the total taken by this reinsurer's kind. For example, 30000 /
-						' 100000 = 0.3. Decimal division throws when SYMV_SYMBAS_KEFAL is 0, so
-						' this path needs a nonzero total.
+						' 100000 = 0.3.
 						PosoSymmAsf = System.Math.Abs(SYMV_SYMBAS_QSHA_POSO / SYMV_SYMBAS_KEFAL)
 					ElseIf .Fields("PYR_MASK_SYMBAS_EIDOS").Value = 2 Then 
 						PosoSymmAsf = System.Math.Abs(SYMV_SYMBAS_SURP_POSO / SYMV_SYMBAS_KEFAL)
