@@ -3,8 +3,9 @@ Imports PRITARA
 ''' <summary>
 ''' PRITARA, the car proposal variant and its lookups, opened as PROTNET opens it:
 ''' PRITARA_CLASS.Show_Form with PROTNET's LIC_PARAMS, as an MDI child, on databases made from db/.
-''' The tests run with insurer 1000: without PROTOXHM.CFG beside the runner, insurer 1163's form
-''' loads with no vehicle use; 1163 is opened through the quick quote's prefill, which gives one.
+''' The tests run with insurer 1000 (one with 1093, which opens the same way): without PROTOXHM.CFG
+''' beside the runner, insurer 1163's form loads with no vehicle use; 1163 is opened through the
+''' quick quote's prefill, which gives one.
 ''' Message boxes and the lookup dialogs are answered from a timer.
 ''' </summary>
 Public Class PRITARA_Tests
@@ -13,15 +14,15 @@ Public Class PRITARA_Tests
         Return PROTNET.PROTNET_SHELL.Lic_Params(Of PRITARA_CLASS.LIC_PARAMS)()
     End Function
 
-    Private Shared Function Open(ByVal db As TestDb) As frm_PROTASH_NEW
-        Call New PRITARA_CLASS().Show_Form(db.connSERVER, db.connPROTAS, db.MdiParent, 1000, Lic(), True)
+    Private Shared Function Open(ByVal db As TestDb, Optional ByVal ASFYSAE As Short = 1000) As frm_PROTASH_NEW
+        Call New PRITARA_CLASS().Show_Form(db.connSERVER, db.connPROTAS, db.MdiParent, ASFYSAE, Lic(), True)
         Return db.MdiParent.MdiChildren.OfType(Of frm_PROTASH_NEW).Last
     End Function
 
     ''' <summary>A client born 15/01/1970, licensed 01/03/1990; an 8 hp 1242 cc FIAT PANDA of 2012, private use,
     ''' class 4, the package 1 ticked; a year from 01/01/2027.</summary>
-    Private Shared Function Filled(ByVal db As TestDb) As frm_PROTASH_NEW
-        Dim f As frm_PROTASH_NEW = Open(db)
+    Private Shared Function Filled(ByVal db As TestDb, Optional ByVal ASFYSAE As Short = 1000) As frm_PROTASH_NEW
+        Dim f As frm_PROTASH_NEW = Open(db, ASFYSAE)
         f.txt_PEL_EPON.MyText = "ΠΑΠΑΔΟΠΟΥΛΟΣ" : f.txt_PEL_ONOM.MyText = "ΓΙΑΝΝΗΣ"
         f.txt_PEL_HMGEN.MyText = "15/01/1970" : f.txt_PEL_HM_ADEIAS.MyText = "01/03/1990"
         f.txt_CAR_ASF_ARITH_KYKL.MyText = "ΥΖΑ 1234"
@@ -82,6 +83,20 @@ Public Class PRITARA_Tests
     Private Shared Function Row(ByVal lvw As ListView, ByVal Code As String) As ListViewItem
         Return lvw.Items.Cast(Of ListViewItem).First(Function(i) i.Text.Trim = Code)
     End Function
+
+    ''' <summary>Adds cover Code, priced as cover 4 (legal protection: no capital), offered with package 1 for use 1.</summary>
+    Private Shared Sub AddCover(ByVal db As TestDb, ByVal Code As Short)
+        db.connSERVER.Execute("INSERT INTO KALYPSEIS (SKA_KALYPS, SKA_PERIG, SKA_PERIG_BIG, SKA_TYPOS, SKA_AUTKEF, SKA_YSAE) " & _
+                              "SELECT " & Code & ", SKA_PERIG, SKA_PERIG_BIG, SKA_TYPOS, SKA_AUTKEF, SKA_YSAE FROM KALYPSEIS WHERE SKA_KALYPS = 4")
+        db.connSERVER.Execute("INSERT INTO KALYPS_PACKAGE_XRH_OPTIONAL VALUES (1, 1, " & Code & ")")
+    End Sub
+
+    ''' <summary>Prices the list as it stands, unsorted (a double click on the covers).</summary>
+    Private Shared Sub PriceAsListed(ByVal f As frm_PROTASH_NEW)
+        Dim tm = AnswerMessages()
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lvw_CAR_ASF_KALYPS, {EventArgs.Empty})
+        tm.Stop()
+    End Sub
 
     Private Shared Function Price(ByVal f As frm_PROTASH_NEW) As Decimal
         Dim tm = AnswerMessages()
@@ -171,6 +186,25 @@ Public Class PRITARA_Tests
             Assert.True(discounted < before)
             Tick(f, f.lvw_CAR_ASF_EPIVAR, "11")
             Assert.True(Price(f) > discounted)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Insurer_1093_s_covers_ticked_below_an_unticked_one_keep_their_own_premiums()
+        Using db As New TestDb("1093")
+            AddCover(db, 11)
+            Dim f = Filled(db, 1093)
+            Dim kath = Price(f)
+            ' without cover 90 nothing is folded: cover 1 keeps its premium
+            Assert.True(CDec(Row(f.lvw_CAR_ASF_KALYPS, "1").SubItems(3).Text) > 0)
+            f.txt_CAR_ASF_KEFAL.MyValue = 20000
+            Tick(f, f.lvw_CAR_ASF_KALYPS, "7")
+            Tick(f, f.lvw_CAR_ASF_KALYPS, "11")
+            ' 7 and 11 sit below the unticked 6 when the list is priced as it stands
+            PriceAsListed(f)
+            Assert.True(CDec(f.lbl_CAR_ASF_OXHM_KATHARA.Text) > kath)
+            Assert.True(CDec(Row(f.lvw_CAR_ASF_KALYPS, "1").SubItems(3).Text) > 0)
+            Assert.Equal(CDec(f.lbl_CAR_ASF_OXHM_KATHARA.Text), f.lvw_CAR_ASF_KALYPS.CheckedItems.Cast(Of ListViewItem).Sum(Function(i) CDec(i.SubItems(3).Text)))
         End Using
     End Sub
 

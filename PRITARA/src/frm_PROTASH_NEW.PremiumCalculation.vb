@@ -305,32 +305,37 @@ Continue1:
         Dim AUTOKINHTA_AF1_k90 As Short
         Dim AUTOKINHTA_AF1_k7 As Short
         Dim AUTOKINHTA_AF1_k11 As Short
+        AUTOKINHTA_AF1_k2 = -1
+        AUTOKINHTA_AF1_k90 = -1
         AUTOKINHTA_AF1_k7 = -1
         AUTOKINHTA_AF1_k11 = -1
         If My_ASFYSAE = 1093 Then
             ' The result arrays are Nothing when the engine produced none. Every use below is
             ' guarded on Poso_Eksoflhshs.
             If Not IsNothing(Poso_Eksoflhshs) Then
+                count_asfalistres = 0
                 For b = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
                     If lvw_CAR_ASF_KALYPS.Items.Item(b).Checked = True Then
-                        ' The k variables hold list positions b. Codes 2 and 22 share one slot, as
-                        ' do 7, 17, 107 and 117.
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 2 Then AUTOKINHTA_AF1_k2 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 22 Then AUTOKINHTA_AF1_k2 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 90 Then AUTOKINHTA_AF1_k90 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 7 Then AUTOKINHTA_AF1_k7 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 17 Then AUTOKINHTA_AF1_k7 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 107 Then AUTOKINHTA_AF1_k7 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 117 Then AUTOKINHTA_AF1_k7 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 11 Then AUTOKINHTA_AF1_k11 = b
+                        ' The k variables hold slots of the engine's arrays, counted over the
+                        ' checked coverages. Codes 2 and 22 share one slot, as do 7, 17, 107 and 117.
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 2 Then AUTOKINHTA_AF1_k2 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 22 Then AUTOKINHTA_AF1_k2 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 90 Then AUTOKINHTA_AF1_k90 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 7 Then AUTOKINHTA_AF1_k7 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 17 Then AUTOKINHTA_AF1_k7 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 107 Then AUTOKINHTA_AF1_k7 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 117 Then AUTOKINHTA_AF1_k7 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 11 Then AUTOKINHTA_AF1_k11 = count_asfalistres
+                        count_asfalistres = count_asfalistres + 1
                     End If
                 Next b
-                ' Coverage 90's amount is folded into the 2/22 coverage, and 90 is then shown as
-                ' zero.
-                Poso_Eksoflhshs(AUTOKINHTA_AF1_k2) = Poso_Eksoflhshs(AUTOKINHTA_AF1_k2) + Poso_Eksoflhshs(AUTOKINHTA_AF1_k90)
-                Poso_Eksoflhshs(AUTOKINHTA_AF1_k90) = 0
-                ' The -1 start values mark codes not found. The surcharge is copied only when both
-                ' codes are checked.
+                ' The -1 start values mark codes not found. When both are checked, coverage 90's
+                ' amount is folded into the 2/22 coverage, and 90 is then shown as zero.
+                If Not AUTOKINHTA_AF1_k2 = -1 And Not AUTOKINHTA_AF1_k90 = -1 Then
+                    Poso_Eksoflhshs(AUTOKINHTA_AF1_k2) = Poso_Eksoflhshs(AUTOKINHTA_AF1_k2) + Poso_Eksoflhshs(AUTOKINHTA_AF1_k90)
+                    Poso_Eksoflhshs(AUTOKINHTA_AF1_k90) = 0
+                End If
+                ' The surcharge is copied only when both codes are checked.
                 If Not AUTOKINHTA_AF1_k7 = -1 And Not AUTOKINHTA_AF1_k11 = -1 Then
                     epiv_asfal_poso(AUTOKINHTA_AF1_k11) = epiv_asfal_poso(AUTOKINHTA_AF1_k7)
                 End If
