@@ -387,6 +387,22 @@ Public Class PRITARA_Tests
     End Sub
 
     <Fact>
+    Public Sub Insurer_1163_s_covers_106_and_116_ticked_below_an_unticked_one_are_priced()
+        Using db As New TestDb("1163")
+            AddCover(db, 106) : AddCover(db, 116)
+            Call New PRITARA_CLASS().Show_Form_With_Values(db.connSERVER, db.connPROTAS, db.MdiParent, 1163, Lic(), Quote(), True)
+            Dim f = db.MdiParent.MdiChildren.OfType(Of frm_PROTASH_NEW).Last
+            Dim kath = Price(f)
+            Tick(f, f.lvw_CAR_ASF_KALYPS, "106")
+            Tick(f, f.lvw_CAR_ASF_KALYPS, "116")
+            ' 106 and 116 sit below the unticked 6 and 7 when the list is priced as it stands
+            PriceAsListed(f)
+            Assert.True(CDec(f.lbl_CAR_ASF_OXHM_KATHARA.Text) > kath)
+            Assert.Equal(Row(f.lvw_CAR_ASF_ANAL, "106").SubItems(3).Text, Row(f.lvw_CAR_ASF_ANAL, "116").SubItems(3).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub New_leaves_insurer_1163_s_proposal_as_it_opens_and_it_is_priced_again()
         Using db As New TestDb("1163")
             Call New PRITARA_CLASS().Show_Form_With_Values(db.connSERVER, db.connPROTAS, db.MdiParent, 1163, Lic(), Quote(), True)

@@ -347,15 +347,17 @@ Continue1:
         AUTOKINHTA_AF1_k116 = -1
         If My_ASFYSAE = 1163 Then
             If Not IsNothing(Poso_Eksoflhshs) Then
+                count_asfalistres = 0
                 For b = 0 To lvw_CAR_ASF_KALYPS.Items.Count - 1
                     If lvw_CAR_ASF_KALYPS.Items.Item(b).Checked = True Then
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 106 Then AUTOKINHTA_AF1_k106 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 107 Then AUTOKINHTA_AF1_k106 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 108 Then AUTOKINHTA_AF1_k106 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 109 Then AUTOKINHTA_AF1_k106 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 110 Then AUTOKINHTA_AF1_k106 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 111 Then AUTOKINHTA_AF1_k106 = b
-                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 116 Then AUTOKINHTA_AF1_k116 = b
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 106 Then AUTOKINHTA_AF1_k106 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 107 Then AUTOKINHTA_AF1_k106 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 108 Then AUTOKINHTA_AF1_k106 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 109 Then AUTOKINHTA_AF1_k106 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 110 Then AUTOKINHTA_AF1_k106 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 111 Then AUTOKINHTA_AF1_k106 = count_asfalistres
+                        If lvw_CAR_ASF_KALYPS.Items.Item(b).Text = 116 Then AUTOKINHTA_AF1_k116 = count_asfalistres
+                        count_asfalistres = count_asfalistres + 1
                     End If
                 Next b
                 ' The surcharge of the 106 to 111 group is copied to coverage 116 only when both
