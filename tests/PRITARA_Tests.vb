@@ -403,6 +403,22 @@ Public Class PRITARA_Tests
     End Sub
 
     <Fact>
+    Public Sub Insurer_1163_refuses_to_price_cover_479_for_three_months()
+        Using db As New TestDb("1163")
+            AddCover(db, 479)
+            Call New PRITARA_CLASS().Show_Form_With_Values(db.connSERVER, db.connPROTAS, db.MdiParent, 1163, Lic(), Quote(), True)
+            Dim f = db.MdiParent.MdiChildren.OfType(Of frm_PROTASH_NEW).Last
+            f.rdb_CAR_ASF_TRIM.Checked = True
+            Assert.True(Price(f) > 0)
+            Tick(f, f.lvw_CAR_ASF_KALYPS, "479")
+            Dim tm = AnswerMessages()
+            Click(f.cmdArrangeKalypseis)
+            tm.Stop()
+            Assert.Equal("", f.lbl_CAR_ASF_OXHM_KATHARA.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub New_leaves_insurer_1163_s_proposal_as_it_opens_and_it_is_priced_again()
         Using db As New TestDb("1163")
             Call New PRITARA_CLASS().Show_Form_With_Values(db.connSERVER, db.connPROTAS, db.MdiParent, 1163, Lic(), Quote(), True)

@@ -173,13 +173,13 @@ Partial Public Class frm_PROTASH_NEW
                 End If
             End If
 
-            ' For a three-month duration, the message is shown once for each matching coverage,
-            ' and the function does not return here.
+            ' For a three-month duration, coverage 479 or 488 blocks pricing like the checks above.
             If rdb_CAR_ASF_TRIM.Checked = True Then
                 If Not myKalyp_ListOfSelectedItems Is Nothing Then
                     For j = 0 To UBound(myKalyp_ListOfSelectedItems)
                         If myKalyp_ListOfSelectedItems(j) = 479 Or myKalyp_ListOfSelectedItems(j) = 488 Then
                             MessageBox.Show("Δεν επιτρέπεται η επιλογή της κάλυψης [479] ή [488] για τρίμηνη διάρκεια.", "ΜΗ ΕΠΙΤΡΕΠΟΜΕΝΗ ΔΙΑΡΚΕΙΑΣ ΚΑΛΥΨΗΣ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            Return False
                         End If
                     Next
                 End If
